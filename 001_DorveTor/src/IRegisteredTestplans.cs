@@ -1,0 +1,28 @@
+using System;
+using System.Reflection;
+using System.Runtime.CompilerServices;
+using System.Runtime.InteropServices;
+
+namespace DorveTor
+{
+    /// <summary>
+    /// DefaultMember makes Item the indexer, so collection[index] from late-bound callers maps to
+    /// DispId 0.
+    /// </summary>
+    [Guid("EE09CCFD-D2C8-11D0-B7EE-080009EBC1F8")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeLibType(TypeLibTypeFlags.FDual)]
+    [DefaultMember("Item")]
+    [ComImport]
+    public interface IRegisteredTestplans
+    {
+        /// <summary>
+        /// The index is marshalled as a VARIANT, so it may be either a position or a name,
+        /// whichever the server accepts.
+        /// </summary>
+        [return: MarshalAs(UnmanagedType.Interface)]
+        [DispId(0)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+        RegisteredTestplan Item([MarshalAs(UnmanagedType.Struct)] object index);
+    }
+}

@@ -1,0 +1,23 @@
+using System;
+using System.Reflection;
+using System.Runtime.CompilerServices;
+using System.Runtime.InteropServices;
+
+namespace DorveTor
+{
+    /// <summary>
+    /// DefaultMember makes Item the indexer; the index is a VARIANT position or name.
+    /// </summary>
+    [Guid("A6AFA8F7-3E97-11D1-B7F8-080009EBC1F8")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeLibType(TypeLibTypeFlags.FDual)]
+    [DefaultMember("Item")]
+    [ComImport]
+    public interface ISymbolTables
+    {
+        [return: MarshalAs(UnmanagedType.Interface)]
+        [DispId(0)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+        SymbolTable Item([MarshalAs(UnmanagedType.Struct)] object index);
+    }
+}

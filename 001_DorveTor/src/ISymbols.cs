@@ -1,0 +1,38 @@
+using System;
+using System.Reflection;
+using System.Runtime.CompilerServices;
+using System.Runtime.InteropServices;
+
+namespace DorveTor
+{
+    /// <summary>
+    /// DefaultMember makes Item the indexer for late-bound callers.
+    /// </summary>
+    [Guid("A6AFA90A-3E97-11D1-B7F8-080009EBC1F8")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeLibType(TypeLibTypeFlags.FDual)]
+    [DefaultMember("Item")]
+    [ComImport]
+    public interface ISymbols
+    {
+        [return: MarshalAs(UnmanagedType.Interface)]
+        [DispId(0)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+        Symbol Item([MarshalAs(UnmanagedType.Struct)] object index);
+        
+        /// <summary>
+        /// Parameter order is name, type, then position, the reverse of IStatements.Add.
+        /// </summary>
+        [return: MarshalAs(UnmanagedType.Interface)]
+        [DispId(3)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+        Symbol Add([MarshalAs(UnmanagedType.BStr)] string symbolName, SymbolDataType symbolType, int index);
+        
+        /// <summary>
+        /// Remove takes the same VARIANT index form as Item.
+        /// </summary>
+        [DispId(4)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+        void Remove([MarshalAs(UnmanagedType.Struct)] object index);
+    }
+}

@@ -1,0 +1,12 @@
+namespace DorveTor
+{
+    /// <summary>
+    /// Starts at 1, so the default value 0 is not a named member.
+    /// </summary>
+    public enum Switching
+    {
+        SwitchingConnect = 1,
+        SwitchingDisconnect,
+        SwitchingUndo,
+    }
+}

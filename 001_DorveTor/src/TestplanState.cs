@@ -1,0 +1,22 @@
+namespace DorveTor
+{
+    /// <summary>
+    /// NoTestplan is 0, the default value; the order sets every numeric value after it.
+    /// </summary>
+    public enum TestplanState
+    {
+        NoTestplan,
+        TestplanNotRun,
+        TestplanRunning,
+        TestplanPaused,
+        TestplanBreakpoint,
+        TestplanStepPause,
+        TestplanError,
+        TestplanAbort,
+        TestplanStopped,
+        TestplanPassed,
+        TestplanFailed,
+        TestplanException,
+        TestplanUnhandledException,
+    }
+}

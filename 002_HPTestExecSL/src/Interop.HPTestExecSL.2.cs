@@ -1,0 +1,270 @@
+namespace HPTestExecSL
+{
+    using System.Diagnostics.CodeAnalysis;
+    using System.Runtime.CompilerServices;
+    using System.Runtime.InteropServices;
+    
+    
+    /// <summary>
+    /// COM coclass wrapper; the runtime creates the underlying COM object, so these members have no
+    /// managed bodies. Events come through the DTestExecSLEvents source interface named in
+    /// ComSourceInterfaces; the double trailing null terminates that list.
+    /// </summary>
+    [ComImportAttribute()]
+    [GuidAttribute("E359DAFB-BCDA-11D0-8873-080009B1F340")]
+    [TypeLibTypeAttribute(((short)(34)))]
+    [ClassInterfaceAttribute(((short)(0)))]
+    [ComSourceInterfacesAttribute("HPTestExecSL.DTestExecSLEvents\0\0")]
+    public class TestExecSLClass : DTestExecSL, TestExecSL, DTestExecSLEvents_Event {
+        
+        /// <summary>
+        /// A false return is a failure to load, not an exception, because PreserveSig passes the
+        /// native result straight back.
+        /// </summary>
+        [DispIdAttribute(((int)(9)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern bool LoadTestplan([In()] [MarshalAs(UnmanagedType.BStr)] string Name);
+        
+        [DispIdAttribute(((int)(10)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern bool UnloadTestplan();
+        
+        /// <summary>
+        /// Returns false on failure, like LoadTestplan, rather than throwing.
+        /// </summary>
+        [DispIdAttribute(((int)(11)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern bool LoadSymbolTable([In()] [MarshalAs(UnmanagedType.BStr)] string Name);
+        
+        [DispIdAttribute(((int)(12)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void SendUserDefinedMessage(int Id, [In()] [MarshalAs(UnmanagedType.BStr)] string Message);
+        
+        /// <summary>
+        /// Id should match the one received with the query being answered, or the waiting sender
+        /// cannot pair them up.
+        /// </summary>
+        [DispIdAttribute(((int)(13)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void SendUserDefinedResponse(int Id, [In()] [MarshalAs(UnmanagedType.BStr)] string Message);
+        
+        /// <summary>
+        /// Blocks the caller until a response arrives or the timeout runs out. The timeout is in
+        /// seconds, not milliseconds.
+        /// </summary>
+        [DispIdAttribute(((int)(14)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        public virtual extern string SendUserDefinedQuery(int Id, [In()] [MarshalAs(UnmanagedType.BStr)] string Message, double TimeoutInSeconds);
+        
+        /// <summary>
+        /// Dispatch id -552 is the standard COM id for an About box, so containers can find it
+        /// without knowing this type library.
+        /// </summary>
+        [DispIdAttribute(((int)(-552)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void AboutBox();
+    }
+    
+    /// <summary>
+    /// Raises the test executive's notifications. A caller invokes these Fire methods to push
+    /// events to listeners; they do not receive them.
+    /// </summary>
+    [ComImportAttribute()]
+    [GuidAttribute("B8F40C09-1994-11D1-8880-080009B1F340")]
+    [TypeLibTypeAttribute(((short)(18)))]
+    [ClassInterfaceAttribute(((short)(0)))]
+    public class TestExecSLEventsClass : DCyreLinEvents, TestExecSLEvents {
+        
+        /// <summary>
+        /// TypeLibFunc flag 64 hides these members from browsers. They remain callable.
+        /// </summary>
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(1)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireBeforeTestplanLoad([In()] [MarshalAs(UnmanagedType.BStr)] string Path);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(2)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAfterTestplanLoad([In()] [MarshalAs(UnmanagedType.BStr)] string Path);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(3)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAfterTestplanUnload();
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(4)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAdviseClearReport();
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(5)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireReportMessage([In()] [MarshalAs(UnmanagedType.BStr)] string Message);
+        
+        /// <summary>
+        /// Count comes from the executive and is passed through unchanged; this layer does not
+        /// check its range.
+        /// </summary>
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(6)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireBeforeTestplanBegin(int Count);
+        
+        /// <summary>
+        /// Reason is one of the TestplanState values, and TestName names the test at which
+        /// execution paused.
+        /// </summary>
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(7)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAfterTestplanPause(TestplanState Reason, [In()] [MarshalAs(UnmanagedType.BStr)] string TestName);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(8)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAfterTestplanStop(TestplanState Reason);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(9)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireBeforeTestBegin([In()] [MarshalAs(UnmanagedType.BStr)] string TestName);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(10)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAfterTestDone([In()] [MarshalAs(UnmanagedType.BStr)] string TestName);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(11)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireUserDefinedMessage(int Id, [In()] [MarshalAs(UnmanagedType.BStr)] string Message);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(12)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAdviseUpdate();
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(13)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireBeforeSubSequenceBegin([In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(14)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAfterSubSequenceEnd([In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
+        
+        /// <summary>
+        /// The Ex forms add the sequence and file, so tests with the same name in different
+        /// subsequences can be told apart.
+        /// </summary>
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(15)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireBeforeTestBeginEx([In()] [MarshalAs(UnmanagedType.BStr)] string TestName, [In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(16)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAfterTestDoneEx([In()] [MarshalAs(UnmanagedType.BStr)] string TestName, [In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
+        
+        /// <summary>
+        /// The Ex1 forms add UutPosId, which tags the message with a unit-under-test position.
+        /// Listeners handling several positions should key on it.
+        /// </summary>
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(17)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireReportMessageEx1([In()] [MarshalAs(UnmanagedType.BStr)] string Message, int UutPosId);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(18)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireUserDefinedMessageEx1(int Id, [In()] [MarshalAs(UnmanagedType.BStr)] string Message, int UutPosId);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(19)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireBeforeTestBeginEx1([In()] [MarshalAs(UnmanagedType.BStr)] string TestName, [In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName, int UutPosId);
+        
+        [TypeLibFuncAttribute(((short)(64)))]
+        [DispIdAttribute(((int)(20)))]
+        [MethodImplAttribute(MethodImplOptions.InternalCall)]
+        [PreserveSigAttribute()]
+        public virtual extern void FireAfterTestDoneEx1([In()] [MarshalAs(UnmanagedType.BStr)] string TestName, [In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName, int UutPosId);
+    }
+    
+    /// <summary>
+    /// The values are fixed by the COM type library and must not be renumbered, because they cross
+    /// the interop boundary as plain integers.
+    /// </summary>
+    public enum TestplanState {
+        
+        NoTestplan = 0,
+        
+        TestplanNotRun = 1,
+        
+        TestplanRunning = 2,
+        
+        TestplanPaused = 3,
+        
+        /// <summary>
+        /// Breakpoint and StepPause (4 and 5) are paused states in the same way as TestplanPaused
+        /// (3). Code that checks for a paused plan should test all three.
+        /// </summary>
+        TestplanBreakpoint = 4,
+        
+        TestplanStepPause = 5,
+        
+        TestplanError = 6,
+        
+        /// <summary>
+        /// Values from 6 upward are terminal outcomes that FireAfterTestplanStop can report as its
+        /// Reason.
+        /// </summary>
+        TestplanAbort = 7,
+        
+        TestplanStopped = 8,
+        
+        TestplanPassed = 9,
+        
+        TestplanFailed = 10,
+        
+        TestplanException = 11,
+        
+        /// <summary>
+        /// Highest defined value. An integer from the executive above this still converts to the
+        /// enum, so switches need a default case.
+        /// </summary>
+        TestplanUnhandledException = 12,
+    }
+}

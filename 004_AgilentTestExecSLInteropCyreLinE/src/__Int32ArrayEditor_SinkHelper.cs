@@ -1,0 +1,18 @@
+namespace Agilent.TestExecSL.Interop.CyreLinEditors
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// Sink for this editor's events; its cookie from Advise is the key for Unadvise.
+    /// </summary>
+    [TypeLibType(TypeLibTypeFlags.FHidden), ClassInterface(ClassInterfaceType.None)]
+    public sealed class __Int32ArrayEditor_SinkHelper : __Int32ArrayEditor
+    {
+        public int m_dwCookie;
+
+        internal __Int32ArrayEditor_SinkHelper()
+        {
+            this.m_dwCookie = 0;
+        }
+    }
+}

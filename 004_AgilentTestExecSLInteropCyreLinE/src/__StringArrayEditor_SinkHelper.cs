@@ -1,0 +1,18 @@
+namespace Agilent.TestExecSL.Interop.CyreLinEditors
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// Sink for this editor's events; its cookie from Advise is the key for Unadvise.
+    /// </summary>
+    [ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FHidden)]
+    public sealed class __StringArrayEditor_SinkHelper : __StringArrayEditor
+    {
+        public int m_dwCookie;
+
+        internal __StringArrayEditor_SinkHelper()
+        {
+            this.m_dwCookie = 0;
+        }
+    }
+}

@@ -1,0 +1,83 @@
+using System;
+using System.Threading;
+using System.Reflection;
+using System.Reflection.Emit;
+using System.Runtime.Remoting.Messaging;
+
+class CDotNetActivity : IDisposable
+{
+    public EventWaitHandle manualWaitHandle ;
+    public object m_pConstructedObj;
+    public object m_pConstructorObj;
+    public Exception m_pExceptionObj;
+
+    public CDotNetActivity()
+    {
+        m_pExceptionObj = null;
+        manualWaitHandle = new ManualResetEvent(false);
+    }
+    private void Cleanup()
+    {
+    }
+    /// <summary>
+    /// Runs the constructor on a new worker thread and waits for it, returning the object or
+    /// rethrowing the constructor's exception on this thread.
+    /// </summary>
+    public object ConstructInstanceInThread(object pCon)
+    {
+
+        Exception ex;
+        Thread th1;
+
+        m_pConstructedObj = null;
+        m_pConstructorObj = pCon;
+        // Reset so the wait cannot return on the signal left by an earlier call.
+        this.manualWaitHandle.Reset();
+
+        th1 = new Thread(new ParameterizedThreadStart(ConstructInstanceStaticProc));
+        th1.SetApartmentState(ApartmentState.MTA);      //Need to dispatch with threads in the MTA so that they interleave during COM calls...
+
+        th1.Start(this);
+        // Waits at most 20000 ms (20 s). On timeout no exception is raised, and the result is
+        // whatever the worker has stored so far, normally null.
+        this.manualWaitHandle.WaitOne(20000);
+        ex = this.m_pExceptionObj;
+        if (ex != null)
+        {
+            throw ex;
+        }
+        return m_pConstructedObj;
+    }
+    public static void ConstructInstanceStaticProc(object m_obj)
+    {
+        ConstructorInfo cInfo;
+
+        // A null argument array only matches a parameterless constructor.
+        object[] parametersArray = null;
+
+        cInfo = (ConstructorInfo)((CDotNetActivity)m_obj).m_pConstructorObj;
+
+        try
+        {
+            ((CDotNetActivity)m_obj).m_pConstructedObj = cInfo.Invoke(parametersArray);
+            ((CDotNetActivity)m_obj).manualWaitHandle.Set();
+        }
+        catch (Exception ex)
+        {
+            ((CDotNetActivity)m_obj).m_pExceptionObj = ex;
+            ((CDotNetActivity)m_obj).manualWaitHandle.Set();
+        }
+    }
+    protected virtual void Dispose(bool bfreeManaged)
+    {
+        if (bfreeManaged)
+        {
+            Cleanup();
+        }
+    }
+    public void Dispose()
+    {
+        Dispose(true);
+        GC.SuppressFinalize(this);
+    }
+}

@@ -1,0 +1,53 @@
+using System;
+using System.Runtime.Serialization;
+
+    /// <summary>
+    /// Error code with two string arguments that are serialized along with the base exception data.
+    /// </summary>
+    [Serializable()]
+    class UtaCoreException : Exception
+    {
+        private UInt16 m_error;
+        private String m_arg1;
+        private String m_arg2;
+
+        public UtaCoreException(SerializationInfo info, StreamingContext context) : base(info, context) 
+        {
+            // The code is stored as UInt16 but read back through Convert.ToInt16, so codes above
+            // 32767 fail to convert when the exception is deserialized.
+            m_error = (UInt16)Convert.ToInt16(info.GetValue("m_error", typeof(UInt16)));
+            m_arg1 = Convert.ToString(info.GetValue("m_arg1", typeof(String)));
+            m_arg2 = Convert.ToString(info.GetValue("m_arg2", typeof(String)));
+        }
+
+        public UtaCoreException(UInt16 error, String arg1, String arg2) : base("Uta Core Exception")
+        {
+            m_error = error;
+            m_arg1 = arg1;
+            m_arg2 = arg2;
+        }
+        
+        public override void GetObjectData(SerializationInfo info, StreamingContext context)
+        {														
+            // These keys must match those read in the deserialization constructor.
+            info.AddValue("m_error", m_error, typeof(UInt16));
+            info.AddValue("m_arg1", m_arg1, typeof(String));
+            info.AddValue("m_arg2", m_arg2, typeof(String));
+            base.GetObjectData(info, context);
+        }
+
+        public UInt16 GetError()
+        {
+            return m_error;
+        }
+
+        public String GetArg1()
+        {
+            return m_arg1;
+        }
+
+        public String GetArg2()
+        {
+            return m_arg2;
+        }
+    }
