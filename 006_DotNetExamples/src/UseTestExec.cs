@@ -23,7 +23,7 @@ namespace DotNetExamples
             IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
             // A zero handle from DataFind means the symbol was not found.
-            if (none.Equals(symbolData))
+            if (symbolData == null)
                 return 0;
             return Data.Int32ValueGet(symbolData);
         }
@@ -36,7 +36,7 @@ namespace DotNetExamples
             CyreLinData symbolData;
             IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
-            if (none.Equals(symbolData))
+            if (symbolData == null)
                 return 0;
             Data.Int32ValueSet(symbolData, value);
             return 1;
@@ -50,7 +50,7 @@ namespace DotNetExamples
             CyreLinData symbolData;
             IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
-            if (none.Equals(symbolData))
+            if (symbolData == null)
                 return 0.0;
             return Data.Real64ValueGet(symbolData);
         }
@@ -60,7 +60,7 @@ namespace DotNetExamples
             CyreLinData symbolData;
             IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
-            if (none.Equals(symbolData))
+            if (symbolData == null)
                 return 0;
             Data.Real64ValueSet(symbolData, value);
             return 1;
@@ -75,7 +75,7 @@ namespace DotNetExamples
             String aString;
             IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
-            if (none.Equals(symbolData))
+            if (symbolData == null)
                 return "";
             aString = Data.StringValueGet(symbolData);
             return aString;
@@ -86,7 +86,7 @@ namespace DotNetExamples
             CyreLinData symbolData;
             IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
-            if (none.Equals(symbolData))
+            if (symbolData == null)
                 return 0;
             Data.StringValueSet(symbolData, value);
             return 1;
