@@ -147,3 +147,26 @@ using System.Runtime.Serialization;
             base.GetObjectData(info, context);
         }
     }
+
+    /// <summary>
+    /// Thrown when the action itself throws; InnerException holds the action's own exception.
+    /// </summary>
+    [Serializable()]
+    class ActionExecutionException : System.Exception
+    {
+        /// <summary>
+        /// Needed for this exception to be deserialized when it crosses an AppDomain boundary.
+        /// </summary>
+        public ActionExecutionException(SerializationInfo info, StreamingContext context) : base(info, context) 
+        {
+        }
+        
+        public ActionExecutionException(String description, Exception innerException) : base(description, innerException) 
+        {
+        }
+
+        public override void GetObjectData(SerializationInfo info, StreamingContext context)
+        {														
+            base.GetObjectData(info, context);
+        }
+    }

@@ -526,7 +526,7 @@ using System.Diagnostics;
                     }
                 }
             }
-            catch (InvalidCastException)
+            catch (Exception ex) when (ex is InvalidCastException || ex is FormatException || ex is OverflowException || ex is ArgumentException)
             {
                 throw new DataMarshallingException(argName);
             }
