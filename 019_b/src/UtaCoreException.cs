@@ -13,9 +13,7 @@ using System.Runtime.Serialization;
 
         public UtaCoreException(SerializationInfo info, StreamingContext context) : base(info, context) 
         {
-            // The code is stored as UInt16 but read back through Convert.ToInt16, so codes above
-            // 32767 fail to convert when the exception is deserialized.
-            m_error = (UInt16)Convert.ToInt16(info.GetValue("m_error", typeof(UInt16)));
+            m_error = Convert.ToUInt16(info.GetValue("m_error", typeof(UInt16)));
             m_arg1 = Convert.ToString(info.GetValue("m_arg1", typeof(String)));
             m_arg2 = Convert.ToString(info.GetValue("m_arg2", typeof(String)));
         }

@@ -79,7 +79,10 @@ namespace Host
 			call.LoadMethods(0, (ushort)(prototypes.Length - 1), prototypes, typeName, Path.GetFileNameWithoutExtension(library));
 			for (ushort entry = 0; entry < prototypes.Length; ++entry)
 				if (!call.HasMethod(entry))
-					throw new ArgumentException("no routine " + prototypes[entry] + " in " + typeName);
+				{
+					Console.WriteLine("no routine {0} in {1}", prototypes[entry], typeName);
+					Environment.Exit(1);
+				}
 			return call;
 		}
 
