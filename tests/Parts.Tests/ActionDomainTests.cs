@@ -119,6 +119,16 @@ namespace Parts.Tests
 		}
 
 		[Fact]
+		public void UnsafeResultsComeBackWrappedAndGoBackAsInstances()
+		{
+			UtaActionCall call = Load("Parts.Tests", typeof(Grid).FullName, "Make ( ) As Grid", "Size ( ) As Int32", "Days ( ) As DayOfWeek[]");
+			var grid = (ActionObjectWrapper)Run(call, 0, null, None)["Return Value"];
+			Assert.Equal(typeof(Grid).FullName, grid.ObjectTypeName);
+			Assert.Equal(6, Run(call, 1, grid, None)["Return Value"]);
+			Assert.Equal(new[] { 1, 5 }, Run(call, 2, null, None)["Return Value"]);
+		}
+
+		[Fact]
 		public void FieldsAreReadWithoutAValueAndSetWithOne()
 		{
 			UtaActionCall call = Simple("id ( ) As Int32", "id (Int32)");
@@ -175,9 +185,12 @@ namespace Parts.Tests
 		}
 	}
 
-	/// <summary>A routine with a two-dimensional array, run in the action domain.</summary>
+	/// <summary>Routines run in the action domain: a two-dimensional array, a result of a user type, an enum array.</summary>
 	public class Grid
 	{
 		public static int Count(int[,] cells, int row) => cells.GetLength(1);
+		public static Grid Make() => new Grid();
+		public int Size() => 6;
+		public static DayOfWeek[] Days() => new[] { DayOfWeek.Monday, DayOfWeek.Friday };
 	}
 }
