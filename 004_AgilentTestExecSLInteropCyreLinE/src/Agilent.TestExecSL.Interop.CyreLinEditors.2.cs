@@ -13,7 +13,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
     /// </summary>
     [ComImport, Guid("903D4B01-9448-11D6-9C18-00108334478A"), TypeLibType(TypeLibTypeFlags.FControl), ComSourceInterfaces("Agilent.TestExecSL.Interop.CyreLinEditors.__LimitsEditor\0\0"), 
     ClassInterface(ClassInterfaceType.None)]
-    public class LimitsEditorClass : _LimitsEditor, LimitsEditor, __LimitsEditor_Event
+    public partial class LimitsEditorClass : _LimitsEditor, LimitsEditor, __LimitsEditor_Event
     {
         /// <summary>
         /// Every extern member forwards to the COM object by its DispId. The ids belong to this
@@ -118,7 +118,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
     /// </summary>
     [ComImport, Guid("F02E2A6A-F757-11D2-962B-0060B087235D"), ComSourceInterfaces("Agilent.TestExecSL.Interop.CyreLinEditors.__ParmBlockEditor\0\0"), 
     TypeLibType(TypeLibTypeFlags.FControl), ClassInterface(ClassInterfaceType.None)]
-    public class ParmBlockEditorClass : _ParmBlockEditor, ParmBlockEditor, __ParmBlockEditor_Event
+    public partial class ParmBlockEditorClass : _ParmBlockEditor, ParmBlockEditor, __ParmBlockEditor_Event
     {
         [MethodImpl(MethodImplOptions.InternalCall), SpecialName, DispId(0x6803000E)]
         public virtual extern short get_DefaultCount([In, Optional, DefaultParameterValue((short) 0)] short Index);

@@ -164,7 +164,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
     [global::System.Runtime.InteropServices.ClassInterfaceAttribute(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     [global::System.Runtime.InteropServices.ComSourceInterfacesAttribute("Agilent.TestExecSL.Interop.CyreLinEditors.__SymbolSelector\0\0")]
     [global::System.Runtime.InteropServices.TypeLibTypeAttribute(global::System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
-    public class SymbolSelectorClass : _SymbolSelector, SymbolSelector, __SymbolSelector_Event {
+    public partial class SymbolSelectorClass : _SymbolSelector, SymbolSelector, __SymbolSelector_Event {
         
         [global::System.Runtime.CompilerServices.MethodImplAttribute(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [global::System.Runtime.InteropServices.DispIdAttribute(1610809456)]

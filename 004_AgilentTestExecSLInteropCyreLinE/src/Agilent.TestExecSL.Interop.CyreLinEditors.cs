@@ -60,7 +60,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
     /// work through the implemented interfaces.
     /// </summary>
     [ComImport, Guid("F02E2A76-F757-11D2-962B-0060B087235D"), TypeLibType(TypeLibTypeFlags.FControl | TypeLibTypeFlags.FLicensed), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("Agilent.TestExecSL.Interop.CyreLinEditors.__DataEditor\0\0")]
-    public class DataEditorClass : _DataEditor, DataEditor, __DataEditor_Event, _TCDialogDataEditing, _TCEditArea
+    public partial class DataEditorClass : _DataEditor, DataEditor, __DataEditor_Event, _TCDialogDataEditing, _TCEditArea
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
@@ -115,7 +115,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
     /// flags.
     /// </summary>
     [ComImport, Guid("F02E2A52-F757-11D2-962B-0060B087235D"), TypeLibType(TypeLibTypeFlags.FControl), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("Agilent.TestExecSL.Interop.CyreLinEditors.__DataTypeSelector\0\0")]
-    public class DataTypeSelectorClass : _DataTypeSelector, DataTypeSelector, __DataTypeSelector_Event
+    public partial class DataTypeSelectorClass : _DataTypeSelector, DataTypeSelector, __DataTypeSelector_Event
     {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(1610809359)]

@@ -56,7 +56,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         {
             // SuppressFinalize comes afterwards so the finalizer does not run again for an object
             // already disposed.
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             System.GC.SuppressFinalize(this);
         }
     }
@@ -399,7 +399,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
 
         public void Dispose()
         {
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             System.GC.SuppressFinalize(this);
         }
     }
@@ -441,7 +441,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
 
         public void Dispose()
         {
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             System.GC.SuppressFinalize(this);
         }
     }

@@ -550,7 +550,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         {
             // Dispose runs the finalize logic right away, then suppresses the finalizer so that it
             // does not run a second time.
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
     }
@@ -615,7 +615,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 
         public void Dispose()
         {
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
     }

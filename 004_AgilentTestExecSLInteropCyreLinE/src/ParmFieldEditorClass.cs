@@ -13,7 +13,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors;
 [ClassInterface(ClassInterfaceType.None)]
 [Guid("F02E2A66-F757-11D2-962B-0060B087235D")]
 [ComImport]
-public class ParmFieldEditorClass : _ParmFieldEditor, ParmFieldEditor, __ParmFieldEditor_Event
+public partial class ParmFieldEditorClass : _ParmFieldEditor, ParmFieldEditor, __ParmFieldEditor_Event
 {
 	/// <summary>
 	/// KeyAscii is by reference, so the control can change or clear the key it was given.

@@ -13,7 +13,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors;
 [ClassInterface(ClassInterfaceType.None)]
 [ComSourceInterfaces("Agilent.TestExecSL.Interop.CyreLinEditors.__ParmNameEditor\0\0")]
 [ComImport]
-public class ParmNameEditorClass : _ParmNameEditor, ParmNameEditor, __ParmNameEditor_Event
+public partial class ParmNameEditorClass : _ParmNameEditor, ParmNameEditor, __ParmNameEditor_Event
 {
 	/// <summary>
 	/// KeyAscii is in/out, so the handler's change to the key code reaches the caller.

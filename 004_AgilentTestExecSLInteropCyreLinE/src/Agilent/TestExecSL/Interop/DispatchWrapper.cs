@@ -15,7 +15,7 @@ namespace Agilent.TestExecSL.Interop
         /// Event provider for the data type selector. It keeps one sink helper per subscribed
         /// handler, each advised separately on the same connection point.
         /// </summary>
-        internal sealed class __DataTypeSelector_EventProvider : __DataTypeSelector_Event, IDisposable
+        internal sealed partial class __DataTypeSelector_EventProvider : __DataTypeSelector_Event, IDisposable
         {
             /// <summary>
             /// Weak, so the provider does not keep the source COM object alive. Target is read only
@@ -275,7 +275,7 @@ namespace Agilent.TestExecSL.Interop
 
             public void Dispose()
             {
-                Finalize();
+                typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
                 // Stops the finalizer from running again once cleanup has already been done here.
                 System.GC.SuppressFinalize(this);
             }
@@ -340,7 +340,7 @@ namespace Agilent.TestExecSL.Interop
         /// Event provider for the parameter name editor. It has the same lifecycle as the data type
         /// selector provider, covering KeyDown, Change and DisplayError.
         /// </summary>
-        internal sealed class __ParmNameEditor_EventProvider : __ParmNameEditor_Event, IDisposable
+        internal sealed partial class __ParmNameEditor_EventProvider : __ParmNameEditor_Event, IDisposable
         {
             private System.WeakReference m_wkConnectionPointContainer;
             private System.Collections.ArrayList m_aEventSinkHelpers;
@@ -556,7 +556,7 @@ namespace Agilent.TestExecSL.Interop
 
             public void Dispose()
             {
-                Finalize();
+                typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
                 System.GC.SuppressFinalize(this);
             }
         }
@@ -581,7 +581,7 @@ namespace Agilent.TestExecSL.Interop
         /// Holds only the lookup state. Because no add_ method exists, Init is never called and no
         /// connection point is acquired.
         /// </summary>
-        internal sealed class __SymbolDialogs_EventProvider : __SymbolDialogs_Event, IDisposable
+        internal sealed partial class __SymbolDialogs_EventProvider : __SymbolDialogs_Event, IDisposable
         {
             private System.WeakReference m_wkConnectionPointContainer;
             private System.Collections.ArrayList m_aEventSinkHelpers;
@@ -604,7 +604,7 @@ namespace Agilent.TestExecSL.Interop
             }
             public void Dispose()
             {
-                Finalize();
+                typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
                 System.GC.SuppressFinalize(this);
             }
         }
@@ -629,7 +629,7 @@ namespace Agilent.TestExecSL.Interop
         /// Has the same shape as the symbol dialogs provider: lookup state only, and no
         /// subscription methods.
         /// </summary>
-        internal sealed class __ParameterDialogs_EventProvider : __ParameterDialogs_Event, IDisposable
+        internal sealed partial class __ParameterDialogs_EventProvider : __ParameterDialogs_Event, IDisposable
         {
             private System.WeakReference m_wkConnectionPointContainer;
             private System.Collections.ArrayList m_aEventSinkHelpers;
@@ -652,7 +652,7 @@ namespace Agilent.TestExecSL.Interop
             }
             public void Dispose()
             {
-                Finalize();
+                typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
                 System.GC.SuppressFinalize(this);
             }
         }
@@ -688,7 +688,7 @@ namespace Agilent.TestExecSL.Interop
         /// Event provider for the limits editor. It has one event, so every listed sink carries an
         /// EditingModeChanged delegate.
         /// </summary>
-        internal sealed class __LimitsEditor_EventProvider : __LimitsEditor_Event, IDisposable
+        internal sealed partial class __LimitsEditor_EventProvider : __LimitsEditor_Event, IDisposable
         {
             private System.WeakReference m_wkConnectionPointContainer;
             private System.Collections.ArrayList m_aEventSinkHelpers;
@@ -777,7 +777,7 @@ namespace Agilent.TestExecSL.Interop
             }
             public void Dispose()
             {
-                Finalize();
+                typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
                 System.GC.SuppressFinalize(this);
             }
         }
@@ -801,7 +801,7 @@ namespace Agilent.TestExecSL.Interop
         /// <summary>
         /// Lookup state only. With no add_ method, Init is never reached.
         /// </summary>
-        internal sealed class __ReferenceEditor_EventProvider : __ReferenceEditor_Event, IDisposable
+        internal sealed partial class __ReferenceEditor_EventProvider : __ReferenceEditor_Event, IDisposable
         {
             private System.WeakReference m_wkConnectionPointContainer;
             private System.Collections.ArrayList m_aEventSinkHelpers;
@@ -824,7 +824,7 @@ namespace Agilent.TestExecSL.Interop
             }
             public void Dispose()
             {
-                Finalize();
+                typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
                 System.GC.SuppressFinalize(this);
             }
         }
@@ -848,7 +848,7 @@ namespace Agilent.TestExecSL.Interop
         /// <summary>
         /// Lookup state only, the same as the other providers without events.
         /// </summary>
-        internal sealed class __LifetimeEditor_EventProvider : __LifetimeEditor_Event, IDisposable
+        internal sealed partial class __LifetimeEditor_EventProvider : __LifetimeEditor_Event, IDisposable
         {
             private System.WeakReference m_wkConnectionPointContainer;
             private System.Collections.ArrayList m_aEventSinkHelpers;
@@ -877,7 +877,7 @@ namespace Agilent.TestExecSL.Interop
 
             public void Dispose()
             {
-                Finalize();
+                typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
                 System.GC.SuppressFinalize(this);
             }
         }
