@@ -21,7 +21,7 @@ namespace galrabexIVI
     /// Test-system handler for an IVI instrument module. Driver calls are routed either to the
     /// driver itself or to a per-thread sub-object obtained through the driver's connector method.
     /// </summary>
-    public class Handler : MarshalByRefObject, IHandlerEx
+    public class Handler : MarshalByRefObject, IHandlerEx, IExecuteDotNetHandler
    {
 
         private IIviConfigStore configStore;
@@ -103,6 +103,13 @@ namespace galrabexIVI
                 string message = ex.Message;
                 throw ex;
             }
+        }
+
+        //
+        // IHandler.Init
+        //
+        public void Init(TCModule module, TCParameters parameterBlock)
+        {
         }
 
         //
@@ -238,6 +245,30 @@ namespace galrabexIVI
         //
         public void Activate(TCModule module, TCParameters parmBlock, TCInst inst, TCParameters privateParmBlock)
         {
+            try
+            {
+                // The driver is opened here, where both parameter blocks are handed in.
+                m_iviSoftwareModule = ((TCString)privateParmBlock[Constants.SoftwareModule].Data).Value;
+                if (GetRegistryValues() && GetIviInteropLibrary())
+                {
+                    GetChildClass();
+                }
+
+                factory = new IviSessionFactory();
+                driver = factory.CreateDriver(((TCString)privateParmBlock[Constants.LogicalName].Data).Value);
+                string options = "";
+                foreach (string flag in new[] { Constants.Cache, Constants.InterchangeCheck, Constants.QueryInstrStatus, Constants.RangeCheck, Constants.RecordCoercions, Constants.Simulate })
+                {
+                    options += flag + "=" + ((TCInteger)parmBlock[flag].Data).Value + ", ";
+                }
+                options += Constants.DriverSetup + "=" + ((TCString)parmBlock[Constants.DriverSetup].Data).Value;
+                driver.Initialize(((TCString)parmBlock[Constants.ResourceName].Data).Value, false, false, options);
+            }
+            catch (Exception ex)
+            {
+                string message = ex.Message;
+                throw ex;
+            }
         }
 
         //

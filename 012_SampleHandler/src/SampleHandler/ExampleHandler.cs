@@ -43,6 +43,24 @@ namespace SampleHandler
             channelNames = new string[4];
         }
 
+        public void Init(TCModule module, TCParameters parameterBlock)
+        {
+            this.module = module;
+            this.parameterBlock = parameterBlock;
+        }
+
+        /// <summary>
+        /// Opens every switch element.
+        /// </summary>
+        public UInt64 Reset()
+        {
+            for (UInt16 idElement = 1; idElement <= positionStates.Length; idElement++)
+            {
+                SetPosition(idElement, 0);
+            }
+            return 0;
+        }
+
         public void Close()
         {
             try

@@ -472,7 +472,7 @@ namespace SampleHandler
 			}
 			else
 			{
-				this.SwitchChanged(switchId, false);
+				this.SwitchChanged(switchId, true);
 			}
 		}
 
