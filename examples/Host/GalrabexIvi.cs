@@ -23,7 +23,7 @@ namespace Host
 			string root = Path.Combine(bin, "IVI") + "/";
 			string interop = root + "Bin/Primary Interop Assemblies/";
 			Directory.CreateDirectory(interop);
-			File.Copy(bin + "Agilent.SimDmm.Interop.dll", interop + "Agilent.SimDmm.Interop.dll", true);
+			File.Copy(Path.Combine(bin, "Agilent.SimDmm.Interop.dll"), interop + "Agilent.SimDmm.Interop.dll", true);
 			string master = root + "IviConfigurationStore.xml";
 			RegistryKey key = Registry.LocalMachine.CreateSubKey("SOFTWARE\\IVI");
 			key.SetValue("IviStandardRootDir", root);

@@ -61,8 +61,6 @@ namespace Agilent.TestExecSL.Interop.tcobjects
 	{
 		readonly List<TCParameter> items = new List<TCParameter>();
 
-		public int Count { get { return items.Count; } }
-
 		public TCParameter this[string name]
 		{
 			get
