@@ -375,7 +375,7 @@ namespace Agilent.TestExecSL.Reflection
 		{
 			try
 			{
-				AssemblyName.GetAssemblyName(asmFile);
+				System.Reflection.AssemblyName.GetAssemblyName(asmFile);
 			}
 			catch(BadImageFormatException)
 			{
@@ -525,7 +525,7 @@ namespace Agilent.TestExecSL.Reflection
 				// get handle to the TESTPLAN layer in the node
 
 				layer= UtaCore.UtaFPathCategoryFindLayerByType(cat, 
-					(int)LayerType.TESTPLAN); 
+					(int)DV_LAYER_TYPE.DV_TESTPLAN_LAYER_TYPE); 
 				if (layer != System.IntPtr.Zero)
 				{
 					UpdateTableWithLayer(layer, TestplanLayerDirTable);
@@ -534,7 +534,7 @@ namespace Agilent.TestExecSL.Reflection
 
 			// get handle to the SYSTEM layer in the node
 			System.IntPtr layer1 =UtaCore.UtaFPathCategoryFindLayerByType(cat, 
-				(int)LayerType.SYSTEM); 
+				(int)DV_LAYER_TYPE.DV_SYSTEM_LAYER_TYPE); 
 			if (layer1 != System.IntPtr.Zero)
 			{
 				UpdateTableWithLayer(layer1, SystemLayerDirTable);
@@ -554,7 +554,7 @@ namespace Agilent.TestExecSL.Reflection
 				{
 					// get handle to the TESTPLAN layer in the node
 					System.IntPtr drvrLayer = UtaCore.UtaFPathCategoryFindLayerByType(drvrCat, 
-							(int)LayerType.TESTPLAN); 
+							(int)DV_LAYER_TYPE.DV_TESTPLAN_LAYER_TYPE); 
 					if (drvrLayer != System.IntPtr.Zero)
 					{
 						UpdateTableWithLayer(drvrLayer, TestplanLayerDirTable);
@@ -563,7 +563,7 @@ namespace Agilent.TestExecSL.Reflection
 
 				// get handle to the SYSTEM layer in the node
 				layer1 = UtaCore.UtaFPathCategoryFindLayerByType(drvrCat, 
-					(int)LayerType.SYSTEM); 
+					(int)DV_LAYER_TYPE.DV_SYSTEM_LAYER_TYPE); 
 				if (layer1 != System.IntPtr.Zero)
 				{
 					UpdateTableWithLayer(layer1, SystemLayerDirTable);
@@ -637,7 +637,7 @@ namespace Agilent.TestExecSL.Reflection
 			{
 				// find TESTPLAN layer for the search path category entry
 				System.IntPtr layer = UtaCore.UtaFPathCategoryFindLayerByType(
-					cat, (int)LayerType.TESTPLAN);
+					cat, (int)DV_LAYER_TYPE.DV_TESTPLAN_LAYER_TYPE);
 				if (layer != System.IntPtr.Zero)
 				{
 					int numEntries = UtaCore.UtaFPathLayerGetSize(layer);
@@ -656,7 +656,7 @@ namespace Agilent.TestExecSL.Reflection
 			}
 
 			// find SYSTEM layer for the search path category entry
-			System.IntPtr layer1 =UtaCore.UtaFPathCategoryFindLayerByType(cat, (int)LayerType.SYSTEM); 
+			System.IntPtr layer1 =UtaCore.UtaFPathCategoryFindLayerByType(cat, (int)DV_LAYER_TYPE.DV_SYSTEM_LAYER_TYPE); 
 			if (layer1 != System.IntPtr.Zero)
 			{
 				int numEntries = UtaCore.UtaFPathLayerGetSize(layer1);
@@ -960,7 +960,7 @@ namespace Agilent.TestExecSL.Reflection
 
 				if (AddToSystemPaths.Checked)
 				{
-					IntPtr layer = UtaCore.UtaFPathCategoryFindLayerByType(cat, (int)LayerType.SYSTEM); 
+					IntPtr layer = UtaCore.UtaFPathCategoryFindLayerByType(cat, (int)DV_LAYER_TYPE.DV_SYSTEM_LAYER_TYPE); 
 					if (layer != System.IntPtr.Zero)
 					{
 						m_AddedSysDirPath = path;
@@ -972,7 +972,7 @@ namespace Agilent.TestExecSL.Reflection
 
 				if (AddToTestplanPaths.Checked)
 				{
-					IntPtr layer = UtaCore.UtaFPathCategoryFindLayerByType(cat, (int)LayerType.TESTPLAN); 
+					IntPtr layer = UtaCore.UtaFPathCategoryFindLayerByType(cat, (int)DV_LAYER_TYPE.DV_TESTPLAN_LAYER_TYPE); 
 					if (layer != System.IntPtr.Zero)
 					{
 						m_AddedTpDirPath = path;

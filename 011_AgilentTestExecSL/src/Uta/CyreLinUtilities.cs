@@ -11,6 +11,15 @@ namespace Agilent.TestExecSL.Uta
     }
 
     /// <summary>
+    /// The engine's file-path categories that the assembly selector reads.
+    /// </summary>
+    internal enum CategoryType : int
+    {
+        SEARCHPATH = 1,
+        DRIVERSEARCHPATH = 2,
+    }
+
+    /// <summary>
     /// Zero means no library type, and the others run from 1 to 10.
     /// </summary>
     internal enum DV_LIBRARY_TYPE : int
