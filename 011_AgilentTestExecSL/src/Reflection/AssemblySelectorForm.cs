@@ -589,7 +589,7 @@ namespace Agilent.TestExecSL.Reflection
 				{
 					if (IsAssembly(file))
 					{
-						int  lastIndex = file.LastIndexOf("\\") + 1;
+						int  lastIndex = file.LastIndexOf(Path.DirectorySeparatorChar) + 1;
 						string shortFileName = file.Substring(lastIndex);
 						if (!FileExistsInSearchPathList(shortFileName))
 						{
@@ -738,7 +738,7 @@ namespace Agilent.TestExecSL.Reflection
 		
 		/// <summary>
 		/// AssemblyName must be set before the form is shown, because LastIndexOf would throw on
-		/// null. A backslash after the first character means the caller passed a path, so the path
+		/// null. A directory separator after the first character means the caller passed a path, so the path
 		/// option starts enabled and checked.
 		/// </summary>
 		private void AssemblySelectorForm_Load(object sender, System.EventArgs e)
@@ -749,7 +749,7 @@ namespace Agilent.TestExecSL.Reflection
 			AssemblyTextBox.Text = m_AssemblyName;
 
 			// see if assembly already had a path appened to it
-			int lastIndex = m_AssemblyName.LastIndexOf("\\");
+			int lastIndex = m_AssemblyName.LastIndexOf(Path.DirectorySeparatorChar);
 			if (lastIndex > 0)
 			{
 				DisplayPath.Enabled = true;
@@ -788,7 +788,7 @@ namespace Agilent.TestExecSL.Reflection
 				// This splits the chosen file into a folder and a short name. For example,
 				// "C:\Libs\Foo.dll" gives shortName "Foo.dll" and path "C:\Libs", with no trailing
 				// backslash, which matches the table keys.
-				int lastIndex = selectedAssembly.LastIndexOf('\\') + 1;
+				int lastIndex = selectedAssembly.LastIndexOf(Path.DirectorySeparatorChar) + 1;
 				string shortName = selectedAssembly.Substring(lastIndex);
 				string path = selectedAssembly.Substring(0, lastIndex - 1);
 
@@ -892,7 +892,7 @@ namespace Agilent.TestExecSL.Reflection
 				e.Cancel = true;
 
 				int len = selFileName.Length;
-				int lastIndex = selFileName.LastIndexOf("\\") + 1;
+				int lastIndex = selFileName.LastIndexOf(Path.DirectorySeparatorChar) + 1;
 				string shortFile = selFileName.Substring(lastIndex, len-lastIndex);
 
 				string errorMsg = string.Format(resourceManager.GetString("INVALID_ASSEMBLY"), shortFile);
@@ -919,8 +919,8 @@ namespace Agilent.TestExecSL.Reflection
 			string shortFile;
 			string path;
 			// Example: "C:\Libs\Foo.dll" gives shortFile "Foo.dll" and path "C:\Libs". A bare name
-			// gives an empty path, and a trailing backslash gives an empty short name.
-			int lastIndex = m_AssemblyName.LastIndexOf("\\") + 1;
+			// gives an empty path, and a trailing separator gives an empty short name.
+			int lastIndex = m_AssemblyName.LastIndexOf(Path.DirectorySeparatorChar) + 1;
 			if (lastIndex <= 0)
 			{
 				shortFile = m_AssemblyName;
@@ -1095,7 +1095,7 @@ namespace Agilent.TestExecSL.Reflection
 				}
 
 				// get the path from m_AssemblyName
-				int lastIndex = m_AssemblyName.LastIndexOf("\\");
+				int lastIndex = m_AssemblyName.LastIndexOf(Path.DirectorySeparatorChar);
 
 				string path = "";
 				// A name without a backslash is resolved through the search-path list. If it is
@@ -1107,7 +1107,7 @@ namespace Agilent.TestExecSL.Reflection
 					path = GetFileNameDirInSearchPathList(m_AssemblyName);
 					if (path != "")
 					{
-						m_AssemblyName = path + "\\" + m_AssemblyName;
+						m_AssemblyName = path + Path.DirectorySeparatorChar + m_AssemblyName;
 					}
 				}
 				else
@@ -1136,7 +1136,7 @@ namespace Agilent.TestExecSL.Reflection
 				// if we are just putting the name we were not going
 				// to put it on the search path in the first place.
 				// get the short file name from m_AssemblyName
-				int lastIndex = m_AssemblyName.LastIndexOf("\\") + 1;
+				int lastIndex = m_AssemblyName.LastIndexOf(Path.DirectorySeparatorChar) + 1;
 
 				string shortFile = m_AssemblyName.Substring(lastIndex);
 				AssemblyTextBox.Text = shortFile;
@@ -1168,7 +1168,7 @@ namespace Agilent.TestExecSL.Reflection
 
 				String filePath = corlib.CodeBase;
 				int index = filePath.LastIndexOf("/");
-				filePath = filePath.Substring("file:///".Length);
+				filePath = new Uri(filePath).LocalPath;
 
 				m_AssemblyName = filePath;
 				AssemblyTextBox.Text = m_AssemblyName;
