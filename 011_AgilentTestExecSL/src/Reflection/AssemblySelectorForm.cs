@@ -738,8 +738,8 @@ namespace Agilent.TestExecSL.Reflection
 		
 		/// <summary>
 		/// AssemblyName must be set before the form is shown, because LastIndexOf would throw on
-		/// null. A directory separator after the first character means the caller passed a path, so the path
-		/// option starts enabled and checked.
+		/// null. A directory separator after the first character means the caller passed a path, so
+		/// the path option starts enabled and checked.
 		/// </summary>
 		private void AssemblySelectorForm_Load(object sender, System.EventArgs e)
 		{
