@@ -12,7 +12,6 @@ namespace DorveTor
     [Guid("EE09CCFD-D2C8-11D0-B7EE-080009EBC1F8")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     [TypeLibType(TypeLibTypeFlags.FDual)]
-    [DefaultMember("Item")]
     [ComImport]
     public interface IRegisteredTestplans
     {
@@ -20,9 +19,12 @@ namespace DorveTor
         /// The index is marshalled as a VARIANT, so it may be either a position or a name,
         /// whichever the server accepts.
         /// </summary>
-        [return: MarshalAs(UnmanagedType.Interface)]
         [DispId(0)]
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        RegisteredTestplan Item([MarshalAs(UnmanagedType.Struct)] object index);
+        RegisteredTestplan this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [return: MarshalAs(UnmanagedType.Interface)]
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
     }
 }

@@ -12,7 +12,6 @@ namespace DorveTor
     [Guid("6526F4B6-3468-11D1-B7F6-080009EBC1F8")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     [TypeLibType(TypeLibTypeFlags.FDual)]
-    [DefaultMember("Item")]
     [ComImport]
     public interface IRegisteredUUTs
     {
@@ -20,9 +19,12 @@ namespace DorveTor
         /// The index is marshalled as a VARIANT, so it may be either a position or a name,
         /// whichever the server accepts.
         /// </summary>
-        [return: MarshalAs(UnmanagedType.Interface)]
         [DispId(0)]
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        RegisteredUUT Item([MarshalAs(UnmanagedType.Struct)] object index);
+        RegisteredUUT this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [return: MarshalAs(UnmanagedType.Interface)]
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
     }
 }

@@ -11,17 +11,19 @@ namespace DorveTor
     [Guid("7E56BACC-9E29-4FF0-BF09-3082E53CF198")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     [TypeLibType(TypeLibTypeFlags.FDual)]
-    [DefaultMember("Item")]
     [ComImport]
     public interface IStatements
     {
         /// <summary>
         /// The index is a VARIANT, so a position or a name can be passed.
         /// </summary>
-        [return: MarshalAs(UnmanagedType.Interface)]
         [DispId(0)]
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        Statement Item([MarshalAs(UnmanagedType.Struct)] object index);
+        Statement this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [return: MarshalAs(UnmanagedType.Interface)]
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
         
         /// <summary>
         /// Parameter order is position first, then test name and file name, unlike ISymbols.Add,
@@ -30,7 +32,7 @@ namespace DorveTor
         [return: MarshalAs(UnmanagedType.Interface)]
         [DispId(3)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        Statement Add(int index, [MarshalAs(UnmanagedType.BStr)] string testName, [MarshalAs(UnmanagedType.BStr)] string FileName);
+        Statement Add(int index, [MarshalAs(UnmanagedType.BStr)] string testName, [MarshalAs(UnmanagedType.BStr)] string FileName = "");
         
         /// <summary>
         /// Remove takes the same VARIANT index form as Item.

@@ -11,13 +11,15 @@ namespace DorveTor
     [Guid("A6AFA8F7-3E97-11D1-B7F8-080009EBC1F8")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     [TypeLibType(TypeLibTypeFlags.FDual)]
-    [DefaultMember("Item")]
     [ComImport]
     public interface ISymbolTables
     {
-        [return: MarshalAs(UnmanagedType.Interface)]
         [DispId(0)]
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        SymbolTable Item([MarshalAs(UnmanagedType.Struct)] object index);
+        SymbolTable this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [return: MarshalAs(UnmanagedType.Interface)]
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
     }
 }

@@ -11,14 +11,16 @@ namespace DorveTor
     [Guid("A6AFA90A-3E97-11D1-B7F8-080009EBC1F8")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     [TypeLibType(TypeLibTypeFlags.FDual)]
-    [DefaultMember("Item")]
     [ComImport]
     public interface ISymbols
     {
-        [return: MarshalAs(UnmanagedType.Interface)]
         [DispId(0)]
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        Symbol Item([MarshalAs(UnmanagedType.Struct)] object index);
+        Symbol this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [return: MarshalAs(UnmanagedType.Interface)]
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
         
         /// <summary>
         /// Parameter order is name, type, then position, the reverse of IStatements.Add.
@@ -26,7 +28,7 @@ namespace DorveTor
         [return: MarshalAs(UnmanagedType.Interface)]
         [DispId(3)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        Symbol Add([MarshalAs(UnmanagedType.BStr)] string symbolName, SymbolDataType symbolType, int index);
+        Symbol Add([MarshalAs(UnmanagedType.BStr)] string symbolName, SymbolDataType symbolType, int index = 0);
         
         /// <summary>
         /// Remove takes the same VARIANT index form as Item.

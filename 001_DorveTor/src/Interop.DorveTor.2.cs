@@ -10,16 +10,19 @@ namespace DorveTor
     /// same DispIds, so calls through either interface reach the same COM slots. The DispIds here
     /// must stay in step with IActions.
     /// </summary>
-    [ComImport, Guid("4B10D8DF-A607-495E-9FBA-E6503E9FF8E5"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), DefaultMember("Item")]
+    [ComImport, Guid("4B10D8DF-A607-495E-9FBA-E6503E9FF8E5"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class ActionsClass : IActions, Actions
     {
         /// <summary>
         /// PreserveSig with a non-HRESULT return means a failing COM call does not become a .NET
         /// exception; the caller sees only the returned value.
         /// </summary>
-        [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        public virtual extern Action Item([MarshalAs(UnmanagedType.Struct)] object index);
+        public virtual extern Action this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.Interface)]
+            get;
+        }
         [DispId(3), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.Interface)]
         public virtual extern Action Add(int actionIndex, [MarshalAs(UnmanagedType.BStr)] string actionName);
@@ -203,7 +206,9 @@ namespace DorveTor
     {
         DataLogLevelFailures = 1,
         DataLogLevelAll = 2,
-        DataLogLevelRandom = 3
+        DataLogLevelRandom = 3,
+        // The names the programs use for these members.
+        Header_Plus_Test = DataLogLevelFailures, dlDeviceAppend = DataLogLevelAll,
     }
 
     /// <summary>
@@ -226,12 +231,15 @@ namespace DorveTor
     /// Dispatch interface of the actions collection. DefaultMember("Item") makes Item, DispId 0,
     /// the default member, so late-bound indexing reaches it.
     /// </summary>
-    [ComImport, Guid("5B51603B-4B0F-40B2-BD69-D93882E81A63"), DefaultMember("Item"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable)]
+    [ComImport, Guid("5B51603B-4B0F-40B2-BD69-D93882E81A63"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable)]
     public interface IActions
     {
-        [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        Action Item([MarshalAs(UnmanagedType.Struct)] object index);
+        Action this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.Interface)]
+            get;
+        }
         /// <summary>
         /// actionIndex gives the position for the new action, and the new action is returned.
         /// </summary>
@@ -255,12 +263,15 @@ namespace DorveTor
         bool FindKeyword([MarshalAs(UnmanagedType.BStr)] string keyword);
     }
 
-    [ComImport, DefaultMember("Item"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("4C2C1134-8196-4A6D-80CD-E12FEFB5DEA8")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("4C2C1134-8196-4A6D-80CD-E12FEFB5DEA8")]
     public interface ILimits
     {
-        [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        Limit Item([MarshalAs(UnmanagedType.Struct)] object index);
+        Limit this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.Interface)]
+            get;
+        }
         /// <summary>
         /// OutputName is marshaled as LPWStr here, while the other string parameters use BStr; this
         /// marshaling has to match what the runtime's type library declares.
@@ -276,32 +287,41 @@ namespace DorveTor
         void Remove([MarshalAs(UnmanagedType.Struct)] object outputNameOrLimitIndex);
     }
 
-    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), DefaultMember("Item"), Guid("4948A7F1-FB17-401C-BCFE-4BD6D2801639")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("4948A7F1-FB17-401C-BCFE-4BD6D2801639")]
     public interface IMultiUUTPaths
     {
-        [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        MultiUUTPath Item([MarshalAs(UnmanagedType.Struct)] object index);
+        MultiUUTPath this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.Interface)]
+            get;
+        }
     }
 
     /// <summary>
     /// Indexed by the PathCategory enum rather than a VARIANT, so each category has one Paths
     /// collection.
     /// </summary>
-    [ComImport, DefaultMember("Item"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable), Guid("B8160AE7-92A4-4E55-90FC-BC39E51B3A89")]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable), Guid("B8160AE7-92A4-4E55-90FC-BC39E51B3A89")]
     public interface IPathCategories
     {
-        [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        Paths Item(PathCategory category);
+        Paths this[PathCategory category]
+        {
+            [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.Interface)]
+            get;
+        }
     }
 
-    [ComImport, DefaultMember("Item"), Guid("A3F0CEEB-8DE8-46CB-BA89-9E3FCFBD797B"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable)]
+    [ComImport, Guid("A3F0CEEB-8DE8-46CB-BA89-9E3FCFBD797B"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable)]
     public interface IPaths
     {
-        [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [return: MarshalAs(UnmanagedType.BStr)]
-        string Item([MarshalAs(UnmanagedType.Struct)] object index);
+        string this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)]
+            get;
+        }
         /// <summary>
         /// Returns a string to the caller instead of void, unlike Remove.
         /// </summary>

@@ -10,19 +10,22 @@ namespace DorveTor
     /// registered runtime class. DefaultMember makes Item the indexer target for late-bound
     /// callers.
     /// </summary>
-    [ComImport, Guid("6526F4B2-3468-11D1-B7F6-080009EBC1F8"), DefaultMember("Item"), TypeLibType(2), ClassInterface((short) 0)]
+    [ComImport, Guid("6526F4B2-3468-11D1-B7F6-080009EBC1F8"), TypeLibType(2), ClassInterface((short) 0)]
     public class TestplanVariantsClass : ITestplanVariants, TestplanVariants
     {
         /// <summary>
         /// PreserveSig with InternalCall means the runtime forwards the call straight to the COM
         /// vtable; the HRESULT is not turned into an exception here.
         /// </summary>
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0)]
-        [return: MarshalAs(UnmanagedType.BStr)]
-        public virtual extern string Item([MarshalAs(UnmanagedType.Struct)] object index);
+        public virtual extern string this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0)]
+            [return: MarshalAs(UnmanagedType.BStr)]
+            get;
+        }
     }
 
-    [ComImport, Guid("9101DBC6-312D-11D1-B7F6-080009EBC1F8"), DefaultMember("Item"), TypeLibType(2), ClassInterface((short) 0)]
+    [ComImport, Guid("9101DBC6-312D-11D1-B7F6-080009EBC1F8"), TypeLibType(2), ClassInterface((short) 0)]
     public class TestsClass : ITests, Tests
     {
         /// <summary>
@@ -32,9 +35,12 @@ namespace DorveTor
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(3)]
         [return: MarshalAs(UnmanagedType.Interface)]
         public virtual extern Test Add(int index, [MarshalAs(UnmanagedType.BStr)] string testName, [MarshalAs(UnmanagedType.BStr)] string FileName);
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0)]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        public virtual extern Test Item([MarshalAs(UnmanagedType.Struct)] object index);
+        public virtual extern Test this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0)]
+            [return: MarshalAs(UnmanagedType.Interface)]
+            get;
+        }
         /// <summary>
         /// The index is passed as a VARIANT, so it can be a number or a name, as the runtime
         /// accepts.
@@ -50,15 +56,20 @@ namespace DorveTor
     {
         TimeoutException = 0,
         TimeoutErrorMessage = 1,
-        TimeoutPromptDialog = 2
+        TimeoutPromptDialog = 2,
+        // The names the programs use for these members.
+        AbortAllThreadsAndRaiseException = TimeoutException,
     }
 
-    [ComImport, Guid("B8F40C06-1994-11D1-8880-080009B1F340"), DefaultMember("Item"), TypeLibType(2), ClassInterface((short) 0)]
+    [ComImport, Guid("B8F40C06-1994-11D1-8880-080009B1F340"), TypeLibType(2), ClassInterface((short) 0)]
     public class TopologyFilesClass : ITopologyFiles, TopologyFiles
     {
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0)]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        public virtual extern TopologyFile Item([MarshalAs(UnmanagedType.Struct)] object index);
+        public virtual extern TopologyFile this[[MarshalAs(UnmanagedType.Struct)] object index]
+        {
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0)]
+            [return: MarshalAs(UnmanagedType.Interface)]
+            get;
+        }
     }
 
     /// <summary>
@@ -91,6 +102,10 @@ namespace DorveTor
     {
         UutControlAll = 1,
         UutControlOnce = 3,
-        UutControlPosId = 2
+        UutControlPosId = 2,
+        // The names the programs use for these members.
+        ucExecuteAllPositions = UutControlAll, muExecuteAllPositions = UutControlAll, AdjacentPositions = UutControlAll,
+        ucExecuteUutPosId = UutControlPosId, muExecuteByPosition = UutControlPosId, MultiUUTPositionPerStatement = UutControlPosId,
+        ucDontCareWhichPositionRunningOn = UutControlOnce, muExecuteSlaved = UutControlOnce, Virtual = UutControlOnce,
     }
 }

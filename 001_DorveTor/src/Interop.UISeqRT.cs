@@ -159,7 +159,6 @@ namespace DorveTor
     /// </summary>
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.GuidAttribute("6526F4B0-3468-11D1-B7F6-080009EBC1F8")]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     [System.Runtime.InteropServices.InterfaceTypeAttribute(ComInterfaceType.InterfaceIsDual)]
     [System.Runtime.InteropServices.ComImport()]
     public interface ITestplanVariants
@@ -169,9 +168,12 @@ namespace DorveTor
         /// Item Method
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        string Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        string this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 
     /// <summary>
@@ -179,7 +181,6 @@ namespace DorveTor
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("9101DBC4-312D-11D1-B7F6-080009EBC1F8")]
     [System.Runtime.InteropServices.InterfaceTypeAttribute(ComInterfaceType.InterfaceIsDual)]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.ComImport()]
     public interface ITests
@@ -189,9 +190,12 @@ namespace DorveTor
         /// Item Method
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        Test Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        Test this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
         
         /// <summary>
         /// Add Method
@@ -214,7 +218,6 @@ namespace DorveTor
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("B8F40C04-1994-11D1-8880-080009B1F340")]
     [System.Runtime.InteropServices.InterfaceTypeAttribute(ComInterfaceType.InterfaceIsDual)]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.ComImport()]
     public interface ITopologyFiles
@@ -224,9 +227,12 @@ namespace DorveTor
         /// Item Method
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        TopologyFile Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        TopologyFile this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 
     /// <summary>
@@ -479,6 +485,10 @@ namespace DorveTor
         /// LimitEquivalence Member
         /// </summary>
         LimitEquivalence = 2,
+        // The names the programs use for these members.
+        tpLimitTypeMinMax = LimitMinMax, Numeric = LimitMinMax, DataType_Int32 = LimitMinMax,
+        tpLimitTypeNominalTolerance = LimitNominalTolerance,
+        tpLimitTypeEquivalence = LimitEquivalence, StringEqual = LimitEquivalence,
     }
 
     /// <summary>
@@ -488,7 +498,6 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class LimitsClass : ILimits, Limits
     {
         /// <summary>
@@ -497,9 +506,12 @@ namespace DorveTor
         /// can be used.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern Limit Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        public virtual extern Limit this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
 
         /// <summary>
         /// The output name is marshalled as LPWStr, unlike the BSTR strings used elsewhere in this
@@ -554,6 +566,10 @@ namespace DorveTor
         /// LockAll Member
         /// </summary>
         LockAll = 15,
+        // The names the programs use for these members.
+        ltmNone = LockNone, tlmNoAutoLocking = LockNone, lmSwitching = LockSwitch, lmHandlers = LockInstrument,
+        lmAction = LockAction, tlmLockCallingTestIfItIsNotCurrentTestOrEitherObject = LockAction, lmReferenceParameter = LockRefParam,
+        lmAll = LockAll, ltmAllResources = LockAll, tlmAutoLockAllExceptAlreadyCalledByTestOrUutPositionThread = LockAll,
     }
     
     /// <summary>
@@ -563,16 +579,18 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class MultiUUTPathsClass : IMultiUUTPaths, MultiUUTPaths
     {
         /// <summary>
         /// Dispatch id 0 is the default member. The index is passed as a VARIANT.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern MultiUUTPath Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        public virtual extern MultiUUTPath this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 
     /// <summary>
@@ -582,7 +600,6 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class PathCategoriesClass : IPathCategories, PathCategories
     {
         /// <summary>
@@ -590,9 +607,12 @@ namespace DorveTor
         /// rather than a VARIANT.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern Paths Item(PathCategory category);
+        public virtual extern Paths this[PathCategory category]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 
     /// <summary>
@@ -650,6 +670,9 @@ namespace DorveTor
         /// SequenceLibCat Member
         /// </summary>
         SequenceLibCat = 9,
+        // The names the programs use for these members.
+        DotNetActions = ActionDefCat, tpTestActions = ActionDefCat, DotNetReferences = DLLCat, tpLibrary = DLLCat,
+        Source = TestDefCat, tpLocalFiles = TestDefCat, Instrument = TopologyFileCat,
     }
 
     /// <summary>
@@ -676,16 +699,18 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class PathsClass : IPaths, Paths
     {
         /// <summary>
         /// Dispatch id 0 is the default member. It returns a path string for a VARIANT index.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern string Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        public virtual extern string this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
 
         /// <summary>
         /// Returns a string instead of a status flag. The returned string is what the native side
@@ -766,16 +791,18 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class RegisteredTestplansClass : IRegisteredTestplans, RegisteredTestplans
     {
         /// <summary>
         /// Dispatch id 0 is the default member. The index is passed as a VARIANT.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern RegisteredTestplan Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        public virtual extern RegisteredTestplan this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 }
 #pragma warning restore 1591

@@ -56,5 +56,26 @@ namespace DorveTor
         [global::System.Runtime.InteropServices.DispId(14)]
         [return: global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.BStr)]
         public virtual extern string SendUserDefinedQuery(int Tag, [global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.BStr)] string Message, double TimeoutInSeconds);
+
+        public virtual extern event DTestCoreRuntimeAutoEvents_BeforeTestplanLoadEventHandler BeforeTestplanLoad;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AfterTestplanLoadEventHandler AfterTestplanLoad;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AfterTestplanUnloadEventHandler AfterTestplanUnload;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AdviseClearReportEventHandler AdviseClearReport;
+        public virtual extern event DTestCoreRuntimeAutoEvents_ReportMessageEventHandler ReportMessage;
+        public virtual extern event DTestCoreRuntimeAutoEvents_BeforeTestplanBeginEventHandler BeforeTestplanBegin;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AfterTestplanPauseEventHandler AfterTestplanPause;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AfterTestplanStopEventHandler AfterTestplanStop;
+        public virtual extern event DTestCoreRuntimeAutoEvents_BeforeTestBeginEventHandler BeforeTestBegin;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AfterTestDoneEventHandler AfterTestDone;
+        public virtual extern event DTestCoreRuntimeAutoEvents_UserDefinedMessageEventHandler UserDefinedMessage;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AdviseUpdateEventHandler AdviseUpdate;
+        public virtual extern event DTestCoreRuntimeAutoEvents_BeforeSubSequenceBeginEventHandler BeforeSubSequenceBegin;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AfterSubSequenceEndEventHandler AfterSubSequenceEnd;
+        public virtual extern event DTestCoreRuntimeAutoEvents_BeforeTestBeginExEventHandler BeforeTestBeginEx;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AfterTestDoneExEventHandler AfterTestDoneEx;
+        public virtual extern event DTestCoreRuntimeAutoEvents_ReportMessageEx1EventHandler ReportMessageEx1;
+        public virtual extern event DTestCoreRuntimeAutoEvents_UserDefinedMessageEx1EventHandler UserDefinedMessageEx1;
+        public virtual extern event DTestCoreRuntimeAutoEvents_BeforeTestBeginEx1EventHandler BeforeTestBeginEx1;
+        public virtual extern event DTestCoreRuntimeAutoEvents_AfterTestDoneEx1EventHandler AfterTestDoneEx1;
     }
 }

@@ -29,5 +29,7 @@ namespace DorveTor
         TestGrp,
         EndTestGrp,
         WaitThreadStmt,
+        // The names the programs use for these members.
+        stSequence = CallStmt,
     }
 }

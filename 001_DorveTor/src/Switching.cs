@@ -8,5 +8,7 @@ namespace DorveTor
         SwitchingConnect = 1,
         SwitchingDisconnect,
         SwitchingUndo,
+        // The names the programs use for these members.
+        Connect = SwitchingConnect, Disconnect = SwitchingDisconnect,
     }
 }

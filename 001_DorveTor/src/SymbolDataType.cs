@@ -22,5 +22,13 @@ namespace DorveTor
         CyreLinRange,
         CyreLinRangeArray,
         CyrelinUnknown,
+        // The names the programs use for these members.
+        SymbolDataInt32 = CyreLinInt32, SymbolDataBoolean = CyreLinInt32, sdtInteger = CyreLinInt32, sdtBoolBinary = CyreLinInt32, sdtBase2 = CyreLinInt32, sdtBase10 = CyreLinInt32, sdtBase16 = CyreLinInt32,
+        SymbolDataReal64 = CyreLinReal64, sdtReal = CyreLinReal64,
+        SymbolDataString = CyreLinString, sdtString = CyreLinString, sdtAscii = CyreLinString, sdtLimitType = CyreLinString, sdtProgExpr = CyreLinString, sdtSI = CyreLinString,
+        SymbolDataScope = CyreLinInst, SymbolDataComplex = CyreLinComplex, sdtComplex = CyreLinComplex,
+        SymbolDataCyreLinPoint = CyreLinPoint, sdtPoint = CyreLinPoint, SymbolDataCyreLinPointArray = CyreLinPointArray, sdtPointArray = CyreLinPointArray,
+        SymbolDataCyreLinRange = CyreLinRange, sdtRange = CyreLinRange, SymbolDataCyreLinRangeArray = CyreLinRangeArray, sdtRangeArray = CyreLinRangeArray,
+        sdtUnknown = CyrelinUnknown,
     }
 }

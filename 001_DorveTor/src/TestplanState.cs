@@ -18,5 +18,7 @@ namespace DorveTor
         TestplanFailed,
         TestplanException,
         TestplanUnhandledException,
+        // The names the programs use for these members.
+        Running = TestplanRunning, tsRunning = TestplanRunning, tsPaused = TestplanPaused, tsWaiting = TestplanBreakpoint, tsAborting = TestplanAbort,
     }
 }

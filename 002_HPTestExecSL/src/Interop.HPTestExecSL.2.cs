@@ -17,6 +17,127 @@ namespace HPTestExecSL
     [ComSourceInterfacesAttribute("HPTestExecSL.DTestExecSLEvents\0\0")]
     public class TestExecSLClass : DTestExecSL, TestExecSL, DTestExecSLEvents_Event {
         
+        [DispIdAttribute(1)]
+        public virtual extern DorveTor.Testplan Testplan
+        {
+            [DispIdAttribute(1)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            get;
+            [DispIdAttribute(1)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            set;
+        }
+        
+        [DispIdAttribute(2)]
+        public virtual extern DorveTor.Security Security
+        {
+            [DispIdAttribute(2)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            get;
+            [DispIdAttribute(2)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            set;
+        }
+        
+        [DispIdAttribute(3)]
+        public virtual extern DorveTor.RegisteredTestplans RegisteredTestplans
+        {
+            [DispIdAttribute(3)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            get;
+            [DispIdAttribute(3)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            set;
+        }
+        
+        [DispIdAttribute(4)]
+        public virtual extern DorveTor.RegisteredUUTs RegisteredUUTs
+        {
+            [DispIdAttribute(4)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            get;
+            [DispIdAttribute(4)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            set;
+        }
+        
+        [DispIdAttribute(5)]
+        public virtual extern DorveTor.SymbolTables SymbolTables
+        {
+            [DispIdAttribute(5)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            get;
+            [DispIdAttribute(5)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            set;
+        }
+        
+        [DispIdAttribute(6)]
+        public virtual extern bool TestEventsEnabled
+        {
+            [DispIdAttribute(6)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            get;
+            [DispIdAttribute(6)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            set;
+        }
+        
+        [DispIdAttribute(7)]
+        public virtual extern bool AdviseUpdateEventEnabled
+        {
+            [DispIdAttribute(7)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            get;
+            [DispIdAttribute(7)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            set;
+        }
+        
+        [DispIdAttribute(8)]
+        public virtual extern int AdviseUpdateInterval
+        {
+            [DispIdAttribute(8)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            get;
+            [DispIdAttribute(8)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            set;
+        }
+        
+        [DispIdAttribute(15)]
+        public virtual extern string InstanceName
+        {
+            [DispIdAttribute(15)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            get;
+            [DispIdAttribute(15)]
+            [MethodImplAttribute(MethodImplOptions.InternalCall)]
+            set;
+        }
+        
+        public virtual extern event DTestExecSLEvents_BeforeTestplanLoadEventHandler BeforeTestplanLoad;
+        public virtual extern event DTestExecSLEvents_AfterTestplanLoadEventHandler AfterTestplanLoad;
+        public virtual extern event DTestExecSLEvents_AfterTestplanUnloadEventHandler AfterTestplanUnload;
+        public virtual extern event DTestExecSLEvents_AdviseClearReportEventHandler AdviseClearReport;
+        public virtual extern event DTestExecSLEvents_ReportMessageEventHandler ReportMessage;
+        public virtual extern event DTestExecSLEvents_BeforeTestplanBeginEventHandler BeforeTestplanBegin;
+        public virtual extern event DTestExecSLEvents_AfterTestplanPauseEventHandler AfterTestplanPause;
+        public virtual extern event DTestExecSLEvents_AfterTestplanStopEventHandler AfterTestplanStop;
+        public virtual extern event DTestExecSLEvents_BeforeTestBeginEventHandler BeforeTestBegin;
+        public virtual extern event DTestExecSLEvents_AfterTestDoneEventHandler AfterTestDone;
+        public virtual extern event DTestExecSLEvents_UserDefinedMessageEventHandler UserDefinedMessage;
+        public virtual extern event DTestExecSLEvents_AdviseUpdateEventHandler AdviseUpdate;
+        public virtual extern event DTestExecSLEvents_TraceEventHandler Trace;
+        public virtual extern event DTestExecSLEvents_BeforeSubSequenceBeginEventHandler BeforeSubSequenceBegin;
+        public virtual extern event DTestExecSLEvents_AfterSubSequenceEndEventHandler AfterSubSequenceEnd;
+        public virtual extern event DTestExecSLEvents_BeforeTestBeginExEventHandler BeforeTestBeginEx;
+        public virtual extern event DTestExecSLEvents_AfterTestDoneExEventHandler AfterTestDoneEx;
+        public virtual extern event DTestExecSLEvents_ReportMessageEx1EventHandler ReportMessageEx1;
+        public virtual extern event DTestExecSLEvents_UserDefinedMessageEx1EventHandler UserDefinedMessageEx1;
+        public virtual extern event DTestExecSLEvents_BeforeTestBeginEx1EventHandler BeforeTestBeginEx1;
+        public virtual extern event DTestExecSLEvents_AfterTestDoneEx1EventHandler AfterTestDoneEx1;
+        
         /// <summary>
         /// A false return is a failure to load, not an exception, because PreserveSig passes the
         /// native result straight back.
@@ -266,5 +387,16 @@ namespace HPTestExecSL
         /// enum, so switches need a default case.
         /// </summary>
         TestplanUnhandledException = 12,
+        // The names the programs use for these members.
+        NotLoaded = NoTestplan, tpNotLoaded = NoTestplan, tpSynching = NoTestplan, SyncInconsistent = NoTestplan,
+        NotRun = TestplanNotRun, tpIdle = TestplanNotRun, Ready = TestplanNotRun,
+        Running = TestplanRunning, tpRunning = TestplanRunning,
+        Paused = TestplanPaused, Pausing = TestplanPaused, tpSuspended = TestplanPaused,
+        tpRuntimeError = TestplanError, tpLoadFailed = TestplanError, TerminatedFailure = TestplanError,
+        Aborted = TestplanAbort, Aborting = TestplanAbort, tpAborting = TestplanAbort, TerminatedOperator = TestplanAbort,
+        Stopping = TestplanStopped, tpComplete = TestplanStopped, tpFaultTolerantComplete = TestplanStopped,
+        Passed = TestplanPassed, tpPassed = TestplanPassed, TestplanState_PASSED = TestplanPassed,
+        Failed = TestplanFailed, Failing = TestplanFailed, tpFailed = TestplanFailed, tpMeasurementFailed = TestplanFailed, Failed_BIN = TestplanFailed, Failed_BIN_NPA = TestplanFailed,
+        tpException = TestplanException,
     }
 }

@@ -1,6 +1,7 @@
 Imports Microsoft.VisualBasic.Compatibility
 Imports HPTestExecSL
 Imports DorveTor
+Imports TestplanState = HPTestExecSL.TestplanState
 
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
