@@ -14,6 +14,15 @@ namespace DorveTor
     [ComImport]
     public interface ISymbol
     {
+        // Properties that the programs read and write.
+        string Name { get; set; }
+        object Value { get; set; }
+        string Description { get; set; }
+        SymbolDataType TypeEnum { get; }
+        bool IsReference { get; }
+        string ReferenceTable { get; }
+        string ReferenceName { get; }
+
         /// <summary>
         /// Both names are BSTRs passed as given.
         /// </summary>

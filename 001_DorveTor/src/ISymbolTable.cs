@@ -14,6 +14,10 @@ namespace DorveTor
     [ComImport]
     public interface ISymbolTable
     {
+        // Properties that the programs read and write.
+        string Name { get; set; }
+        Symbols Symbols { get; }
+
         [DispId(5)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void ReleaseTable();

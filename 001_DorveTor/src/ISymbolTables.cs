@@ -14,6 +14,9 @@ namespace DorveTor
     [ComImport]
     public interface ISymbolTables
     {
+        // Properties that the programs read.
+        int Count { get; }
+
         [DispId(0)]
         SymbolTable this[[MarshalAs(UnmanagedType.Struct)] object index]
         {

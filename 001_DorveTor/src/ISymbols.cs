@@ -14,6 +14,9 @@ namespace DorveTor
     [ComImport]
     public interface ISymbols
     {
+        // Properties that the programs read.
+        int Count { get; }
+
         [DispId(0)]
         Symbol this[[MarshalAs(UnmanagedType.Struct)] object index]
         {

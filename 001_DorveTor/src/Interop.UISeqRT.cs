@@ -15,6 +15,10 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ITestplan
     {
+        // Properties that the programs read and write.
+        string Name { get; set; }
+        TestplanState State { get; }
+
         
         /// <summary>
         /// SelectVariant Method

@@ -9,6 +9,14 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.ClassInterface(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class SymbolClass : ISymbol, Symbol
     {
+        public virtual extern string Description { get; set; }
+        public virtual extern bool IsReference { get; }
+        public virtual extern string Name { get; set; }
+        public virtual extern string ReferenceName { get; }
+        public virtual extern string ReferenceTable { get; }
+        public virtual extern SymbolDataType TypeEnum { get; }
+        public virtual extern object Value { get; set; }
+
         /// <summary>
         /// Makes this symbol a reference to refName in the table named tableName.
         /// </summary>

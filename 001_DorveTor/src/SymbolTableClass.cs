@@ -10,6 +10,9 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.TypeLibType(global::System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class SymbolTableClass : ISymbolTable, SymbolTable, ISymbolTableDeprecated
     {
+        public virtual extern string Name { get; set; }
+        public virtual extern Symbols Symbols { get; }
+
         /// <summary>
         /// ReleaseTable and Save here have DispIds; the deprecated-interface members below have
         /// none.

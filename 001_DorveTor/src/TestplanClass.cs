@@ -10,6 +10,9 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.ClassInterface(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class TestplanClass : ITestplan, Testplan
     {
+        public virtual extern string Name { get; set; }
+        public virtual extern TestplanState State { get; }
+
         /// <summary>
         /// Returns false if the variant cannot be selected.
         /// </summary>

@@ -1,0 +1,196 @@
+// Part of the engine stand-in (stubs/TestExecSLEngine): the loaded testplan. It holds its symbol
+// tables, variants, sequences and external symbol tables, keeps its run state and raises the control's
+// events through the engine as it changes. Save writes it to a file that LoadTestplan reads back.
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+using System.Xml.Linq;
+using DorveTor;
+
+namespace TestExecSLEngine
+{
+	public partial class Testplan : DorveTor.Testplan
+	{
+		/// <summary>The tables every testplan has.</summary>
+		private static readonly string[] StandardTables =
+			{ "System", "TestPlanGlobals", "SequenceLocals", "SequenceParms", "InterfaceParms", "TestStepLocals", "TestStepParms" };
+
+		private readonly TestExecSL engine;
+		private readonly List<string> variants = new List<string> { "Default" };
+		private readonly List<string> sequences = new List<string> { "Main" };
+		private readonly List<string> externalTables = new List<string>();
+
+		public Testplan(TestExecSL engine, string path)
+		{
+			this.engine = engine;
+			Path = path;
+			Name = System.IO.Path.GetFileNameWithoutExtension(path);
+			SymbolTables = new SymbolTables();
+			foreach (string table in StandardTables)
+				SymbolTables.Add(table);
+			State = path.Length == 0 ? TestplanState.NoTestplan : TestplanState.TestplanNotRun;
+		}
+
+		internal TestExecSL Engine { get { return engine; } }
+		public string Path { get; private set; }
+		public string Name { get; set; }
+		public TestplanState State { get; internal set; }
+		public SymbolTables SymbolTables { get; internal set; }
+		public string SelectedVariant { get; private set; } = "Default";
+		public string SelectedSequenceName { get; private set; } = "Main";
+
+		public bool SelectVariant(string Name)
+		{
+			if (!variants.Contains(Name))
+				return false;
+			SelectedVariant = Name;
+			return true;
+		}
+
+		public bool AddVariant(string Name, string BaseName)
+		{
+			if (variants.Contains(Name) || !variants.Contains(BaseName))
+				return false;
+			variants.Add(Name);
+			return true;
+		}
+
+		public bool RemoveVariant(string Name)
+		{
+			if (Name == SelectedVariant)
+				return false;
+			return variants.Remove(Name);
+		}
+
+		public bool CreateSequence(string seqName)
+		{
+			if (sequences.Contains(seqName))
+				return false;
+			sequences.Add(seqName);
+			return true;
+		}
+
+		/// <summary>Selects a sequence by name or 1-based position.</summary>
+		public bool SelectSequence(object index)
+		{
+			string name = index as string ?? (Convert.ToInt32(index) >= 1 && Convert.ToInt32(index) <= sequences.Count ? sequences[Convert.ToInt32(index) - 1] : null);
+			if (name == null || !sequences.Contains(name))
+				return false;
+			SelectedSequenceName = name;
+			return true;
+		}
+
+		/// <summary>Adds a table for the symbol table file; its name is the file's name.</summary>
+		public bool AddExternalSymbolTable(string Name)
+		{
+			string table = System.IO.Path.GetFileNameWithoutExtension(Name);
+			if (externalTables.Contains(table))
+				return false;
+			externalTables.Add(table);
+			SymbolTables.Add(table);
+			return true;
+		}
+
+		public bool RemoveExternalSymbolTable(string Name)
+		{
+			string table = System.IO.Path.GetFileNameWithoutExtension(Name);
+			if (!externalTables.Remove(table))
+				return false;
+			SymbolTables.Remove(table);
+			return true;
+		}
+
+		public void SendReportMessage(string Message)
+		{
+			engine.Raise(s => s.ReportMessage(Message));
+		}
+
+		public void ClearReport()
+		{
+			engine.Raise(s => s.AdviseClearReport());
+		}
+
+		public bool SaveAsPreviousVersion(string Path, object schemaVersion = null)
+		{
+			throw new NotSupportedException("SaveAsPreviousVersion");
+		}
+
+		/// <summary>Writes the testplan to the file; false when the file can't be written.</summary>
+		public bool Save(string Path)
+		{
+			XElement root = new XElement("Testplan", new XAttribute("Name", Name ?? ""),
+				variants.Select(v => new XElement("Variant", v)),
+				sequences.Select(q => new XElement("Sequence", q)),
+				externalTables.Select(t => new XElement("ExternalSymbolTable", t)),
+				SymbolTables.All.Select(t => new XElement("SymbolTable", new XAttribute("Name", t.Name),
+					t.Symbols.All.Select(s => new XElement("Symbol", new XAttribute("Name", s.Name),
+						new XAttribute("Type", s.TypeEnum), new XAttribute("Description", s.Description ?? ""),
+						new XAttribute("ReferenceTable", s.ReferenceTable), new XAttribute("ReferenceName", s.ReferenceName),
+						Convert.ToString(s.IsReference ? null : s.Value, CultureInfo.InvariantCulture))))));
+			SaveParts(root);
+			try
+			{
+				root.Save(Path);
+			}
+			catch (IOException)
+			{
+				return false;
+			}
+			catch (UnauthorizedAccessException)
+			{
+				return false;
+			}
+			this.Path = Path;
+			return true;
+		}
+
+		/// <summary>The testplan in the file, or null when there is no testplan file there.</summary>
+		internal static Testplan Read(TestExecSL engine, string path)
+		{
+			XElement root;
+			try
+			{
+				root = XElement.Load(path);
+			}
+			catch (Exception e) when (e is IOException || e is UnauthorizedAccessException || e is System.Xml.XmlException)
+			{
+				return null;
+			}
+			if (root.Name != "Testplan")
+				return null;
+			Testplan plan = new Testplan(engine, path);
+			plan.Name = (string)root.Attribute("Name");
+			plan.variants.Clear();
+			plan.variants.AddRange(root.Elements("Variant").Select(e => e.Value));
+			plan.sequences.Clear();
+			plan.sequences.AddRange(root.Elements("Sequence").Select(e => e.Value));
+			plan.externalTables.AddRange(root.Elements("ExternalSymbolTable").Select(e => e.Value));
+			foreach (XElement t in root.Elements("SymbolTable"))
+			{
+				SymbolTable table = plan.SymbolTables.Add((string)t.Attribute("Name"));
+				foreach (XElement s in t.Elements("Symbol"))
+				{
+					SymbolDataType type = (SymbolDataType)Enum.Parse(typeof(SymbolDataType), (string)s.Attribute("Type"));
+					Symbol symbol = (Symbol)table.Symbols.Add((string)s.Attribute("Name"), type);
+					symbol.Description = (string)s.Attribute("Description");
+					if ((string)s.Attribute("ReferenceName") != "")
+						symbol.SetReference((string)s.Attribute("ReferenceName"), (string)s.Attribute("ReferenceTable"));
+					else if (type == SymbolDataType.CyreLinInt32)
+						symbol.Value = int.Parse(s.Value, CultureInfo.InvariantCulture);
+					else if (type == SymbolDataType.CyreLinReal64)
+						symbol.Value = double.Parse(s.Value, CultureInfo.InvariantCulture);
+					else if (s.Value.Length > 0)
+						symbol.Value = s.Value;
+				}
+			}
+			plan.ReadParts(root);
+			return plan;
+		}
+
+		/// <summary>Hooks for the parts of the testplan that files of their own add to the saved form.</summary>
+		partial void SaveParts(XElement root);
+		partial void ReadParts(XElement root);
+	}
+}
