@@ -14,6 +14,27 @@ namespace DorveTor
     [ComImport]
     public interface IPreference
     {
+        // Properties that the programs read and write.
+        int LoopMode { get; set; }
+        TopologyFiles TopologyFiles { get; }
+        MultiUUTPaths MultiUUTPaths { get; }
+        bool MultiUUTEnabled { get; set; }
+        int MultiUUTNumPositions { get; set; }
+        TimeoutMode ThreadingTimeoutBehavior { get; set; }
+        bool ThreadingMarkNonThreadSafe { get; set; }
+        bool ThreadingForceSequentialMode { get; set; }
+        bool ReportPass { get; set; }
+        bool ReportFail { get; set; }
+        bool ReportExceptions { get; set; }
+        bool IgnoreFailures { get; set; }
+        bool HaltOnFailure { get; set; }
+        int FailCountLimit { get; set; }
+        bool DataLogEnabled { get; set; }
+        DataLogLevel DataLogLevel { get; set; }
+        int DataLogSampleRate { get; set; }
+        string DataLogDirectory { get; set; }
+        bool DataLogCaptureReport { get; set; }
+
         /// <summary>
         /// DispIds here start at 17 and are fixed by the COM server, so reordering members in this
         /// file changes nothing, but renumbering does.

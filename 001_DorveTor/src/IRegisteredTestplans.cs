@@ -15,6 +15,9 @@ namespace DorveTor
     [ComImport]
     public interface IRegisteredTestplans
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         /// <summary>
         /// The index is marshalled as a VARIANT, so it may be either a position or a name,
         /// whichever the server accepts.

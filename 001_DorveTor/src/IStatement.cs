@@ -14,6 +14,36 @@ namespace DorveTor
     [ComImport]
     public interface IStatement
     {
+        // Properties that the programs read and write.
+        string Name { get; set; }
+        string Description { get; set; }
+        string Summary { get; set; }
+        StatementType StmtType { get; }
+        bool IsTestOrTestgroup { get; }
+        bool Enabled { get; set; }
+        bool Skip { get; set; }
+        Actions Actions { get; }
+        UutControl MultiUutControl { get; set; }
+        int CurrentUUTView { get; set; }
+        bool Threaded { get; set; }
+        LockingMode ThreadLockingMode { get; set; }
+        int WaitThreadMaxWaitTime { get; set; }
+        bool PassFail { get; set; }
+        string OnFailBranchTo { get; set; }
+        bool ExecIndXOut { get; set; }
+        bool ExecIndFail { get; set; }
+        bool GenerateUniqueDatalogName { get; set; }
+        string DatalogTestNameOverride { get; set; }
+        Symbols CallParameters { get; }
+        string CallTestplanName { get; }
+        string CallSequenceName { get; }
+        int LimitsCount { get; }
+        int SelectedLimits { get; set; }
+        string LimitsName { get; }
+        Symbols LimitSymbols { get; }
+        object LowLimit { get; }
+        object HighLimit { get; }
+
         [DispId(34)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void SetCallData([MarshalAs(UnmanagedType.BStr)] string sequenceName, [MarshalAs(UnmanagedType.BStr)] string testplanName);

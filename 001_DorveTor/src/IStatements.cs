@@ -14,6 +14,9 @@ namespace DorveTor
     [ComImport]
     public interface IStatements
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         /// <summary>
         /// The index is a VARIANT, so a position or a name can be passed.
         /// </summary>

@@ -17,7 +17,7 @@ namespace DorveTor
         // Properties that the programs read and write.
         string Name { get; set; }
         object Value { get; set; }
-        string Description { get; set; }
+        Description Description { get; }
         SymbolDataType TypeEnum { get; }
         bool IsReference { get; }
         string ReferenceTable { get; }

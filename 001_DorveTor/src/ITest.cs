@@ -14,6 +14,14 @@ namespace DorveTor
     [ComImport]
     public interface ITest
     {
+        // Properties that the programs read and write.
+        string Name { get; set; }
+        bool Threaded { get; set; }
+        LockingMode ThreadLockingMode { get; set; }
+        string LimitsName { get; }
+        object LowLimit { get; }
+        object HighLimit { get; }
+
         [DispId(14)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void Execute();

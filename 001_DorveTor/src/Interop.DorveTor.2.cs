@@ -13,6 +13,8 @@ namespace DorveTor
     [ComImport, Guid("4B10D8DF-A607-495E-9FBA-E6503E9FF8E5"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class ActionsClass : IActions, Actions
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// PreserveSig with a non-HRESULT return means a failing COM call does not become a .NET
         /// exception; the caller sees only the returned value.
@@ -217,6 +219,8 @@ namespace DorveTor
     [ComImport, Guid("A6AFA908-3E97-11D1-B7F8-080009EBC1F8"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class DescriptionClass : IDescription, Description
     {
+        public virtual extern string Text { get; set; }
+
         /// <summary>
         /// index is a short, so only positions up to 32767 can be asked for.
         /// </summary>
@@ -234,6 +238,9 @@ namespace DorveTor
     [ComImport, Guid("5B51603B-4B0F-40B2-BD69-D93882E81A63"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable)]
     public interface IActions
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         Action this[[MarshalAs(UnmanagedType.Struct)] object index]
         {
             [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -256,6 +263,9 @@ namespace DorveTor
     [ComImport, Guid("A6AFA906-3E97-11D1-B7F8-080009EBC1F8"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IDescription
     {
+        // Properties that the programs read and write.
+        string Text { get; set; }
+
         [DispId(3), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.BStr)]
         string KeywordAt(short index);
@@ -266,6 +276,9 @@ namespace DorveTor
     [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("4C2C1134-8196-4A6D-80CD-E12FEFB5DEA8")]
     public interface ILimits
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         Limit this[[MarshalAs(UnmanagedType.Struct)] object index]
         {
             [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -290,6 +303,9 @@ namespace DorveTor
     [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("4948A7F1-FB17-401C-BCFE-4BD6D2801639")]
     public interface IMultiUUTPaths
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         MultiUUTPath this[[MarshalAs(UnmanagedType.Struct)] object index]
         {
             [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -316,6 +332,9 @@ namespace DorveTor
     [ComImport, Guid("A3F0CEEB-8DE8-46CB-BA89-9E3FCFBD797B"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable)]
     public interface IPaths
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         string this[[MarshalAs(UnmanagedType.Struct)] object index]
         {
             [DispId(0), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]

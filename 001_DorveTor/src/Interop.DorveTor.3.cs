@@ -28,6 +28,8 @@ namespace DorveTor
     [ComImport, Guid("9101DBC6-312D-11D1-B7F6-080009EBC1F8"), TypeLibType(2), ClassInterface((short) 0)]
     public class TestsClass : ITests, Tests
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// DispId values must match the runtime's dispatch table; renumbering breaks late-bound
         /// calls even if early-bound ones still work.
@@ -64,6 +66,8 @@ namespace DorveTor
     [ComImport, Guid("B8F40C06-1994-11D1-8880-080009B1F340"), TypeLibType(2), ClassInterface((short) 0)]
     public class TopologyFilesClass : ITopologyFiles, TopologyFiles
     {
+        public virtual extern int Count { get; }
+
         public virtual extern TopologyFile this[[MarshalAs(UnmanagedType.Struct)] object index]
         {
             [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0)]
@@ -78,6 +82,8 @@ namespace DorveTor
     [ComImport, Guid("6A0F54ED-1CA6-489C-A759-FE102A69A252"), DefaultMember("Size"), TypeLibType(2), ClassInterface((short) 0)]
     public class CyreLinPointArrayClass : ICyreLinPointArray, CyreLinPointArray
     {
+        public virtual extern short Size { get; set; }
+
         /// <summary>
         /// The index is a 16-bit short, so it cannot address more than 32767 points.
         /// </summary>
@@ -89,6 +95,8 @@ namespace DorveTor
     [ComImport, DefaultMember("Size"), Guid("23213FB5-7C7F-42CD-9637-0BAA20D82147"), TypeLibType(2), ClassInterface((short) 0)]
     public class CyreLinRangeArrayClass : ICyreLinRangeArray, CyreLinRangeArray
     {
+        public virtual extern short Size { get; set; }
+
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(1)]
         [return: MarshalAs(UnmanagedType.Interface)]
         public virtual extern CyreLinRange Range(short index);

@@ -62,17 +62,42 @@ namespace DorveTor
     // Objects the collections and properties hand out that have no interface of their own in the
     // files. Their Guids are this project's own, not the type library's.
     [ComImport, Guid("A64D6543-4970-4969-B473-80B970B99C2C"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    public interface Action { }
+    public interface Action
+    {
+        string Name { get; set; }
+        Symbols Symbols { get; }
+        Limits Limits { get; }
+    }
     [ComImport, Guid("0674ECEE-8464-4A09-9DA2-8F98176BC711"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    public interface Limit { }
+    public interface Limit
+    {
+        string OutputName { get; }
+        Symbols Symbols { get; }
+    }
     [ComImport, Guid("371B4DDF-2A3F-4C44-A172-1BD63B9C8719"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    public interface TopologyFile { }
+    public interface TopologyFile
+    {
+        string Name { get; }
+        string FileName { get; set; }
+    }
     [ComImport, Guid("5F36639C-E98B-4B83-A95F-A051F56CCEE0"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    public interface RegisteredUUT { }
+    public interface RegisteredUUT
+    {
+        string Description { get; }
+        int TestplanIndex { get; }
+    }
     [ComImport, Guid("90080474-8BA5-4F95-BE18-9760C1C1377D"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    public interface RegisteredTestplan { }
+    public interface RegisteredTestplan
+    {
+        string Path { get; }
+        string DefaultVariant { get; }
+    }
     [ComImport, Guid("7C34379E-C04C-40D8-9001-864724B81921"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    public interface MultiUUTPath { }
+    public interface MultiUUTPath
+    {
+        string Name { get; set; }
+        bool XOut { get; set; }
+    }
     [ComImport, Guid("12B33791-7592-412E-81F5-DEF90D2C058C"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface Revision
     {

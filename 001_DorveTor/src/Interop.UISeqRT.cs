@@ -16,6 +16,19 @@ namespace DorveTor
     public interface ITestplan
     {
         // Properties that the programs read and write.
+        Statements Statements { get; }
+        Tests Tests { get; }
+        Preference Preference { get; }
+        PathCategories PathCategories { get; }
+        TestplanHistory History { get; }
+        Revision Revision { get; }
+        bool Threading { get; }
+        bool MultiUutTestplan { get; }
+        int ExecutableTestCount { get; }
+        int CurrentTestCount { get; }
+        string CurrentTestExecuting { get; }
+        int SequenceCount { get; }
+        string SelectedSequenceName { get; }
         string Name { get; set; }
         TestplanState State { get; }
 
@@ -149,6 +162,11 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ITestplanHistory
     {
+        // Properties that the programs read and write.
+        int PassedUUTCount { get; }
+        int FailedUUTCount { get; }
+        int TestedUUTCount { get; }
+
         
         /// <summary>
         /// ClearHistory Method
@@ -189,6 +207,9 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ITests
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         
         /// <summary>
         /// Item Method
@@ -226,6 +247,9 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ITopologyFiles
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         
         /// <summary>
         /// Item Method
@@ -249,6 +273,9 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ICyreLinPointArray
     {
+        // Properties that the programs read and write.
+        short Size { get; set; }
+
         
         /// <summary>
         /// Point Method
@@ -269,6 +296,9 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ICyreLinRangeArray
     {
+        // Properties that the programs read and write.
+        short Size { get; set; }
+
         
         /// <summary>
         /// Range Method
@@ -504,6 +534,8 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public class LimitsClass : ILimits, Limits
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// Dispatch id 0 makes Item the default member, matching the DefaultMember attribute on the
         /// class. The index is passed as a VARIANT, so any value the marshaller can convert to one
@@ -585,6 +617,8 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public class MultiUUTPathsClass : IMultiUUTPaths, MultiUUTPaths
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// Dispatch id 0 is the default member. The index is passed as a VARIANT.
         /// </summary>
@@ -705,6 +739,8 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public class PathsClass : IPaths, Paths
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// Dispatch id 0 is the default member. It returns a path string for a VARIANT index.
         /// </summary>
@@ -742,6 +778,26 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public class PreferenceClass : IPreference, Preference
     {
+        public virtual extern bool DataLogCaptureReport { get; set; }
+        public virtual extern string DataLogDirectory { get; set; }
+        public virtual extern bool DataLogEnabled { get; set; }
+        public virtual extern DataLogLevel DataLogLevel { get; set; }
+        public virtual extern int DataLogSampleRate { get; set; }
+        public virtual extern int FailCountLimit { get; set; }
+        public virtual extern bool HaltOnFailure { get; set; }
+        public virtual extern bool IgnoreFailures { get; set; }
+        public virtual extern int LoopMode { get; set; }
+        public virtual extern bool MultiUUTEnabled { get; set; }
+        public virtual extern int MultiUUTNumPositions { get; set; }
+        public virtual extern MultiUUTPaths MultiUUTPaths { get; }
+        public virtual extern bool ReportExceptions { get; set; }
+        public virtual extern bool ReportFail { get; set; }
+        public virtual extern bool ReportPass { get; set; }
+        public virtual extern bool ThreadingForceSequentialMode { get; set; }
+        public virtual extern bool ThreadingMarkNonThreadSafe { get; set; }
+        public virtual extern TimeoutMode ThreadingTimeoutBehavior { get; set; }
+        public virtual extern TopologyFiles TopologyFiles { get; }
+
         /// <summary>
         /// The numPositions argument is a 32-bit int passed through unchanged.
         /// </summary>
@@ -797,6 +853,8 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public class RegisteredTestplansClass : IRegisteredTestplans, RegisteredTestplans
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// Dispatch id 0 is the default member. The index is passed as a VARIANT.
         /// </summary>

@@ -10,6 +10,8 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.TypeLibType(global::System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class RegisteredUUTsClass : IRegisteredUUTs, RegisteredUUTs
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// DispId 0 makes Item the default member, so late-bound callers can index the collection
         /// directly; index is passed as a VARIANT, so any type the COM side accepts may be used.

@@ -10,6 +10,35 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.ClassInterface(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class StatementClass : IStatement, Statement
     {
+        public virtual extern Actions Actions { get; }
+        public virtual extern Symbols CallParameters { get; }
+        public virtual extern string CallSequenceName { get; }
+        public virtual extern string CallTestplanName { get; }
+        public virtual extern int CurrentUUTView { get; set; }
+        public virtual extern string DatalogTestNameOverride { get; set; }
+        public virtual extern string Description { get; set; }
+        public virtual extern bool Enabled { get; set; }
+        public virtual extern bool ExecIndFail { get; set; }
+        public virtual extern bool ExecIndXOut { get; set; }
+        public virtual extern bool GenerateUniqueDatalogName { get; set; }
+        public virtual extern object HighLimit { get; }
+        public virtual extern bool IsTestOrTestgroup { get; }
+        public virtual extern Symbols LimitSymbols { get; }
+        public virtual extern int LimitsCount { get; }
+        public virtual extern string LimitsName { get; }
+        public virtual extern object LowLimit { get; }
+        public virtual extern UutControl MultiUutControl { get; set; }
+        public virtual extern string Name { get; set; }
+        public virtual extern string OnFailBranchTo { get; set; }
+        public virtual extern bool PassFail { get; set; }
+        public virtual extern int SelectedLimits { get; set; }
+        public virtual extern bool Skip { get; set; }
+        public virtual extern StatementType StmtType { get; }
+        public virtual extern string Summary { get; set; }
+        public virtual extern LockingMode ThreadLockingMode { get; set; }
+        public virtual extern bool Threaded { get; set; }
+        public virtual extern int WaitThreadMaxWaitTime { get; set; }
+
         /// <summary>
         /// Sets the target of a call statement: the sequence name together with the plan it lives
         /// in.

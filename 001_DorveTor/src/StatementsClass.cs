@@ -9,6 +9,8 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.TypeLibType(global::System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class StatementsClass : IStatements, Statements
     {
+        public virtual extern int Count { get; }
+
         [global::System.Runtime.InteropServices.DispId(0)]
         public virtual extern Statement this[[global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
         {

@@ -9,7 +9,7 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.ClassInterface(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class SymbolClass : ISymbol, Symbol
     {
-        public virtual extern string Description { get; set; }
+        public virtual extern Description Description { get; }
         public virtual extern bool IsReference { get; }
         public virtual extern string Name { get; set; }
         public virtual extern string ReferenceName { get; }

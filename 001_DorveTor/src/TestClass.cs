@@ -10,6 +10,13 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.ClassInterface(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class TestClass : ITest, Test
     {
+        public virtual extern object HighLimit { get; }
+        public virtual extern string LimitsName { get; }
+        public virtual extern object LowLimit { get; }
+        public virtual extern string Name { get; set; }
+        public virtual extern LockingMode ThreadLockingMode { get; set; }
+        public virtual extern bool Threaded { get; set; }
+
         /// <summary>
         /// Executes the test on the COM side.
         /// </summary>

@@ -10,6 +10,20 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.ClassInterface(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class TestplanClass : ITestplan, Testplan
     {
+        public virtual extern int CurrentTestCount { get; }
+        public virtual extern string CurrentTestExecuting { get; }
+        public virtual extern int ExecutableTestCount { get; }
+        public virtual extern TestplanHistory History { get; }
+        public virtual extern bool MultiUutTestplan { get; }
+        public virtual extern PathCategories PathCategories { get; }
+        public virtual extern Preference Preference { get; }
+        public virtual extern Revision Revision { get; }
+        public virtual extern string SelectedSequenceName { get; }
+        public virtual extern int SequenceCount { get; }
+        public virtual extern Statements Statements { get; }
+        public virtual extern Tests Tests { get; }
+        public virtual extern bool Threading { get; }
+
         public virtual extern string Name { get; set; }
         public virtual extern TestplanState State { get; }
 

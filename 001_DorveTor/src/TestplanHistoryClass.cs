@@ -9,6 +9,10 @@ namespace DorveTor
     [global::System.Runtime.InteropServices.ClassInterface(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class TestplanHistoryClass : ITestplanHistory, TestplanHistory
     {
+        public virtual extern int FailedUUTCount { get; }
+        public virtual extern int PassedUUTCount { get; }
+        public virtual extern int TestedUUTCount { get; }
+
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [global::System.Runtime.InteropServices.DispId(12)]
         public virtual extern void ClearHistory();

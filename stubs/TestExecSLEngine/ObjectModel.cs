@@ -3,7 +3,9 @@
 // 1-based position or a name, as the engine's collections do.
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.Linq;
+using System.Xml.Linq;
 using DorveTor;
 
 namespace TestExecSLEngine
@@ -18,6 +20,9 @@ namespace TestExecSLEngine
 		{
 			this.nameOf = nameOf;
 		}
+
+		/// <summary>Makes the item for a name that isn't there yet; null where a missing name is an error.</summary>
+		protected Func<string, T> CreateOnUse { get; set; }
 
 		public int Count { get { return items.Count; } }
 
@@ -34,6 +39,8 @@ namespace TestExecSLEngine
 		public T Get(object index)
 		{
 			T item = Find(index);
+			if (item == null && CreateOnUse != null && index is string)
+				item = Insert(0, CreateOnUse((string)index));
 			if (item == null)
 				throw new ArgumentException("No item " + index + " in the collection", "index");
 			return item;
@@ -109,12 +116,51 @@ namespace TestExecSLEngine
 			this.tables = tables;
 		}
 
+		/// <summary>
+		/// Symbols whose names come from a definition the engine would read (an action's parameters, a
+		/// limit's values, a call's parameters): a name is made the first time it is used.
+		/// </summary>
+		internal static Symbols Defined(SymbolTables tables)
+		{
+			Symbols symbols = new Symbols(tables);
+			symbols.CreateOnUse = name => new Symbol(tables, name, SymbolDataType.CyrelinUnknown);
+			return symbols;
+		}
+
 		DorveTor.Symbol ISymbols.this[object index] { get { return Get(index); } }
 		public Symbol this[object index] { get { return Get(index); } }
 
 		public DorveTor.Symbol Add(string symbolName, SymbolDataType symbolType, int index = 0)
 		{
 			return Insert(index, new Symbol(tables, symbolName, symbolType));
+		}
+
+		/// <summary>The symbols as Symbol elements: name, type, description, reference and value.</summary>
+		internal IEnumerable<XElement> ToXml()
+		{
+			return items.Select(s => new XElement("Symbol", new XAttribute("Name", s.Name),
+				new XAttribute("Type", s.TypeEnum), new XAttribute("Description", s.Description.Text),
+				new XAttribute("ReferenceTable", s.ReferenceTable), new XAttribute("ReferenceName", s.ReferenceName),
+				Convert.ToString(s.IsReference ? null : s.Value, CultureInfo.InvariantCulture)));
+		}
+
+		/// <summary>Adds the Symbol elements under the parent, as ToXml wrote them.</summary>
+		internal void ReadXml(XElement parent)
+		{
+			foreach (XElement s in parent.Elements("Symbol"))
+			{
+				SymbolDataType type = (SymbolDataType)Enum.Parse(typeof(SymbolDataType), (string)s.Attribute("Type"));
+				Symbol symbol = Insert(0, new Symbol(tables, (string)s.Attribute("Name"), type));
+				symbol.Description.Text = (string)s.Attribute("Description");
+				if ((string)s.Attribute("ReferenceName") != "")
+					symbol.SetReference((string)s.Attribute("ReferenceName"), (string)s.Attribute("ReferenceTable"));
+				else if (type == SymbolDataType.CyreLinInt32)
+					symbol.Value = int.Parse(s.Value, CultureInfo.InvariantCulture);
+				else if (type == SymbolDataType.CyreLinReal64)
+					symbol.Value = double.Parse(s.Value, CultureInfo.InvariantCulture);
+				else if (s.Value.Length > 0)
+					symbol.Value = s.Value;
+			}
 		}
 
 		void ISymbols.Remove(object index)
@@ -137,7 +183,8 @@ namespace TestExecSLEngine
 		}
 
 		public string Name { get; set; }
-		public string Description { get; set; } = "";
+		public Description Description { get; } = new Description();
+		DorveTor.Description ISymbol.Description { get { return Description; } }
 		public SymbolDataType TypeEnum { get; private set; }
 		public string ReferenceTable { get; private set; } = "";
 		public string ReferenceName { get; private set; } = "";
@@ -177,5 +224,13 @@ namespace TestExecSLEngine
 				default: return null;
 			}
 		}
+	}
+
+	public class Description : DorveTor.Description
+	{
+		public string Text { get; set; } = "";
+
+		public string KeywordAt(short index) { throw new NotSupportedException("KeywordAt"); }
+		public bool FindKeyword(string keyword) { throw new NotSupportedException("FindKeyword"); }
 	}
 }

@@ -30,6 +30,9 @@ namespace TestExecSLEngine
 			SymbolTables = new SymbolTables();
 			foreach (string table in StandardTables)
 				SymbolTables.Add(table);
+			Statements = new Statements(this);
+			Tests = new Tests(this);
+			Preference = new Preference(this);
 			State = path.Length == 0 ? TestplanState.NoTestplan : TestplanState.TestplanNotRun;
 		}
 
@@ -40,6 +43,24 @@ namespace TestExecSLEngine
 		public SymbolTables SymbolTables { get; internal set; }
 		public string SelectedVariant { get; private set; } = "Default";
 		public string SelectedSequenceName { get; private set; } = "Main";
+		public int SequenceCount { get { return sequences.Count; } }
+
+		public Statements Statements { get; private set; }
+		DorveTor.Statements ITestplan.Statements { get { return Statements; } }
+		public Tests Tests { get; private set; }
+		DorveTor.Tests ITestplan.Tests { get { return Tests; } }
+		public Preference Preference { get; private set; }
+		DorveTor.Preference ITestplan.Preference { get { return Preference; } }
+		public PathCategories PathCategories { get; } = new PathCategories();
+		DorveTor.PathCategories ITestplan.PathCategories { get { return PathCategories; } }
+		public TestplanHistory History { get; } = new TestplanHistory();
+		DorveTor.TestplanHistory ITestplan.History { get { return History; } }
+		public Revision Revision { get; } = new Revision();
+		DorveTor.Revision ITestplan.Revision { get { return Revision; } }
+
+		/// <summary>Whether any statement runs in a thread of its own.</summary>
+		public bool Threading { get { return Statements.All.Any(s => s.Threaded); } }
+		public bool MultiUutTestplan { get { return Preference.MultiUUTEnabled; } }
 
 		public bool SelectVariant(string Name)
 		{
@@ -124,11 +145,7 @@ namespace TestExecSLEngine
 				variants.Select(v => new XElement("Variant", v)),
 				sequences.Select(q => new XElement("Sequence", q)),
 				externalTables.Select(t => new XElement("ExternalSymbolTable", t)),
-				SymbolTables.All.Select(t => new XElement("SymbolTable", new XAttribute("Name", t.Name),
-					t.Symbols.All.Select(s => new XElement("Symbol", new XAttribute("Name", s.Name),
-						new XAttribute("Type", s.TypeEnum), new XAttribute("Description", s.Description ?? ""),
-						new XAttribute("ReferenceTable", s.ReferenceTable), new XAttribute("ReferenceName", s.ReferenceName),
-						Convert.ToString(s.IsReference ? null : s.Value, CultureInfo.InvariantCulture))))));
+				SymbolTables.All.Select(t => new XElement("SymbolTable", new XAttribute("Name", t.Name), t.Symbols.ToXml())));
 			SaveParts(root);
 			try
 			{
@@ -169,28 +186,47 @@ namespace TestExecSLEngine
 			plan.externalTables.AddRange(root.Elements("ExternalSymbolTable").Select(e => e.Value));
 			foreach (XElement t in root.Elements("SymbolTable"))
 			{
-				SymbolTable table = plan.SymbolTables.Add((string)t.Attribute("Name"));
-				foreach (XElement s in t.Elements("Symbol"))
-				{
-					SymbolDataType type = (SymbolDataType)Enum.Parse(typeof(SymbolDataType), (string)s.Attribute("Type"));
-					Symbol symbol = (Symbol)table.Symbols.Add((string)s.Attribute("Name"), type);
-					symbol.Description = (string)s.Attribute("Description");
-					if ((string)s.Attribute("ReferenceName") != "")
-						symbol.SetReference((string)s.Attribute("ReferenceName"), (string)s.Attribute("ReferenceTable"));
-					else if (type == SymbolDataType.CyreLinInt32)
-						symbol.Value = int.Parse(s.Value, CultureInfo.InvariantCulture);
-					else if (type == SymbolDataType.CyreLinReal64)
-						symbol.Value = double.Parse(s.Value, CultureInfo.InvariantCulture);
-					else if (s.Value.Length > 0)
-						symbol.Value = s.Value;
-				}
+				plan.SymbolTables.Add((string)t.Attribute("Name")).Symbols.ReadXml(t);
 			}
 			plan.ReadParts(root);
 			return plan;
 		}
 
-		/// <summary>Hooks for the parts of the testplan that files of their own add to the saved form.</summary>
-		partial void SaveParts(XElement root);
-		partial void ReadParts(XElement root);
+		/// <summary>The statements, preferences, revision and search paths in the saved form.</summary>
+		private void SaveParts(XElement root)
+		{
+			root.Add(Statements.All.Select(s => s.ToXml()),
+				new XElement("Preference", typeof(Preference).GetProperties()
+					.Where(p => p.CanWrite && (p.PropertyType.IsPrimitive || p.PropertyType.IsEnum || p.PropertyType == typeof(string)))
+					.Select(p => new XAttribute(p.Name, p.GetValue(Preference)))),
+				Preference.TopologyFiles.All.Select(f => new XElement("TopologyFile", new XAttribute("Name", f.Name), f.FileName)),
+				Preference.MultiUUTPaths.All.Select(m => new XElement("MultiUUTPath", new XAttribute("XOut", m.XOut), m.Name)),
+				new XElement("Revision", new XAttribute("Comment", Revision.Comment), new XAttribute("CurrentVersion", Revision.CurrentVersion)),
+				Enum.GetValues(typeof(PathCategory)).Cast<PathCategory>().Distinct().SelectMany(c =>
+					PathCategories[c].All.Select(p => new XElement("Path", new XAttribute("Category", (int)c), p))));
+		}
+
+		private void ReadParts(XElement root)
+		{
+			foreach (XElement s in root.Elements("Statement"))
+				Statements.Insert(0, Statement.FromXml(this, s));
+			foreach (XAttribute a in root.Element("Preference").Attributes())
+			{
+				System.Reflection.PropertyInfo p = typeof(Preference).GetProperty(a.Name.LocalName);
+				p.SetValue(Preference, p.PropertyType.IsEnum ? Enum.Parse(p.PropertyType, a.Value) : Convert.ChangeType(a.Value, p.PropertyType, CultureInfo.InvariantCulture));
+			}
+			foreach (XElement f in root.Elements("TopologyFile"))
+				Preference.TopologyFiles.Get((string)f.Attribute("Name")).FileName = f.Value;
+			List<XElement> paths = root.Elements("MultiUUTPath").ToList();
+			for (int i = 0; i < paths.Count; i++)
+			{
+				Preference.MultiUUTPaths[i + 1].Name = paths[i].Value;
+				Preference.MultiUUTPaths[i + 1].XOut = (bool)paths[i].Attribute("XOut");
+			}
+			Revision.Comment = (string)root.Element("Revision").Attribute("Comment");
+			Revision.CurrentVersion = (string)root.Element("Revision").Attribute("CurrentVersion");
+			foreach (XElement p in root.Elements("Path"))
+				PathCategories[(PathCategory)(int)p.Attribute("Category")].Add(p.Value);
+		}
 	}
 }
