@@ -64,10 +64,10 @@ namespace TestExecSLEngine
 			set { testplan.SymbolTables = (SymbolTables)value; }
 		}
 
-		/// <summary>The engine's security, registered testplans and registered UUTs, as the host sets them.</summary>
-		public DorveTor.Security Security { get; set; }
-		public DorveTor.RegisteredTestplans RegisteredTestplans { get; set; }
-		public DorveTor.RegisteredUUTs RegisteredUUTs { get; set; }
+		/// <summary>The engine's security and registrations, holding what the host adds to them.</summary>
+		public DorveTor.Security Security { get; set; } = new Security();
+		public DorveTor.RegisteredTestplans RegisteredTestplans { get; set; } = new RegisteredTestplans();
+		public DorveTor.RegisteredUUTs RegisteredUUTs { get; set; } = new RegisteredUUTs();
 
 		/// <summary>Whether the test-level events (BeforeTestBegin, AfterTestDone and their Ex forms) are raised.</summary>
 		public bool TestEventsEnabled { get; set; } = true;
