@@ -3,7 +3,6 @@
 // 1-based position or a name, as the engine's collections do.
 using System;
 using System.Collections.Generic;
-using System.Globalization;
 using System.Linq;
 using System.Xml.Linq;
 using DorveTor;
@@ -138,10 +137,15 @@ namespace TestExecSLEngine
 		/// <summary>The symbols as Symbol elements: name, type, description, reference and value.</summary>
 		internal IEnumerable<XElement> ToXml()
 		{
-			return items.Select(s => new XElement("Symbol", new XAttribute("Name", s.Name),
-				new XAttribute("Type", s.TypeEnum), new XAttribute("Description", s.Description.Text),
-				new XAttribute("ReferenceTable", s.ReferenceTable), new XAttribute("ReferenceName", s.ReferenceName),
-				Convert.ToString(s.IsReference ? null : s.Value, CultureInfo.InvariantCulture)));
+			return items.Select(s =>
+			{
+				XElement e = new XElement("Symbol", new XAttribute("Name", s.Name),
+					new XAttribute("Type", s.TypeEnum), new XAttribute("Description", s.Description.Text),
+					new XAttribute("ReferenceTable", s.ReferenceTable), new XAttribute("ReferenceName", s.ReferenceName));
+				if (!s.IsReference)
+					Values.Write(e, s.Value);
+				return e;
+			});
 		}
 
 		/// <summary>Adds the Symbol elements under the parent, as ToXml wrote them.</summary>
@@ -154,12 +158,8 @@ namespace TestExecSLEngine
 				symbol.Description.Text = (string)s.Attribute("Description");
 				if ((string)s.Attribute("ReferenceName") != "")
 					symbol.SetReference((string)s.Attribute("ReferenceName"), (string)s.Attribute("ReferenceTable"));
-				else if (type == SymbolDataType.CyreLinInt32)
-					symbol.Value = int.Parse(s.Value, CultureInfo.InvariantCulture);
-				else if (type == SymbolDataType.CyreLinReal64)
-					symbol.Value = double.Parse(s.Value, CultureInfo.InvariantCulture);
-				else if (s.Value.Length > 0)
-					symbol.Value = s.Value;
+				else
+					symbol.Value = Values.Read(s, type);
 			}
 		}
 
@@ -179,7 +179,7 @@ namespace TestExecSLEngine
 			this.tables = tables;
 			Name = name;
 			TypeEnum = type;
-			value = DefaultValue(type);
+			value = Values.Default(type);
 		}
 
 		public string Name { get; set; }
@@ -212,17 +212,6 @@ namespace TestExecSLEngine
 		private Symbol Target()
 		{
 			return tables.Get(ReferenceTable).Symbols.Get(ReferenceName);
-		}
-
-		private static object DefaultValue(SymbolDataType type)
-		{
-			switch (type)
-			{
-				case SymbolDataType.CyreLinInt32: return 0;
-				case SymbolDataType.CyreLinReal64: return 0.0;
-				case SymbolDataType.CyreLinString: return "";
-				default: return null;
-			}
 		}
 	}
 

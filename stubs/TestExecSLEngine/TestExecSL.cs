@@ -20,7 +20,15 @@ namespace TestExecSLEngine
 		public TestExecSL()
 		{
 			events = new ConnectionPoint<DTestExecSLEvents>(this);
-			testplan = new Testplan(this, "");
+			testplan = Empty();
+		}
+
+		/// <summary>What stands while no testplan is loaded.</summary>
+		private Testplan Empty()
+		{
+			Testplan none = new Testplan(this, "");
+			none.State = DorveTor.TestplanState.NoTestplan;
+			return none;
 		}
 
 		/// <summary>Raises one event on every advised sink.</summary>
@@ -47,7 +55,7 @@ namespace TestExecSLEngine
 		/// <summary>Drops the loaded testplan; an empty one takes its place.</summary>
 		public bool UnloadTestplan()
 		{
-			testplan = new Testplan(this, "");
+			testplan = Empty();
 			Raise(s => s.AfterTestplanUnload());
 			return true;
 		}

@@ -33,7 +33,7 @@ namespace TestExecSLEngine
 			Statements = new Statements(this);
 			Tests = new Tests(this);
 			Preference = new Preference(this);
-			State = path.Length == 0 ? TestplanState.NoTestplan : TestplanState.TestplanNotRun;
+			State = TestplanState.TestplanNotRun;
 		}
 
 		internal TestExecSL Engine { get { return engine; } }
