@@ -7,7 +7,7 @@ using System.Linq;
 using System.Xml.Linq;
 using DorveTor;
 
-namespace TestExecSLEngine
+namespace TestExecSLEngine.Objects
 {
 	/// <summary>Items in order, found by 1-based position or by name.</summary>
 	public class NamedList<T> where T : class
@@ -143,7 +143,7 @@ namespace TestExecSLEngine
 					new XAttribute("Type", s.TypeEnum), new XAttribute("Description", s.Description.Text),
 					new XAttribute("ReferenceTable", s.ReferenceTable), new XAttribute("ReferenceName", s.ReferenceName));
 				if (!s.IsReference)
-					Values.Write(e, s.Value);
+					SymbolValues.Write(e, s.Value);
 				return e;
 			});
 		}
@@ -159,7 +159,7 @@ namespace TestExecSLEngine
 				if ((string)s.Attribute("ReferenceName") != "")
 					symbol.SetReference((string)s.Attribute("ReferenceName"), (string)s.Attribute("ReferenceTable"));
 				else
-					symbol.Value = Values.Read(s, type);
+					symbol.Value = SymbolValues.Read(s, type);
 			}
 		}
 
@@ -179,7 +179,7 @@ namespace TestExecSLEngine
 			this.tables = tables;
 			Name = name;
 			TypeEnum = type;
-			value = Values.Default(type);
+			value = SymbolValues.Default(type);
 		}
 
 		public string Name { get; set; }

@@ -5,7 +5,7 @@ using System.Collections.Generic;
 using System.Linq;
 using DorveTor;
 
-namespace TestExecSLEngine
+namespace TestExecSLEngine.Objects
 {
 	public partial class Preference : DorveTor.Preference
 	{

@@ -4,7 +4,7 @@ using System;
 using System.Collections.Generic;
 using DorveTor;
 
-namespace TestExecSLEngine
+namespace TestExecSLEngine.Objects
 {
 	public partial class Security : DorveTor.Security
 	{

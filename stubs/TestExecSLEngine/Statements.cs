@@ -8,7 +8,7 @@ using System.Linq;
 using System.Xml.Linq;
 using DorveTor;
 
-namespace TestExecSLEngine
+namespace TestExecSLEngine.Objects
 {
 	public partial class Statements : NamedList<Statement>, DorveTor.Statements
 	{

@@ -7,6 +7,7 @@ using System;
 using System.Runtime.InteropServices;
 using ComTypes = System.Runtime.InteropServices.ComTypes;
 using HPTestExecSL;
+using TestExecSLEngine.Objects;
 
 namespace TestExecSLEngine
 {
@@ -44,7 +45,7 @@ namespace TestExecSLEngine
 		public bool LoadTestplan(string Name)
 		{
 			Raise(s => s.BeforeTestplanLoad(Name));
-			Testplan loaded = string.IsNullOrEmpty(Name) ? new Testplan(this, "") : TestExecSLEngine.Testplan.Read(this, Name);
+			Testplan loaded = string.IsNullOrEmpty(Name) ? new Testplan(this, "") : Objects.Testplan.Read(this, Name);
 			if (loaded == null)
 				return false;
 			testplan = loaded;

@@ -6,7 +6,7 @@
 using System.Linq;
 using DorveTor;
 
-namespace TestExecSLEngine
+namespace TestExecSLEngine.Objects
 {
 	public partial class Testplan
 	{

@@ -9,7 +9,7 @@ using System.Linq;
 using System.Xml.Linq;
 using DorveTor;
 
-namespace TestExecSLEngine
+namespace TestExecSLEngine.Objects
 {
 	public partial class Testplan : DorveTor.Testplan
 	{

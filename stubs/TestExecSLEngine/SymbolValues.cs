@@ -7,7 +7,7 @@ using System.Linq;
 using System.Xml.Linq;
 using DorveTor;
 
-namespace TestExecSLEngine
+namespace TestExecSLEngine.Objects
 {
 	public class Complex : CyreLinComplex
 	{
@@ -61,7 +61,7 @@ namespace TestExecSLEngine
 		public CyreLinRange Range(short index) { return At(index); }
 	}
 
-	internal static class Values
+	internal static class SymbolValues
 	{
 		/// <summary>The value a new symbol of the type holds.</summary>
 		public static object Default(SymbolDataType type)
