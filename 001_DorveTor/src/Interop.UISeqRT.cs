@@ -15,6 +15,23 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ITestplan
     {
+        // Properties that the programs read and write.
+        Statements Statements { get; }
+        Tests Tests { get; }
+        Preference Preference { get; }
+        PathCategories PathCategories { get; }
+        TestplanHistory History { get; }
+        Revision Revision { get; }
+        bool Threading { get; }
+        bool MultiUutTestplan { get; }
+        int ExecutableTestCount { get; }
+        int CurrentTestCount { get; }
+        string CurrentTestExecuting { get; }
+        int SequenceCount { get; }
+        string SelectedSequenceName { get; }
+        string Name { get; set; }
+        TestplanState State { get; }
+
         
         /// <summary>
         /// SelectVariant Method
@@ -145,6 +162,11 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ITestplanHistory
     {
+        // Properties that the programs read and write.
+        int PassedUUTCount { get; }
+        int FailedUUTCount { get; }
+        int TestedUUTCount { get; }
+
         
         /// <summary>
         /// ClearHistory Method
@@ -159,7 +181,6 @@ namespace DorveTor
     /// </summary>
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.GuidAttribute("6526F4B0-3468-11D1-B7F6-080009EBC1F8")]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     [System.Runtime.InteropServices.InterfaceTypeAttribute(ComInterfaceType.InterfaceIsDual)]
     [System.Runtime.InteropServices.ComImport()]
     public interface ITestplanVariants
@@ -169,9 +190,12 @@ namespace DorveTor
         /// Item Method
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        string Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        string this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 
     /// <summary>
@@ -179,19 +203,24 @@ namespace DorveTor
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("9101DBC4-312D-11D1-B7F6-080009EBC1F8")]
     [System.Runtime.InteropServices.InterfaceTypeAttribute(ComInterfaceType.InterfaceIsDual)]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.ComImport()]
     public interface ITests
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         
         /// <summary>
         /// Item Method
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        Test Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        Test this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
         
         /// <summary>
         /// Add Method
@@ -214,19 +243,24 @@ namespace DorveTor
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("B8F40C04-1994-11D1-8880-080009B1F340")]
     [System.Runtime.InteropServices.InterfaceTypeAttribute(ComInterfaceType.InterfaceIsDual)]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.ComImport()]
     public interface ITopologyFiles
     {
+        // Properties that the programs read and write.
+        int Count { get; }
+
         
         /// <summary>
         /// Item Method
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        TopologyFile Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        TopologyFile this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 
     /// <summary>
@@ -239,6 +273,9 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ICyreLinPointArray
     {
+        // Properties that the programs read and write.
+        short Size { get; set; }
+
         
         /// <summary>
         /// Point Method
@@ -259,6 +296,9 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public interface ICyreLinRangeArray
     {
+        // Properties that the programs read and write.
+        short Size { get; set; }
+
         
         /// <summary>
         /// Range Method
@@ -479,6 +519,10 @@ namespace DorveTor
         /// LimitEquivalence Member
         /// </summary>
         LimitEquivalence = 2,
+        // The names the programs use for these members.
+        tpLimitTypeMinMax = LimitMinMax, Numeric = LimitMinMax, DataType_Int32 = LimitMinMax,
+        tpLimitTypeNominalTolerance = LimitNominalTolerance,
+        tpLimitTypeEquivalence = LimitEquivalence, StringEqual = LimitEquivalence,
     }
 
     /// <summary>
@@ -488,18 +532,22 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class LimitsClass : ILimits, Limits
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// Dispatch id 0 makes Item the default member, matching the DefaultMember attribute on the
         /// class. The index is passed as a VARIANT, so any value the marshaller can convert to one
         /// can be used.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern Limit Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        public virtual extern Limit this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
 
         /// <summary>
         /// The output name is marshalled as LPWStr, unlike the BSTR strings used elsewhere in this
@@ -554,6 +602,10 @@ namespace DorveTor
         /// LockAll Member
         /// </summary>
         LockAll = 15,
+        // The names the programs use for these members.
+        ltmNone = LockNone, tlmNoAutoLocking = LockNone, lmSwitching = LockSwitch, lmHandlers = LockInstrument,
+        lmAction = LockAction, tlmLockCallingTestIfItIsNotCurrentTestOrEitherObject = LockAction, lmReferenceParameter = LockRefParam,
+        lmAll = LockAll, ltmAllResources = LockAll, tlmAutoLockAllExceptAlreadyCalledByTestOrUutPositionThread = LockAll,
     }
     
     /// <summary>
@@ -563,16 +615,20 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class MultiUUTPathsClass : IMultiUUTPaths, MultiUUTPaths
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// Dispatch id 0 is the default member. The index is passed as a VARIANT.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern MultiUUTPath Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        public virtual extern MultiUUTPath this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 
     /// <summary>
@@ -582,7 +638,6 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class PathCategoriesClass : IPathCategories, PathCategories
     {
         /// <summary>
@@ -590,9 +645,12 @@ namespace DorveTor
         /// rather than a VARIANT.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern Paths Item(PathCategory category);
+        public virtual extern Paths this[PathCategory category]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 
     /// <summary>
@@ -650,6 +708,9 @@ namespace DorveTor
         /// SequenceLibCat Member
         /// </summary>
         SequenceLibCat = 9,
+        // The names the programs use for these members.
+        DotNetActions = ActionDefCat, tpTestActions = ActionDefCat, DotNetReferences = DLLCat, tpLibrary = DLLCat,
+        Source = TestDefCat, tpLocalFiles = TestDefCat, Instrument = TopologyFileCat,
     }
 
     /// <summary>
@@ -676,16 +737,20 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class PathsClass : IPaths, Paths
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// Dispatch id 0 is the default member. It returns a path string for a VARIANT index.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern string Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        public virtual extern string this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
 
         /// <summary>
         /// Returns a string instead of a status flag. The returned string is what the native side
@@ -713,6 +778,26 @@ namespace DorveTor
     [System.Runtime.InteropServices.ComImport()]
     public class PreferenceClass : IPreference, Preference
     {
+        public virtual extern bool DataLogCaptureReport { get; set; }
+        public virtual extern string DataLogDirectory { get; set; }
+        public virtual extern bool DataLogEnabled { get; set; }
+        public virtual extern DataLogLevel DataLogLevel { get; set; }
+        public virtual extern int DataLogSampleRate { get; set; }
+        public virtual extern int FailCountLimit { get; set; }
+        public virtual extern bool HaltOnFailure { get; set; }
+        public virtual extern bool IgnoreFailures { get; set; }
+        public virtual extern int LoopMode { get; set; }
+        public virtual extern bool MultiUUTEnabled { get; set; }
+        public virtual extern int MultiUUTNumPositions { get; set; }
+        public virtual extern MultiUUTPaths MultiUUTPaths { get; }
+        public virtual extern bool ReportExceptions { get; set; }
+        public virtual extern bool ReportFail { get; set; }
+        public virtual extern bool ReportPass { get; set; }
+        public virtual extern bool ThreadingForceSequentialMode { get; set; }
+        public virtual extern bool ThreadingMarkNonThreadSafe { get; set; }
+        public virtual extern TimeoutMode ThreadingTimeoutBehavior { get; set; }
+        public virtual extern TopologyFiles TopologyFiles { get; }
+
         /// <summary>
         /// The numPositions argument is a 32-bit int passed through unchanged.
         /// </summary>
@@ -766,16 +851,20 @@ namespace DorveTor
     [System.Runtime.InteropServices.ClassInterfaceAttribute(ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
-    [System.Reflection.DefaultMemberAttribute("Item")]
     public class RegisteredTestplansClass : IRegisteredTestplans, RegisteredTestplans
     {
+        public virtual extern int Count { get; }
+
         /// <summary>
         /// Dispatch id 0 is the default member. The index is passed as a VARIANT.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(0)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern RegisteredTestplan Item([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index);
+        public virtual extern RegisteredTestplan this[[System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] object index]
+        {
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
     }
 }
 #pragma warning restore 1591
