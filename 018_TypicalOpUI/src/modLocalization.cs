@@ -11,7 +11,7 @@ namespace TypicalOpUI
     /// default language when a slot is empty. Nothing can be read until InitializeLangArray has
     /// filled the table.
     /// </summary>
-    internal static class modLocalization
+    public static class modLocalization
     {
 
         /// <summary>
