@@ -274,11 +274,11 @@ Partial Friend Class frmMain
                 ' position prints.
                 If gbStripPrinterAvailable Then
                     'AutoPrint PASS
-                    If gbAutoPrintPass And mnTestplanUutResults(mnUutPosCtr) = TestplanState.Passed Then
+                    If gbAutoPrintPass And mnTestplanUutResults(UutPosId(mnUutPosCtr)) = TestplanState.Passed Then
                         frmStripPrinter.AfterTestplanStop(msReportStrings(mnUutPosCtr - 1))
                     End If
                     'AutoPrint NONPASS
-                    If gbAutoPrintNonPass And Not mnTestplanUutResults(mnUutPosCtr) = TestplanState.Passed Then
+                    If gbAutoPrintNonPass And Not mnTestplanUutResults(UutPosId(mnUutPosCtr)) = TestplanState.Passed Then
                         frmStripPrinter.AfterTestplanStop(msReportStrings(mnUutPosCtr - 1))
                     End If
                 End If

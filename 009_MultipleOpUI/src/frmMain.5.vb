@@ -179,8 +179,8 @@ Partial Friend Class frmMain
 
         Else
 
-            ' A single-unit plan always shows element 1 of msReportStrings.
-            rtbReport.Text = msReportStrings(1)
+            ' A single-unit plan always shows element 0 of msReportStrings.
+            rtbReport.Text = msReportStrings(0)
             rtbReport.SelectionStart = 1000000
             rtbReport.ScrollToCaret()
 
