@@ -23,12 +23,11 @@ Friend Class frmLoadTestplan
 
     ''' <summary>Lists the registered testplans, by path.</summary>
     Public Sub PopulateLoadTestplanControl()
-        Dim i As Short = 1
+        Dim i As Short
         lstTestplans.Items.Clear()
-        Do While frmMain.TestExecSL1.RegisteredTestplans.Item(i) IsNot Nothing
+        For i = 1 To frmMain.TestExecSL1.RegisteredTestplans.Count
             lstTestplans.Items.Add(frmMain.TestExecSL1.RegisteredTestplans.Item(i).Path)
-            i += 1
-        Loop
+        Next
     End Sub
 
     Public Sub StartSelection()
@@ -73,11 +72,10 @@ Friend Class frmLoadTestplan
     End Sub
 
     Private Function RegisteredTestplan(ByVal sPath As String) As Object
-        Dim i As Short = 1
-        Do While frmMain.TestExecSL1.RegisteredTestplans.Item(i) IsNot Nothing
+        Dim i As Short
+        For i = 1 To frmMain.TestExecSL1.RegisteredTestplans.Count
             If String.Equals(frmMain.TestExecSL1.RegisteredTestplans.Item(i).Path, sPath, StringComparison.OrdinalIgnoreCase) Then Return frmMain.TestExecSL1.RegisteredTestplans.Item(i)
-            i += 1
-        Loop
+        Next
         Return Nothing
     End Function
 

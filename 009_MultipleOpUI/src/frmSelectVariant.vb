@@ -25,7 +25,7 @@ Friend Class frmSelectVariant
         Dim i As Integer
         lstVariant.Items.Clear()
         rtbCurrentVariant.Text = ""
-        For i = 0 To frmMain.TestExecSL1.Testplan.Variants.Count - 1
+        For i = 1 To frmMain.TestExecSL1.Testplan.Variants.Count
             lstVariant.Items.Add(frmMain.TestExecSL1.Testplan.Variants.Item(i))
         Next
     End Sub

@@ -20,6 +20,7 @@ namespace TestExecSLEngine
 		public TestExecSL()
 		{
 			events = new ConnectionPoint<DTestExecSLEvents>(this);
+			ReadPreferences();
 			testplan = new Testplan(this, "");
 		}
 
@@ -40,6 +41,7 @@ namespace TestExecSLEngine
 			if (loaded == null)
 				return false;
 			testplan = loaded;
+			loaded.DeclareUutSymbols();
 			Raise(s => s.AfterTestplanLoad(Name));
 			return true;
 		}
