@@ -16,7 +16,7 @@ Friend Class frmLogin
         StartPosition = FormStartPosition.CenterScreen
         cmdOK.Text = LangLookup(cyrelinLangIndex.gnOK)
         cmdCancel.Text = LangLookup(cyrelinLangIndex.gnCancel)
-        Controls.AddRange(New Control() {New Label With {.Location = New Point(8, 15), .Text = LangLookup(cyrelinLangIndex.gnName)}, txtUserName, New Label With {.Location = New Point(8, 43), .Text = LangLookup(cyrelinLangIndex.gnPassword)}, txtPassword, cmdOK, cmdCancel})
+        Controls.AddRange(New Control() {New Label With {.AutoSize = True, .Location = New Point(8, 15), .Text = LangLookup(cyrelinLangIndex.gnName)}, txtUserName, New Label With {.AutoSize = True, .Location = New Point(8, 43), .Text = LangLookup(cyrelinLangIndex.gnPassword)}, txtPassword, cmdOK, cmdCancel})
         AcceptButton = cmdOK
         CancelButton = cmdCancel
     End Sub

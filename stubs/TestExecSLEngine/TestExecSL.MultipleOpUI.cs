@@ -85,8 +85,12 @@ namespace TestExecSLEngine
 				failed |= !Measure(statement, 0);
 				return;
 			}
+			DeclareUutSymbols();
 			Array flags = (Array)Locals.Symbols["UutXoutFlags"].Value;
 			Array states = (Array)Locals.Symbols["UutTestingStates"].Value;
+			if (CurrentTestCount == 0)
+				for (int position = states.GetLowerBound(0); position <= states.GetUpperBound(0); position++)
+					states.SetValue((int)TestplanState.TestplanNotRun, position);
 			for (int position = flags.GetLowerBound(0); position <= flags.GetUpperBound(0); position++)
 			{
 				if (Convert.ToInt32(flags.GetValue(position)) != 0)
@@ -97,6 +101,15 @@ namespace TestExecSLEngine
 				if (!passed || Convert.ToInt32(states.GetValue(position)) != (int)TestplanState.TestplanFailed)
 					states.SetValue(passed ? (int)TestplanState.TestplanPassed : (int)TestplanState.TestplanFailed, position);
 			}
+		}
+
+		/// <summary>The UUTs the run ended with the result: each position's testing state, or the one UUT's.</summary>
+		private int UutsWith(TestplanState result)
+		{
+			if (!MultiUutTestplan)
+				return State == result ? 1 : 0;
+			DeclareUutSymbols();
+			return ((Array)Locals.Symbols["UutTestingStates"].Value).Cast<object>().Count(s => Convert.ToInt32(s) == (int)result);
 		}
 
 		/// <summary>Checks each limit of the test's actions at the position; true when all are met.</summary>

@@ -74,10 +74,11 @@ namespace TestExecSLEngine
 		private void Finish()
 		{
 			State = stopRequested ? stopReason : failed ? TestplanState.TestplanFailed : TestplanState.TestplanPassed;
-			if (State == TestplanState.TestplanPassed)
-				History.PassedUUTCount += Positions;
-			else if (State == TestplanState.TestplanFailed)
-				History.FailedUUTCount += Positions;
+			if (State == TestplanState.TestplanPassed || State == TestplanState.TestplanFailed)
+			{
+				History.PassedUUTCount += UutsWith(TestplanState.TestplanPassed);
+				History.FailedUUTCount += UutsWith(TestplanState.TestplanFailed);
+			}
 			HPTestExecSL.TestplanState reason = (HPTestExecSL.TestplanState)State;
 			engine.Raise(s => s.AfterTestplanStop(reason));
 		}

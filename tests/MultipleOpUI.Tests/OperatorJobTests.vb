@@ -165,7 +165,7 @@ Public Class OperatorJobTests
         Assert.Equal("Passed", Main.rtbUutStatus(1).Text)
         Assert.Equal("Failed", Main.rtbUutStatus(3).Text)
         Assert.Equal("Not run", Main.rtbUutStatus(4).Text)
-        Assert.Contains("Failed", Main.rtbSystemStatus.Text)
+        Assert.Equal("2 Passed, 1 Failed", Main.rtbSystemStatus.Text)
         Assert.Contains("Total test time: 0:00:0", Main.rtbReport.Text)
         Assert.Contains(CStr(Plan.History.TestedUUTCount), Main.staStats.Items(2).Text)
     End Sub
