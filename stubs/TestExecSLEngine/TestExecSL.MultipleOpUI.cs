@@ -9,7 +9,7 @@ using System.Globalization;
 using System.IO;
 using System.Linq;
 using System.Xml.Linq;
-using DorveTor;
+using TestExecSLEngine.Objects;
 
 namespace TestExecSLEngine
 {
@@ -31,6 +31,11 @@ namespace TestExecSLEngine
 				((RegisteredUUTs)RegisteredUUTs).Add((string)uut.Attribute("Name"), (string)uut.Attribute("Description") ?? "", (int)uut.Attribute("Testplan"));
 		}
 	}
+}
+
+namespace TestExecSLEngine.Objects
+{
+	using DorveTor;
 
 	public partial class Testplan
 	{

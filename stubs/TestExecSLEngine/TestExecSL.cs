@@ -7,6 +7,7 @@ using System;
 using System.Runtime.InteropServices;
 using ComTypes = System.Runtime.InteropServices.ComTypes;
 using HPTestExecSL;
+using TestExecSLEngine.Objects;
 
 namespace TestExecSLEngine
 {
@@ -21,7 +22,15 @@ namespace TestExecSLEngine
 		{
 			events = new ConnectionPoint<DTestExecSLEvents>(this);
 			ReadPreferences();
-			testplan = new Testplan(this, "");
+			testplan = Empty();
+		}
+
+		/// <summary>What stands while no testplan is loaded.</summary>
+		private Testplan Empty()
+		{
+			Testplan none = new Testplan(this, "");
+			none.State = DorveTor.TestplanState.NoTestplan;
+			return none;
 		}
 
 		/// <summary>Raises one event on every advised sink.</summary>
@@ -37,7 +46,7 @@ namespace TestExecSLEngine
 		public bool LoadTestplan(string Name)
 		{
 			Raise(s => s.BeforeTestplanLoad(Name));
-			Testplan loaded = string.IsNullOrEmpty(Name) ? new Testplan(this, "") : TestExecSLEngine.Testplan.Read(this, Name);
+			Testplan loaded = string.IsNullOrEmpty(Name) ? new Testplan(this, "") : Objects.Testplan.Read(this, Name);
 			if (loaded == null)
 				return false;
 			testplan = loaded;
@@ -49,7 +58,7 @@ namespace TestExecSLEngine
 		/// <summary>Drops the loaded testplan; an empty one takes its place.</summary>
 		public bool UnloadTestplan()
 		{
-			testplan = new Testplan(this, "");
+			testplan = Empty();
 			Raise(s => s.AfterTestplanUnload());
 			return true;
 		}

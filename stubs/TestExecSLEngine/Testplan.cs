@@ -9,7 +9,7 @@ using System.Linq;
 using System.Xml.Linq;
 using DorveTor;
 
-namespace TestExecSLEngine
+namespace TestExecSLEngine.Objects
 {
 	public partial class Testplan : DorveTor.Testplan
 	{
@@ -33,7 +33,7 @@ namespace TestExecSLEngine
 			Statements = new Statements(this);
 			Tests = new Tests(this);
 			Preference = new Preference(this);
-			State = path.Length == 0 ? TestplanState.NoTestplan : TestplanState.TestplanNotRun;
+			State = TestplanState.TestplanNotRun;
 		}
 
 		internal TestExecSL Engine { get { return engine; } }

@@ -44,7 +44,7 @@ Public Class OperatorJobTests
     Private Shared Sub WriteTestplan(ByVal sPath As String, ByVal nPositions As Integer, ByVal sVolts As String)
         Dim engine As New TestExecSLEngine.TestExecSL()
         engine.LoadTestplan("")
-        Dim plan As TestExecSLEngine.Testplan = engine.Testplan
+        Dim plan As TestExecSLEngine.Objects.Testplan = engine.Testplan
         plan.AddVariant("Normal", "Default")
         plan.AddVariant("Extended", "Default")
         If nPositions > 1 Then plan.Preference.ConfigureMultiUUT(nPositions)
@@ -77,7 +77,7 @@ Public Class OperatorJobTests
         End Get
     End Property
 
-    Private Shared ReadOnly Property Plan() As TestExecSLEngine.Testplan
+    Private Shared ReadOnly Property Plan() As TestExecSLEngine.Objects.Testplan
         Get
             Return Main.TestExecSL1.Testplan
         End Get
