@@ -158,6 +158,18 @@ Public Class OperatorJobTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptySerialNumberLeavesThePositionOutAndAnInvalidOneIsRefused()
+        LoadBoard()
+        Main.txtUutSn(2).Text = "empty"
+        Raise(Main.txtUutSn(2), "OnLeave", EventArgs.Empty)
+        Assert.Equal(CheckState.Unchecked, Main.chkUutEnable(2).CheckState)
+        Main.txtUutSn(3).Text = "InvalidUut"
+        Raise(Main.txtUutSn(3), "OnLeave", EventArgs.Empty)
+        Assert.Equal(1, Forms.frmErrorDialog.ErrorCount)
+        Assert.Equal("", Locals("UutSerialNumbers", 3))
+    End Sub
+
+    <Fact>
     Public Sub RunShowsTheResultOfEachPositionAndOfTheRun()
         LoadBoard()
         Raise(Main.chkUutEnable(4), "OnClick", EventArgs.Empty)
