@@ -36,12 +36,12 @@ namespace Microsoft.VisualBasic.Compatibility.VB6
 			return -1;
 		}
 
-		/// <summary>Makes a new, hidden element copied from the lowest one, in the same container.</summary>
+		/// <summary>Makes a new, hidden and enabled element copied from the lowest one, in the same container.</summary>
 		public void Load(short index)
 		{
 			T source = null;
 			foreach (var pair in items) { source = pair.Value; break; }
-			var c = new T { Location = source.Location, Size = source.Size, Font = source.Font, ForeColor = source.ForeColor, BackColor = source.BackColor, Enabled = source.Enabled, Text = source.Text, Cursor = source.Cursor, Visible = false };
+			var c = new T { Location = source.Location, Size = source.Size, Font = source.Font, ForeColor = source.ForeColor, BackColor = source.BackColor, Text = source.Text, Cursor = source.Cursor, Visible = false };
 			if (c is TextBoxBase box) box.ReadOnly = ((TextBoxBase)(Control)source).ReadOnly;
 			source.Parent?.Controls.Add(c);
 			SetIndex(c, index);
