@@ -21,6 +21,7 @@ namespace TestExecSLEngine
 		public TestExecSL()
 		{
 			events = new ConnectionPoint<DTestExecSLEvents>(this);
+			ReadPreferences();
 			testplan = Empty();
 		}
 
@@ -49,6 +50,7 @@ namespace TestExecSLEngine
 			if (loaded == null)
 				return false;
 			testplan = loaded;
+			loaded.DeclareUutSymbols();
 			Raise(s => s.AfterTestplanLoad(Name));
 			return true;
 		}
