@@ -359,15 +359,15 @@ Partial Public Class FrmExampleCyrelinCtlApp
         ' Create a relative path to where the examples are located
         dotNetActions = System.Environment.CurrentDirectory
         ' Assumes the working directory is <InstallDir>\Examples\CyrelinControlApp\bin; cutting the
-        ' 19 characters "\CyrelinControlApp\bin" leaves <InstallDir>\Examples. A shorter path makes
+        ' 22 characters "\CyrelinControlApp\bin" leaves <InstallDir>\Examples. A shorter path makes
         ' Remove throw and Load fails.
-        dotNetActions = dotNetActions.Remove(dotNetActions.Length - 19, 19) + "\ActionProjects\DotNet\"
+        dotNetActions = dotNetActions.Remove(dotNetActions.Length - 22, 22) + "\ActionProjects\DotNet\"
 
         ' Create a message for the notification label showing the install directory
         Dim installDir As String = System.Environment.CurrentDirectory
-        ' The 27 characters cut are "Examples\CyrelinControlApp\bin", so the shown install directory
+        ' The 30 characters cut are "Examples\CyrelinControlApp\bin", so the shown install directory
         ' keeps its trailing backslash. This works only when run from that bin folder.
-        installDir = installDir.Remove(installDir.Length - 27, 27)
+        installDir = installDir.Remove(installDir.Length - 30, 30)
         Label2.Text = "This application requires that you modify the Preferences.upf file " +
                       "so that the system.ust file is set to :  <InstallDir>\Examples\CyrelinControlApp\bin" +
                       "\SupportFiles\systemdemo.ust, where <InstallDir> = " + installDir

@@ -285,7 +285,6 @@ Partial Public Class FrmExampleCyrelinCtlApp
                 myTimer.Enabled = True
             Else
                 StatusListBox.Items.Add("ExecuteStressTest executed properly.  Check memory usage.")
-                errorCount = errorCount + 1
                 StressTestCheckBox.BackColor = System.Drawing.Color.Green
                 ' Stopping the timer ends the loop. EnableControls(True) then gives the options
                 ' back to the user.

@@ -26,11 +26,11 @@ Partial Public Class FrmExampleCyrelinCtlApp
         'The Directory that the testplan was installed is needed to get the correct path for the example testplan installation in the EXECUTE directory
 
         strInstallDir = System.Environment.CurrentDirectory
-        ' The install folder is taken as the current directory minus its last 27 characters; for
-        ' example, a 60-character directory keeps its first 33. Remove throws if the directory is
-        ' shorter than 27 characters. Every path below replaces this prefix with "<InstallDir>\"
+        ' The install folder is taken as the current directory minus its last 30 characters; for
+        ' example, a 60-character directory keeps its first 30. Remove throws if the directory is
+        ' shorter than 30 characters. Every path below replaces this prefix with "<InstallDir>\"
         ' so listings made from different folders compare equal.
-        strInstallDir = strInstallDir.Remove(strInstallDir.Length - 27, 27)
+        strInstallDir = strInstallDir.Remove(strInstallDir.Length - 30, 30)
 
         'init error count for the listing analysis
         errorCount = 0
@@ -419,7 +419,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
         strInstall = System.Environment.CurrentDirectory
         ' This must derive the prefix exactly as CreateTestplanListing does, or symbol values and
         ' listing paths would show different tokens for the same folder.
-        strInstall = strInstall.Remove(strInstall.Length - 27, 27)
+        strInstall = strInstall.Remove(strInstall.Length - 30, 30)
 
 
         Dim nSymCount As Integer = objST.Count

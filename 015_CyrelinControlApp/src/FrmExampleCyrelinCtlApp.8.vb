@@ -14,10 +14,10 @@ Partial Public Class FrmExampleCyrelinCtlApp
         Dim index As Integer
         Dim installDir As String
         installDir = Environment.CurrentDirectory
-        ' Drops the last 27 characters of the working directory to get the install root, so the
+        ' Drops the last 30 characters of the working directory to get the install root, so the
         ' working directory must lie exactly that many characters below it. A working directory
-        ' shorter than 27 characters makes Remove throw ArgumentOutOfRangeException.
-        installDir = installDir.Remove(installDir.Length - 27, 27)
+        ' shorter than 30 characters makes Remove throw ArgumentOutOfRangeException.
+        installDir = installDir.Remove(installDir.Length - 30, 30)
 
         'ActionDef
         If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.ActionDefCat)).Count > 0) Then
@@ -284,7 +284,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
 
     Private Sub cyrelin1_AfterTestplanUnload(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cyrelin1.AfterTestplanUnload
         StatusListBox.Items.Add("AfterTestplanUnload.")
-        eventStatus.AfterTestplanStop = True
+        eventStatus.AfterTestplanUnload = True
     End Sub
 
     Private Sub cyrelin1_BeforeSubSequenceBegin(ByVal sender As System.Object, ByVal e As AxHPTestExecSL.DTestExecSLEvents_BeforeSubSequenceBeginEvent) Handles cyrelin1.BeforeSubSequenceBegin
