@@ -13,7 +13,7 @@ namespace TestExecSLEngine
 
 	internal class ActionDef
 	{
-		public string Name, Assembly, TypeName, Method;
+		public string Name, Assembly, TypeName, Method, Constructor;
 		public List<ParmDef> Inputs = new List<ParmDef>(), Outputs = new List<ParmDef>();
 		public bool IsDotNet => Method != null;
 
@@ -59,6 +59,7 @@ namespace TestExecSLEngine
 						Assembly = (string)x.Attribute("Assembly"),
 						TypeName = (string)x.Attribute("Type"),
 						Method = (string)x.Attribute("Method"),
+						Constructor = (string)x.Attribute("Constructor") ?? ".ctor ( )",
 					};
 					def.Inputs.Add(new ParmDef { Name = "Instance Lifetime", Type = SymType.ObjectLifetime });
 					def.Inputs.AddRange(x.Elements("In").Select(Parm));

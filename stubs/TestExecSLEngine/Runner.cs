@@ -6,7 +6,8 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Linq;
-using System.Reflection;
+using System.Collections;
+using System.Collections.Specialized;
 
 namespace TestExecSLEngine
 {
@@ -337,26 +338,29 @@ namespace TestExecSLEngine
 			}
 		}
 
-		/// <summary>Calls the action's method on an instance shared by actions of the same lifetime name.</summary>
+		/// <summary>
+		/// Runs the action's routine through the project's .NET action domain, on an instance built
+		/// there once per lifetime name and shared by the actions that give the same name.
+		/// </summary>
 		Dictionary<string, object> RunDotNet(EngPlan owner, EngAction action)
 		{
 			var def = action.Def;
 			string file = owner.FindFile(def.Assembly) ?? throw new FileNotFoundException("Assembly not on the search paths", def.Assembly);
+			string library = Path.GetFileNameWithoutExtension(file);
+			UtaActionCall call = DotNetActionDomain.GetInstance().CreateActionCalloutHelper();
+			call.LoadParentAssemblyFrom(Path.GetFullPath(file));
+			call.LoadMethods(0, 0, new[] { def.Method }, def.TypeName, library);
+			if (!call.HasMethod(0)) throw new MissingMethodException(def.TypeName, def.Method);
 			string lifetime = Values.ToText(action.Symbols.Item("Instance Lifetime")?.Value).Split(';')[0].Trim();
-			string key = def.TypeName + "|" + lifetime;
-			if (!instances.TryGetValue(key, out var obj))
-				instances[key] = obj = Activator.CreateInstance(Assembly.LoadFrom(file).GetType(def.TypeName, true));
-			var ins = def.Inputs.Skip(1).ToList();
-			var outs = def.Outputs.Where(o => o.Name != "Return Value").ToList();
-			var method = obj.GetType().GetMethods().First(m => m.Name == def.Method && m.GetParameters().Length == ins.Count + outs.Count
-				&& m.GetParameters().Skip(ins.Count).All(p => p.IsOut));
-			var ps = method.GetParameters();
-			var args = new object[ps.Length];
-			for (int k = 0; k < ins.Count; k++) args[k] = Convert.ChangeType(action.Symbols.Item(ins[k].Name).Value, ps[k].ParameterType, CultureInfo.InvariantCulture);
-			var ret = method.Invoke(obj, args);
+			string key = file + "|" + def.TypeName + "|" + lifetime;
+			if (!instances.TryGetValue(key, out var instance))
+				instances[key] = instance = call.ConstructInstance(def.Constructor, def.TypeName);
+			var args = new ListDictionary();
+			var outs = new ListDictionary();
+			foreach (var p in def.Inputs.Skip(1)) args[p.Name] = action.Symbols.Item(p.Name).Value;
+			foreach (var o in def.Outputs.Where(o => o.Name != "Return Value")) { args[o.Name] = null; outs[o.Name] = null; }
 			var outputs = new Dictionary<string, object>();
-			for (int k = 0; k < outs.Count; k++) outputs[outs[k].Name] = args[ins.Count + k];
-			outputs["Return Value"] = ret;
+			foreach (DictionaryEntry r in call.ExecuteRoutine(0, instance, args, outs, library)) outputs[(string)r.Key] = r.Value;
 			return outputs;
 		}
 	}
