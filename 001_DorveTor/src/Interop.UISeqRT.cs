@@ -486,9 +486,9 @@ namespace DorveTor
         /// </summary>
         LimitEquivalence = 2,
         // The names the programs use for these members.
-        tpLimitTypeMinMax = LimitMinMax, Numeric = LimitMinMax, DataType_Int32 = LimitMinMax,
-        tpLimitTypeNominalTolerance = LimitNominalTolerance,
-        tpLimitTypeEquivalence = LimitEquivalence, StringEqual = LimitEquivalence,
+        tpLimitTypeMinMax = LimitMinMax,
+        tpLimitTypeNominalTolerance = LimitNominalTolerance, Numeric = LimitNominalTolerance,
+        tpLimitTypeEquivalence = LimitEquivalence, StringEqual = LimitEquivalence, DataType_Int32 = LimitEquivalence,
     }
 
     /// <summary>

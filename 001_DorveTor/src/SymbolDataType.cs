@@ -23,7 +23,8 @@ namespace DorveTor
         CyreLinRangeArray,
         CyrelinUnknown,
         // The names the programs use for these members.
-        SymbolDataInt32 = CyreLinInt32, SymbolDataBoolean = CyreLinInt32, sdtInteger = CyreLinInt32, sdtBoolBinary = CyreLinInt32, sdtBase2 = CyreLinInt32, sdtBase10 = CyreLinInt32, sdtBase16 = CyreLinInt32,
+        SymbolDataInt32 = CyreLinInt32, SymbolDataBoolean = CyreLinInt32, sdtInteger = CyreLinInt32,
+        sdtBoolBinary = CyreLinInt32Array, sdtBase2 = CyreLinInt32Array, sdtBase10 = CyreLinInt32Array, sdtBase16 = CyreLinInt32Array,
         SymbolDataReal64 = CyreLinReal64, sdtReal = CyreLinReal64,
         SymbolDataString = CyreLinString, sdtString = CyreLinString, sdtAscii = CyreLinString, sdtLimitType = CyreLinString, sdtProgExpr = CyreLinString, sdtSI = CyreLinString,
         SymbolDataScope = CyreLinInst, SymbolDataComplex = CyreLinComplex, sdtComplex = CyreLinComplex,

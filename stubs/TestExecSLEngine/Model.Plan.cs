@@ -6,7 +6,7 @@ using System.Linq;
 
 namespace TestExecSLEngine
 {
-	public class EngStatement
+	public partial class EngStatement
 	{
 		internal EngPlan Plan;
 		internal EngSequence Sequence;
@@ -137,7 +137,7 @@ namespace TestExecSLEngine
 		}
 	}
 
-	public class EngStatements
+	public partial class EngStatements
 	{
 		readonly EngPlan plan;
 		readonly EngSequence seq;
@@ -167,7 +167,7 @@ namespace TestExecSLEngine
 	}
 
 	/// <summary>A test seen as itself: the test statements of every sequence of the plan.</summary>
-	public class EngTest
+	public partial class EngTest
 	{
 		internal readonly EngStatement Statement;
 		public EngTest(EngStatement st) { Statement = st; }
@@ -183,7 +183,7 @@ namespace TestExecSLEngine
 		public void ConfigureMultiUUTSameParametersAndLimits() => Statement.ConfigureMultiUUTSameParametersAndLimits();
 	}
 
-	public class EngTests
+	public partial class EngTests
 	{
 		readonly EngPlan plan;
 		public EngTests(EngPlan plan) { this.plan = plan; }
@@ -199,7 +199,7 @@ namespace TestExecSLEngine
 		}
 	}
 
-	public class EngSequence
+	public partial class EngSequence
 	{
 		public string Name;
 		internal readonly List<EngStatement> List = new List<EngStatement>();
@@ -222,11 +222,11 @@ namespace TestExecSLEngine
 		}
 	}
 
-	public class EngRevision { public string Comment { get; set; } = ""; public string CurrentVersion { get; set; } = ""; }
+	public partial class EngRevision { public string Comment { get; set; } = ""; public string CurrentVersion { get; set; } = ""; }
 
-	public class EngTopologyFile { public string LayerName { get; set; } public string FileName { get; set; } = ""; }
+	public partial class EngTopologyFile { public string LayerName { get; set; } public string FileName { get; set; } = ""; }
 
-	public class EngTopologyFiles
+	public partial class EngTopologyFiles
 	{
 		internal readonly List<EngTopologyFile> List = new List<EngTopologyFile>();
 		public int Count => List.Count;
@@ -238,9 +238,9 @@ namespace TestExecSLEngine
 		}
 	}
 
-	public class EngMultiUUTPath { public string Name { get; set; } = ""; public bool XOut { get; set; } }
+	public partial class EngMultiUUTPath { public string Name { get; set; } = ""; public bool XOut { get; set; } }
 
-	public class EngMultiUUTPaths
+	public partial class EngMultiUUTPaths
 	{
 		internal readonly List<EngMultiUUTPath> List = new List<EngMultiUUTPath>();
 		public int Count => List.Count;
@@ -252,7 +252,7 @@ namespace TestExecSLEngine
 		}
 	}
 
-	public class EngPaths
+	public partial class EngPaths
 	{
 		internal readonly List<string> List = new List<string>();
 		public int Count => List.Count;
@@ -261,7 +261,7 @@ namespace TestExecSLEngine
 		public void Remove(object index) { int i = Convert.ToInt32(index); if (i >= 1 && i <= List.Count) List.RemoveAt(i - 1); }
 	}
 
-	public class EngPathCategories
+	public partial class EngPathCategories
 	{
 		internal readonly SortedDictionary<int, EngPaths> Map = new SortedDictionary<int, EngPaths>();
 		public EngPaths Item(int category)
@@ -272,7 +272,7 @@ namespace TestExecSLEngine
 		internal IEnumerable<string> AllPaths => Map.Values.SelectMany(p => p.List);
 	}
 
-	public class EngPreference
+	public partial class EngPreference
 	{
 		public bool DataLogCaptureReport { get; set; }
 		public string DataLogDirectory { get; set; } = "";

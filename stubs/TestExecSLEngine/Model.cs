@@ -9,7 +9,7 @@ using System.Linq;
 namespace TestExecSLEngine
 {
 	/// <summary>A named value of a symbol table, an action parameter or a limit.</summary>
-	public class EngSymbol
+	public partial class EngSymbol
 	{
 		internal EngPlan Plan;
 		public string Name { get; set; }
@@ -66,10 +66,10 @@ namespace TestExecSLEngine
 			StringArray = 9, ObjectLifetime = 10, Complex = 12, Point = 13, PointArray = 14, Range = 15, RangeArray = 16, Unknown = 17, Boolean = 18;
 	}
 
-	public class EngDescription { public string Text { get; set; } = ""; }
+	public partial class EngDescription { public string Text { get; set; } = ""; }
 
 	/// <summary>An ordered collection reached by 1-based position or by name.</summary>
-	public class EngSymbols
+	public partial class EngSymbols
 	{
 		internal readonly EngPlan Plan;
 		internal readonly List<EngSymbol> List = new List<EngSymbol>();
@@ -108,7 +108,7 @@ namespace TestExecSLEngine
 		}
 	}
 
-	public class EngSymbolTable
+	public partial class EngSymbolTable
 	{
 		public string Name { get; }
 		public EngSymbols Symbols { get; }
@@ -117,7 +117,7 @@ namespace TestExecSLEngine
 	}
 
 	/// <summary>The tables in scope: the plan's globals, the selected sequence's and statement's tables, the attached external tables.</summary>
-	public class EngSymbolTables
+	public partial class EngSymbolTables
 	{
 		readonly EngPlan plan;
 		public EngSymbolTables(EngPlan plan) { this.plan = plan; }
@@ -132,7 +132,7 @@ namespace TestExecSLEngine
 		}
 	}
 
-	public class EngLimit
+	public partial class EngLimit
 	{
 		public string OutputName { get; }
 		public int LimitType { get; }
@@ -175,7 +175,7 @@ namespace TestExecSLEngine
 	}
 
 	/// <summary>The limits of an action in the selected variant; a limit added in a variant holds only there.</summary>
-	public class EngLimits
+	public partial class EngLimits
 	{
 		readonly EngAction action;
 		internal readonly List<EngLimit> All = new List<EngLimit>();
@@ -218,7 +218,7 @@ namespace TestExecSLEngine
 		}
 	}
 
-	public class EngAction
+	public partial class EngAction
 	{
 		internal EngPlan Plan;
 		public string Name { get; }
@@ -235,7 +235,7 @@ namespace TestExecSLEngine
 		internal int OutputType(string output) => Def.Outputs.FirstOrDefault(o => o.Name == output)?.Type ?? SymType.Real64;
 	}
 
-	public class EngActions
+	public partial class EngActions
 	{
 		readonly EngStatement stmt;
 		internal readonly List<EngAction> List = new List<EngAction>();

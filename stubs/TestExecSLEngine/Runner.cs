@@ -6,6 +6,7 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Threading;
 using System.Collections;
 using System.Collections.Specialized;
 
@@ -26,6 +27,37 @@ namespace TestExecSLEngine
 		void AfterTestplanStop(int state);
 	}
 
+	/// <summary>The control a testplan is loaded in: where its run reports to, and how.</summary>
+	public interface IEngineHost
+	{
+		IRunEvents Events { get; }
+		bool TestEventsEnabled { get; }
+		bool AdviseUpdateEventEnabled { get; }
+		int AdviseUpdateInterval { get; }
+	}
+
+	public partial class EngPlan
+	{
+		public IEngineHost Host;
+		internal Runner Active;
+		int runs;
+
+		/// <summary>
+		/// Starts a run: on a window's message loop it runs once the caller has returned, as the
+		/// engine's run goes on after Run returns; without one it runs at once.
+		/// </summary>
+		void StartRun()
+		{
+			if (Active != null) return;
+			var runner = Active = new Runner(this, Host.Events, Host.TestEventsEnabled, Host.AdviseUpdateEventEnabled, Host.AdviseUpdateInterval);
+			State = Runner.Running;
+			SendOrPostCallback go = _ => { try { runner.Run(++runs); } finally { Active = null; } };
+			var context = SynchronizationContext.Current;
+			if (context != null && context.GetType() != typeof(SynchronizationContext)) context.Post(go, null);
+			else go(null);
+		}
+	}
+
 	public class Runner
 	{
 		// 001's TestplanState numbers.
@@ -36,7 +68,7 @@ namespace TestExecSLEngine
 		readonly bool testEvents;
 		readonly int updateInterval;
 		DateTime lastUpdate = DateTime.MinValue;
-		bool failed, aborted, stopped;
+		bool failed, aborted, stopped, halted;
 		readonly Dictionary<string, object> instances = new Dictionary<string, object>();
 		internal readonly HashSet<string> Connected = new HashSet<string>();
 
@@ -57,7 +89,7 @@ namespace TestExecSLEngine
 				events.AdviseClearReport();
 				events.BeforeTestplanBegin(count);
 				RunSequence(plan, plan.Sequences.First());
-				state = aborted ? Abort : failed ? Failed : Passed;
+				state = aborted ? Abort : halted ? Stopped : failed ? Failed : Passed;
 			}
 			catch (System.Exception ex)
 			{
@@ -73,6 +105,9 @@ namespace TestExecSLEngine
 		}
 
 		bool Ended => aborted || stopped;
+
+		/// <summary>Ends the run after the test in progress; an abort ends it as aborted.</summary>
+		internal void Stop(bool abort = false) { if (abort) aborted = true; else stopped = halted = true; }
 
 		void RunSequence(EngPlan owner, EngSequence seq)
 		{

@@ -5,18 +5,18 @@ using System.Globalization;
 
 namespace TestExecSLEngine
 {
-	public class CxComplex { public double RealVal { get; set; } public double ImagVal { get; set; } }
-	public class CxPoint { public double X { get; set; } public double Y { get; set; } }
-	public class CxRange { public double Start { get; set; } public double Stop { get; set; } public int NumPoints { get; set; } }
+	public partial class CxComplex { public double RealVal { get; set; } public double ImagVal { get; set; } }
+	public partial class CxPoint { public double X { get; set; } public double Y { get; set; } }
+	public partial class CxRange { public double Start { get; set; } public double Stop { get; set; } public int NumPoints { get; set; } }
 
-	public class CxPointArray
+	public partial class CxPointArray
 	{
 		internal CxPoint[] Items = new CxPoint[0];
 		public short Size { get => (short)Items.Length; set => Items = Values.Resize(Items, value); }
 		public CxPoint Point(short index) => Items[index];
 	}
 
-	public class CxRangeArray
+	public partial class CxRangeArray
 	{
 		internal CxRange[] Items = new CxRange[0];
 		public short Size { get => (short)Items.Length; set => Items = Values.Resize(Items, value); }
