@@ -202,11 +202,13 @@ namespace TestExecSLEngine
 	public partial class EngSequence
 	{
 		public string Name;
+		internal readonly EngPlan Plan;
 		internal readonly List<EngStatement> List = new List<EngStatement>();
 		internal EngSymbolTable SequenceLocals, SequenceParms, InterfaceParms;
 		public EngSequence(EngPlan plan, string name)
 		{
 			Name = name;
+			Plan = plan;
 			SequenceLocals = new EngSymbolTable(plan, "SequenceLocals");
 			SequenceParms = new EngSymbolTable(plan, "SequenceParms");
 			InterfaceParms = new EngSymbolTable(plan, "InterfaceParms");

@@ -32,7 +32,9 @@ namespace TestExecSLEngine
 
 		EngSequence CreateSequenceObject(string name) { var s = new EngSequence(this, name); Sequences.Add(s); return s; }
 
-		public EngStatements Statements => new EngStatements(this, Selected);
+		/// <summary>The selected sequence's statements; while the plan runs, those of the sequence running, a library's too.</summary>
+		public EngStatements Statements => RunningSequence != null ? new EngStatements(RunningSequence.Plan, RunningSequence) : new EngStatements(this, Selected);
+		internal EngSequence RunningSequence;
 		public EngTests Tests => new EngTests(this);
 		public int SequenceCount => Sequences.Count;
 		public string SelectedSequenceName => Selected.Name;

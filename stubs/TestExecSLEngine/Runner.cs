@@ -112,9 +112,10 @@ namespace TestExecSLEngine
 		void RunSequence(EngPlan owner, EngSequence seq)
 		{
 			var before = owner.Selected;
-			owner.Selected = seq;
+			var running = plan.RunningSequence;
+			owner.Selected = plan.RunningSequence = seq;
 			try { Walk(owner, seq.List, 0, seq.List.Count); }
-			finally { owner.Selected = before; }
+			finally { owner.Selected = before; plan.RunningSequence = running; }
 		}
 
 		/// <summary>Runs the statements from..to-1; a failed test may branch to another statement of the same list.</summary>

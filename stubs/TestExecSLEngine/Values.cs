@@ -62,6 +62,7 @@ namespace TestExecSLEngine
 		internal static object ToType(object v, int type)
 		{
 			if (v == null || v is Array) return v;
+			if (v is Enum) v = Convert.ToInt32(v);
 			switch (type)
 			{
 				case SymType.Int32: case SymType.Boolean: return IsNumber(v) ? (object)(int)Math.Round(ToDouble(v)) : v;
