@@ -92,6 +92,7 @@ namespace TestExecSLEngine
 		}
 
 		public bool IsTestOrTestgroup => Kind == Test || Kind == TestGroup;
+		public DorveTor.StatementType StmtType => (DorveTor.StatementType)Kind;
 
 		public void Select() { Plan.SelectedStatement = this; }
 
