@@ -12,7 +12,7 @@ Public Class FormJobsTests
 
     Public Sub New()
         ' The program runs from its install folder, <InstallDir>\Examples\CyrelinControlApp\bin.
-        Environment.CurrentDirectory = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Examples", "CyrelinControlApp", "bin")
+        Environment.CurrentDirectory = Path.Combine(Path.GetDirectoryName(Me.GetType().Assembly.Location), "Examples", "CyrelinControlApp", "bin")
         form = New FrmExampleCyrelinCtlApp()
         form.Show()
     End Sub
@@ -96,7 +96,7 @@ Public Class FormJobsTests
 
     <Fact>
     Public Sub StressTestRunsFiveTimesOnTheTimer()
-        Dim status = Run("CreateSimpleTestplanCheckBox", "StressTestCheckBox")
+        Dim status = Run("CreateTestplanCheckBox", "StressTestCheckBox")
         AssertGreen("StressTestCheckBox", status)
         Assert.Equal(5, status.Split({"Testplan passed!"}, StringSplitOptions.None).Length - 1)
     End Sub
