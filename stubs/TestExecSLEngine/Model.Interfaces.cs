@@ -18,6 +18,21 @@ namespace TestExecSLEngine
 		void ITestplan.SendReportMessage(string Message) => Host?.Events.ReportMessage(Message);
 		void ITestplan.ClearReport() => Host?.Events.AdviseClearReport();
 		bool ITestplan.SaveAsPreviousVersion(string Path, object schemaVersion) => Save(Path);
+		DorveTor.Statements ITestplan.Statements => Statements;
+		DorveTor.Tests ITestplan.Tests => Tests;
+		DorveTor.Preference ITestplan.Preference => Preference;
+		DorveTor.PathCategories ITestplan.PathCategories => PathCategories;
+		DorveTor.Revision ITestplan.Revision => Revision;
+		TestplanHistory ITestplan.History => null;
+		bool ITestplan.Threading => Sequences.Any(q => q.List.Any(s => s.Threaded));
+		bool ITestplan.MultiUutTestplan => Preference.MultiUUTEnabled;
+		int ITestplan.ExecutableTestCount => Sequences.Sum(q => q.List.Count(s => s.Kind == EngStatement.Test && !s.Skip && s.Enabled));
+		int ITestplan.CurrentTestCount => CurrentTestCount;
+		string ITestplan.CurrentTestExecuting => CurrentTestExecuting;
+		TestplanState ITestplan.State => (TestplanState)State;
+		public string Name { get => System.IO.Path.GetFileNameWithoutExtension(Path); set { } }
+		internal int CurrentTestCount;
+		internal string CurrentTestExecuting = "";
 	}
 
 	public partial class EngStatements : Statements
@@ -41,6 +56,13 @@ namespace TestExecSLEngine
 		}
 
 		void IStatement.Execute() => throw new NotSupportedException("The stand-in engine runs whole testplans only");
+		/// <summary>A new name keeps the statement's keyword.</summary>
+		string IStatement.Name { get => Name; set => Text = Text.Substring(0, Text.Length - Name.Length) + value; }
+		DorveTor.Actions IStatement.Actions => Actions;
+		UutControl IStatement.MultiUutControl { get => (UutControl)MultiUutControl; set => MultiUutControl = (int)value; }
+		LockingMode IStatement.ThreadLockingMode { get => (LockingMode)ThreadLockingMode; set => ThreadLockingMode = (int)value; }
+		Symbols IStatement.CallParameters => CallParameters;
+		Symbols IStatement.LimitSymbols => LimitSymbols;
 	}
 
 	public partial class EngTests : Tests
@@ -53,6 +75,7 @@ namespace TestExecSLEngine
 	public partial class EngTest : Test
 	{
 		void ITest.Execute() => throw new NotSupportedException("The stand-in engine runs whole testplans only");
+		LockingMode ITest.ThreadLockingMode { get => (LockingMode)ThreadLockingMode; set => ThreadLockingMode = (int)value; }
 	}
 
 	public partial class EngSymbols : Symbols
@@ -63,6 +86,7 @@ namespace TestExecSLEngine
 
 	public partial class EngSymbol : Symbol
 	{
+		DorveTor.Description ISymbol.Description => Description;
 		/// <summary>The symbol's type; an array value is an array type whatever the symbol was declared as.</summary>
 		public SymbolDataType TypeEnum =>
 			value is int[] || value is int[,] ? SymbolDataType.CyreLinInt32Array
@@ -82,6 +106,8 @@ namespace TestExecSLEngine
 	{
 		void ISymbolTable.ReleaseTable() => Symbols.List.Clear();
 		void ISymbolTable.Save() => throw new NotSupportedException("The stand-in engine saves symbol tables with their testplan");
+		string ISymbolTable.Name { get => Name; set => Name = value; }
+		Symbols ISymbolTable.Symbols => Symbols;
 	}
 
 	public partial class EngSymbolTables : SymbolTables
@@ -89,12 +115,23 @@ namespace TestExecSLEngine
 		SymbolTable ISymbolTables.this[object index] => Item(index);
 	}
 
-	public partial class EngPreference : Preference { }
+	public partial class EngPreference : Preference
+	{
+		DorveTor.TopologyFiles IPreference.TopologyFiles => TopologyFiles;
+		DorveTor.MultiUUTPaths IPreference.MultiUUTPaths => MultiUUTPaths;
+		TimeoutMode IPreference.ThreadingTimeoutBehavior { get => (TimeoutMode)ThreadingTimeoutBehavior; set => ThreadingTimeoutBehavior = (int)value; }
+		DataLogLevel IPreference.DataLogLevel { get => (DataLogLevel)DataLogLevel; set => DataLogLevel = (int)value; }
+	}
 	public partial class EngRevision : Revision { }
-	public partial class EngTopologyFile : TopologyFile { }
+	public partial class EngTopologyFile : TopologyFile { string TopologyFile.Name => LayerName; }
 	public partial class EngMultiUUTPath : MultiUUTPath { }
-	public partial class EngAction : DorveTor.Action { }
-	public partial class EngLimit : Limit { }
+	public partial class EngAction : DorveTor.Action
+	{
+		string DorveTor.Action.Name { get => Name; set => Name = value; }
+		Symbols DorveTor.Action.Symbols => Symbols;
+		DorveTor.Limits DorveTor.Action.Limits => Limits;
+	}
+	public partial class EngLimit : Limit { Symbols Limit.Symbols => Symbols; }
 
 	public partial class EngTopologyFiles : TopologyFiles
 	{

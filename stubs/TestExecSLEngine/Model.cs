@@ -110,7 +110,7 @@ namespace TestExecSLEngine
 
 	public partial class EngSymbolTable
 	{
-		public string Name { get; }
+		public string Name { get; set; }
 		public EngSymbols Symbols { get; }
 		public EngSymbolTable(EngPlan plan, string name) { Name = name; Symbols = new EngSymbols(plan); }
 		public EngSymbolTable(string name, EngSymbols symbols) { Name = name; Symbols = symbols; }
@@ -221,7 +221,7 @@ namespace TestExecSLEngine
 	public partial class EngAction
 	{
 		internal EngPlan Plan;
-		public string Name { get; }
+		public string Name { get; set; }
 		public EngSymbols Symbols { get; }
 		public EngLimits Limits { get; }
 		internal ActionDef Def;

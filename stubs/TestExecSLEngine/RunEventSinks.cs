@@ -1,5 +1,6 @@
-// Stand-in for the test executive engine's run events: what a run tells (IRunEvents) goes to every
-// sink connected to the control's DTestExecSLEvents (002), plain and Ex forms in the engine's order.
+// Stand-in for the test executive engine's run events: what a run of the editing object model tells
+// (IRunEvents) goes to every sink connected to the control's DTestExecSLEvents (002), plain and Ex
+// forms in the engine's order.
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -9,10 +10,10 @@ namespace TestExecSLEngine
 {
 	public class RunEventSinks : IRunEvents
 	{
-		readonly Func<IEnumerable<DTestExecSLEvents>> sinks;
-		public RunEventSinks(Func<IEnumerable<DTestExecSLEvents>> sinks) { this.sinks = sinks; }
+		readonly Action<Action<DTestExecSLEvents>> raise;
+		public RunEventSinks(Action<Action<DTestExecSLEvents>> raise) { this.raise = raise; }
 
-		void Each(Action<DTestExecSLEvents> raise) { foreach (var s in sinks().ToList()) raise(s); }
+		void Each(Action<DTestExecSLEvents> fire) => raise(fire);
 
 		public void AdviseClearReport() => Each(s => s.AdviseClearReport());
 		public void BeforeTestplanBegin(int count) => Each(s => s.BeforeTestplanBegin(count));

@@ -286,6 +286,7 @@ namespace TestExecSLEngine
 		bool RunTest(EngPlan owner, EngStatement st)
 		{
 			owner.SelectedStatement = st;
+			plan.CurrentTestExecuting = st.Name;
 			string seq = owner.Selected.Name;
 			if (testEvents) events.BeforeTestBegin(st.Name, seq, owner.Path);
 			bool pass = true;
@@ -308,6 +309,7 @@ namespace TestExecSLEngine
 					pass &= ok;
 				}
 			}
+			plan.CurrentTestCount++;
 			if (testEvents) events.AfterTestDone(st.Name, seq, owner.Path);
 			if (updateInterval >= 0 && (DateTime.Now - lastUpdate).TotalMilliseconds >= updateInterval)
 			{
