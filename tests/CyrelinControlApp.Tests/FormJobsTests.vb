@@ -104,4 +104,30 @@ Public Class FormJobsTests
         Assert.Equal(5, status.Split({"Testplan passed!"}, StringSplitOptions.None).Length - 1)
     End Sub
 
+    <Fact>
+    Public Sub BrowseFillsTheTextBoxWithTheFileChosen()
+        ' The file dialog runs modally; a timer types a name into it and presses its Open button.
+        Dim pick As New Timer With {.Interval = 200}
+        AddHandler pick.Tick,
+            Sub()
+                Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f IsNot form)
+                If dialog Is Nothing Then Return
+                pick.Stop()
+                Descendants(dialog).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = "systemdemo.ust"
+                CType(dialog.AcceptButton, Button).PerformClick()
+            End Sub
+        pick.Start()
+        Ctl(Of Button)("btnFixTopoFile").PerformClick()
+        Assert.EndsWith("SupportFiles\systemdemo.ust", Ctl(Of TextBox)("txtFixTopoFile").Text)
+    End Sub
+
+    Private Shared Iterator Function Descendants(parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each d In Descendants(c)
+                Yield d
+            Next
+        Next
+    End Function
+
 End Class
