@@ -98,6 +98,14 @@ Public Class FormJobsTests
     End Sub
 
     <Fact>
+    Public Sub ExecuteRefusesATestplanThatCanNotBeLoaded()
+        Ctl(Of TextBox)("txtSaveTestplan").Text = Path.Combine(Environment.CurrentDirectory, "SupportFiles", "missing.tpa")
+        Dim status = Run("ExecuteCheckBox")
+        Assert.True(Ctl(Of CheckBox)("ExecuteCheckBox").BackColor = Color.Red, status)
+        Assert.Contains("missing.tpa could not be loaded.", status)
+    End Sub
+
+    <Fact>
     Public Sub StressTestRunsFiveTimesOnTheTimer()
         Dim status = Run("CreateTestplanCheckBox", "StressTestCheckBox")
         AssertGreen("StressTestCheckBox", status)
