@@ -45,6 +45,8 @@ namespace TestExecSLEngine
 		/// </summary>
 		public bool LoadTestplan(string Name)
 		{
+			if (ServesEditingModel)
+				return LoadEditingPlan(Name);
 			Raise(s => s.BeforeTestplanLoad(Name));
 			Testplan loaded = string.IsNullOrEmpty(Name) ? new Testplan(this, "") : Objects.Testplan.Read(this, Name);
 			if (loaded == null)
@@ -58,6 +60,8 @@ namespace TestExecSLEngine
 		/// <summary>Drops the loaded testplan; an empty one takes its place.</summary>
 		public bool UnloadTestplan()
 		{
+			if (ServesEditingModel)
+				return UnloadEditingPlan();
 			testplan = Empty();
 			Raise(s => s.AfterTestplanUnload());
 			return true;
@@ -65,13 +69,13 @@ namespace TestExecSLEngine
 
 		public DorveTor.Testplan Testplan
 		{
-			get { return testplan; }
+			get { return editingPlan ?? (DorveTor.Testplan)testplan; }
 			set { testplan = (Testplan)value; }
 		}
 
 		public DorveTor.SymbolTables SymbolTables
 		{
-			get { return testplan.SymbolTables; }
+			get { return editingPlan != null ? new EngSymbolTables(editingPlan) : (DorveTor.SymbolTables)testplan.SymbolTables; }
 			set { testplan.SymbolTables = (SymbolTables)value; }
 		}
 
