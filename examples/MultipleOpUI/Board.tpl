@@ -1,32 +1,33 @@
-<Testplan Name="">
-  <Variant>Default</Variant>
-  <Variant>Normal</Variant>
-  <Variant>Extended</Variant>
-  <Sequence>Main</Sequence>
-  <SymbolTable Name="System">
-    <Symbol Name="SerialNumber" Type="sdtString" Description="" ReferenceTable="" ReferenceName=""></Symbol>
-    <Symbol Name="ModuleType" Type="sdtString" Description="" ReferenceTable="" ReferenceName=""></Symbol>
-  </SymbolTable>
+﻿<?xml version="1.0" encoding="utf-8"?>
+<Testplan Comment="" Version="" Variant="Normal">
+  <Preference DataLogCaptureReport="false" DataLogDirectory="" DataLogEnabled="false" DataLogLevel="1" DataLogSampleRate="0" FailCountLimit="0" HaltOnFailure="false" IgnoreFailures="false" LoopMode="2" ReportExceptions="false" ReportFail="true" ReportPass="true" ThreadingTimeoutBehavior="0" ThreadingMarkNonThreadSafe="false" ThreadingForceSequentialMode="false" MultiUUTEnabled="true" Same="0" />
+  <Topology Layer="system" File="" />
+  <Topology Layer="fixture" File="" />
+  <Position Name="Slot1" XOut="false" />
+  <Position Name="Slot2" XOut="false" />
+  <Position Name="Slot3" XOut="false" />
+  <Position Name="Slot4" XOut="false" />
+  <Variant Name="Extended" Base="Normal" />
   <SymbolTable Name="TestPlanGlobals" />
-  <SymbolTable Name="SequenceLocals" />
-  <SymbolTable Name="SequenceParms" />
-  <SymbolTable Name="InterfaceParms" />
-  <SymbolTable Name="TestStepLocals" />
-  <SymbolTable Name="TestStepParms" />
-  <Statement Text="test Voltage" FileName="" Name="Voltage" Description="" Summary="" Enabled="true" Skip="false" MultiUutControl="UutControlOnce" CurrentUUTView="0" Threaded="false" ThreadLockingMode="0" WaitThreadMaxWaitTime="0" PassFail="false" OnFailBranchTo="" ExecIndXOut="false" ExecIndFail="false" GenerateUniqueDatalogName="false" DatalogTestNameOverride="" CallTestplanName="" CallSequenceName="" SameParameters="false" SameLimits="false">
-    <CallParameters />
-    <Action Name="Measure">
-      <Symbol Name="Volts" Type="CyrelinUnknown" Description="" ReferenceTable="" ReferenceName="">5.0,5.1,7.2,4.9</Symbol>
-      <Limit OutputName="Volts" Type="tpLimitTypeMinMax">
-        <Symbol Name="Low" Type="CyrelinUnknown" Description="" ReferenceTable="" ReferenceName="">4.5</Symbol>
-        <Symbol Name="High" Type="CyrelinUnknown" Description="" ReferenceTable="" ReferenceName="">5.5</Symbol>
-      </Limit>
-    </Action>
-  </Statement>
-  <Preference LoopMode="2" MultiUUTEnabled="true" MultiUUTNumPositions="4" ThreadingTimeoutBehavior="AbortAllThreadsAndRaiseException" ThreadingMarkNonThreadSafe="false" ThreadingForceSequentialMode="false" ReportPass="true" ReportFail="true" ReportExceptions="true" IgnoreFailures="false" HaltOnFailure="false" FailCountLimit="0" DataLogEnabled="false" DataLogLevel="DataLogLevelAll" DataLogSampleRate="0" DataLogDirectory="" DataLogCaptureReport="false" />
-  <MultiUUTPath XOut="false">Slot1</MultiUUTPath>
-  <MultiUUTPath XOut="false">Slot2</MultiUUTPath>
-  <MultiUUTPath XOut="false">Slot3</MultiUUTPath>
-  <MultiUUTPath XOut="false">Slot4</MultiUUTPath>
-  <Revision Comment="" CurrentVersion="" />
+  <SymbolTable Name="System">
+    <Symbol Name="SerialNumber" Type="3" Value="" />
+    <Symbol Name="ModuleType" Type="3" Value="" />
+  </SymbolTable>
+  <Sequence Name="Main">
+    <SymbolTable Name="SequenceLocals" />
+    <SymbolTable Name="SequenceParms" />
+    <SymbolTable Name="InterfaceParms" />
+    <Statement Text="test Voltage" File="" Description="" Summary="" Skip="false" Enabled="true" PassFail="false" OnFailBranchTo="" GenerateUniqueDatalogName="false" DatalogTestNameOverride="" ExecIndFail="false" ExecIndXOut="false" MultiUutControl="0" CurrentUUTView="0" Threaded="false" ThreadLockingMode="0" WaitThreadMaxWaitTime="0" Same="0">
+      <SymbolTable Name="TestStepLocals" />
+      <SymbolTable Name="TestStepParms" />
+      <SymbolTable Name="CallParameters" />
+      <Action Name="EchoString">
+        <Symbol Name="Input" Type="3" Value="5.0,5.1,7.2,4.9" />
+        <Limit Output="Result" Type="0" Variant="Normal">
+          <Symbol Name="Minimum" Type="2" Value="4.5" />
+          <Symbol Name="Maximum" Type="2" Value="5.5" />
+        </Limit>
+      </Action>
+    </Statement>
+  </Sequence>
 </Testplan>

@@ -10,11 +10,8 @@ namespace TestExecSLEngine
 	public partial class EngPlan : Testplan
 	{
 		void ITestplan.Run() => StartRun();
-		void ITestplan.Stop() { if (Active != null) Active.Stop(); }
-		void ITestplan.Abort() { if (Active != null) Active.Stop(true); }
-		void ITestplan.Pause() => throw new NotSupportedException("The stand-in engine runs a testplan through without pausing");
-		void ITestplan.Step() => throw new NotSupportedException("The stand-in engine runs a testplan through without stepping");
-		void ITestplan.Continue() => throw new NotSupportedException("The stand-in engine runs a testplan through without pausing");
+		void ITestplan.Stop() => EndRun(false);
+		void ITestplan.Abort() => EndRun(true);
 		void ITestplan.SendReportMessage(string Message) => Host?.Events.ReportMessage(Message);
 		void ITestplan.ClearReport() => Host?.Events.AdviseClearReport();
 		bool ITestplan.SaveAsPreviousVersion(string Path, object schemaVersion) => Save(Path);
@@ -23,16 +20,15 @@ namespace TestExecSLEngine
 		DorveTor.Preference ITestplan.Preference => Preference;
 		DorveTor.PathCategories ITestplan.PathCategories => PathCategories;
 		DorveTor.Revision ITestplan.Revision => Revision;
-		TestplanHistory ITestplan.History => null;
+		DorveTor.TestplanHistory ITestplan.History => History;
 		bool ITestplan.Threading => Sequences.Any(q => q.List.Any(s => s.Threaded));
 		bool ITestplan.MultiUutTestplan => Preference.MultiUUTEnabled;
 		int ITestplan.ExecutableTestCount => Sequences.Sum(q => q.List.Count(s => s.Kind == EngStatement.Test && !s.Skip && s.Enabled));
-		int ITestplan.CurrentTestCount => CurrentTestCount;
-		string ITestplan.CurrentTestExecuting => CurrentTestExecuting;
 		TestplanState ITestplan.State => (TestplanState)State;
-		public string Name { get => System.IO.Path.GetFileNameWithoutExtension(Path); set { } }
-		internal int CurrentTestCount;
-		internal string CurrentTestExecuting = "";
+		string name;
+		public string Name { get => name ?? System.IO.Path.GetFileNameWithoutExtension(Path); set => name = value; }
+		public int CurrentTestCount { get; internal set; }
+		public string CurrentTestExecuting { get; internal set; } = "";
 	}
 
 	public partial class EngStatements : Statements

@@ -16,9 +16,9 @@ namespace TestExecSLEngine
 		internal readonly List<EngSequence> Sequences = new List<EngSequence>();
 		internal EngSequence Selected;
 		internal EngStatement SelectedStatement;
-		internal readonly EngSymbolTable Globals;
+		internal readonly EngSymbolTable Globals, SystemTable;
 		internal readonly List<EngSymbolTable> Externals = new List<EngSymbolTable>();
-		internal readonly List<KeyValuePair<string, string>> Variants = new List<KeyValuePair<string, string>>();
+		internal readonly List<KeyValuePair<string, string>> VariantList = new List<KeyValuePair<string, string>>();
 		public string SelectedVariant = "Normal";
 		public int State = 1;
 		internal readonly Dictionary<string, EngPlan> Libraries = new Dictionary<string, EngPlan>(StringComparer.OrdinalIgnoreCase);
@@ -26,7 +26,8 @@ namespace TestExecSLEngine
 		public EngPlan()
 		{
 			Globals = new EngSymbolTable(this, "TestPlanGlobals");
-			Variants.Add(new KeyValuePair<string, string>("Normal", ""));
+			SystemTable = new EngSymbolTable(this, "System");
+			VariantList.Add(new KeyValuePair<string, string>("Normal", ""));
 			Selected = CreateSequenceObject("Main");
 		}
 
@@ -70,6 +71,7 @@ namespace TestExecSLEngine
 			yield return st != null ? st.TestStepLocals : new EngSymbolTable(this, "TestStepLocals");
 			yield return st != null ? st.TestStepParms : new EngSymbolTable(this, "TestStepParms");
 			foreach (var e in Externals) yield return e;
+			yield return SystemTable;
 		}
 
 		internal EngSymbol FindSymbol(string table, string name)
@@ -113,21 +115,21 @@ namespace TestExecSLEngine
 
 		public bool AddVariant(string Name, string BaseName)
 		{
-			if (Variants.Any(v => v.Key == Name) || !Variants.Any(v => v.Key == BaseName)) return false;
-			Variants.Add(new KeyValuePair<string, string>(Name, BaseName));
+			if (VariantList.Any(v => v.Key == Name) || !VariantList.Any(v => v.Key == BaseName)) return false;
+			VariantList.Add(new KeyValuePair<string, string>(Name, BaseName));
 			return true;
 		}
 
 		public bool RemoveVariant(string Name)
 		{
-			if (Name == "Normal" || Variants.Any(v => v.Value == Name)) return false;
+			if (Name == "Normal" || VariantList.Any(v => v.Value == Name)) return false;
 			if (SelectedVariant == Name) SelectedVariant = "Normal";
-			return Variants.RemoveAll(v => v.Key == Name) > 0;
+			return VariantList.RemoveAll(v => v.Key == Name) > 0;
 		}
 
 		public bool SelectVariant(string Name)
 		{
-			if (!Variants.Any(v => v.Key == Name)) return false;
+			if (!VariantList.Any(v => v.Key == Name)) return false;
 			SelectedVariant = Name;
 			return true;
 		}

@@ -25,7 +25,11 @@ namespace TestExecSLEngine
 
 		public void SetReference(string refName, string tableName) { ReferenceName = refName ?? ""; ReferenceTable = tableName ?? ""; }
 
-		/// <summary>The value; a reference reads the symbol it names. Structured values come back as copies.</summary>
+		/// <summary>
+		/// The value; a reference reads and writes the symbol it names (a reference whose symbol isn't
+		/// there becomes a plain symbol when written). Structured values come back as copies, arrays as
+		/// they are held, so that an element written goes to the symbol.
+		/// </summary>
 		public object Value
 		{
 			get
@@ -36,9 +40,14 @@ namespace TestExecSLEngine
 					if (target == null) throw new InvalidOperationException("Symbol " + ReferenceTable + "." + ReferenceName + " not found");
 					return target.Value;
 				}
-				return Values.Copy(value);
+				return value is Array ? value : Values.Copy(value);
 			}
-			set { ReferenceName = ""; ReferenceTable = ""; this.value = Values.ToType(Values.Copy(value), Type); }
+			set
+			{
+				var target = IsReference ? Plan?.FindSymbol(ReferenceTable, ReferenceName) : null;
+				if (target != null) { target.Value = value; return; }
+				ReferenceName = ""; ReferenceTable = ""; this.value = Values.ToType(Values.Copy(value), Type);
+			}
 		}
 
 		internal object RawValue { get => value; set => this.value = value; }

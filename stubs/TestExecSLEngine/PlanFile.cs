@@ -34,8 +34,8 @@ namespace TestExecSLEngine
 				p.MultiUUTPaths.List.Select(m => new XElement("Position", new XAttribute("Name", m.Name), new XAttribute("XOut", m.XOut))),
 				plan.PathCategories.Map.SelectMany(kv => kv.Value.List.Select(v => new XElement("Path", new XAttribute("Category", kv.Key), new XAttribute("Value", v)))),
 				plan.Externals.Select(e => new XElement("External", new XAttribute("Name", e.Name))),
-				plan.Variants.Skip(1).Select(v => new XElement("Variant", new XAttribute("Name", v.Key), new XAttribute("Base", v.Value))),
-				Table(plan.Globals.Name, plan.Globals.Symbols),
+				plan.VariantList.Skip(1).Select(v => new XElement("Variant", new XAttribute("Name", v.Key), new XAttribute("Base", v.Value))),
+				Table(plan.Globals.Name, plan.Globals.Symbols), Table(plan.SystemTable.Name, plan.SystemTable.Symbols),
 				plan.Sequences.Select(s => new XElement("Sequence", new XAttribute("Name", s.Name),
 					Table("SequenceLocals", s.SequenceLocals.Symbols), Table("SequenceParms", s.SequenceParms.Symbols),
 					Table("InterfaceParms", s.InterfaceParms.Symbols), s.List.Select(Statement))));
@@ -73,7 +73,8 @@ namespace TestExecSLEngine
 			foreach (var e in root.Elements("External")) plan.AddExternalSymbolTable((string)e.Attribute("Name"));
 			foreach (var v in root.Elements("Variant")) plan.AddVariant((string)v.Attribute("Name"), (string)v.Attribute("Base"));
 			plan.SelectedVariant = (string)root.Attribute("Variant") ?? "Normal";
-			ReadTable(plan, root.Elements("SymbolTable").FirstOrDefault(), plan.Globals.Symbols);
+			ReadTable(plan, TableElement(root, plan.Globals.Name), plan.Globals.Symbols);
+			ReadTable(plan, TableElement(root, plan.SystemTable.Name), plan.SystemTable.Symbols);
 			plan.Sequences.Clear();
 			foreach (var s in root.Elements("Sequence")) plan.CreateSequence((string)s.Attribute("Name"));
 			foreach (var s in root.Elements("Sequence"))

@@ -4,7 +4,7 @@ using System;
 using System.Collections.Generic;
 using DorveTor;
 
-namespace TestExecSLEngine.Objects
+namespace TestExecSLEngine
 {
 	public partial class Security : DorveTor.Security
 	{
@@ -37,7 +37,36 @@ namespace TestExecSLEngine.Objects
 		}
 	}
 
-	public partial class RegisteredTestplans : NamedList<RegisteredTestplan>, DorveTor.RegisteredTestplans
+	/// <summary>Registered items in order, found by 1-based position or by name; a name that isn't there is an error.</summary>
+	public class Registered<T>
+	{
+		private readonly List<T> items = new List<T>();
+		private readonly Func<T, string> nameOf;
+
+		public Registered(Func<T, string> nameOf)
+		{
+			this.nameOf = nameOf;
+		}
+
+		public int Count { get { return items.Count; } }
+
+		public T Get(object index)
+		{
+			string name = index as string;
+			int position = name == null ? Convert.ToInt32(index) : items.FindIndex(i => string.Equals(nameOf(i), name, StringComparison.OrdinalIgnoreCase)) + 1;
+			if (position < 1 || position > items.Count)
+				throw new ArgumentException("No item " + index + " in the collection", "index");
+			return items[position - 1];
+		}
+
+		protected T Insert(T item)
+		{
+			items.Add(item);
+			return item;
+		}
+	}
+
+	public partial class RegisteredTestplans : Registered<RegisteredTestplan>, DorveTor.RegisteredTestplans
 	{
 		public RegisteredTestplans() : base(t => t.Path)
 		{
@@ -48,7 +77,7 @@ namespace TestExecSLEngine.Objects
 
 		public RegisteredTestplan Add(string path, string defaultVariant)
 		{
-			return Insert(0, new RegisteredTestplan(path, defaultVariant));
+			return Insert(new RegisteredTestplan(path, defaultVariant));
 		}
 	}
 
@@ -65,7 +94,7 @@ namespace TestExecSLEngine.Objects
 	}
 
 	/// <summary>The registered UUT types by name; each names the registered testplan (1-based) that tests it.</summary>
-	public partial class RegisteredUUTs : NamedList<RegisteredUUT>, DorveTor.RegisteredUUTs
+	public partial class RegisteredUUTs : Registered<RegisteredUUT>, DorveTor.RegisteredUUTs
 	{
 		public RegisteredUUTs() : base(u => u.Name)
 		{
@@ -76,7 +105,7 @@ namespace TestExecSLEngine.Objects
 
 		public RegisteredUUT Add(string name, string description, int testplanIndex)
 		{
-			return Insert(0, new RegisteredUUT(name, description, testplanIndex));
+			return Insert(new RegisteredUUT(name, description, testplanIndex));
 		}
 	}
 

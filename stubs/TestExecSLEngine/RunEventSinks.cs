@@ -1,4 +1,4 @@
-// Stand-in for the test executive engine's run events: what a run of the editing object model tells
+// Stand-in for the test executive engine's run events: what a testplan's run tells
 // (IRunEvents) goes to every sink connected to the control's DTestExecSLEvents (002), plain and Ex
 // forms in the engine's order.
 using System;
@@ -23,6 +23,8 @@ namespace TestExecSLEngine
 		public void AfterSubSequenceEnd(string seqName, string fileName) => Each(s => s.AfterSubSequenceEnd(seqName, fileName));
 		public void UserDefinedMessage(int id, string message) => Each(s => s.UserDefinedMessage(id, message));
 		public void ReportMessage(string message) => Each(s => s.ReportMessage(message));
+		public void ReportMessageEx1(string message, int position) => Each(s => s.ReportMessageEx1(message, position));
+		public void AfterTestplanPause(int state, string testName) => Each(s => s.AfterTestplanPause((TestplanState)state, testName));
 		public void AdviseUpdate() => Each(s => s.AdviseUpdate());
 		public void AfterTestplanStop(int state) => Each(s => s.AfterTestplanStop((TestplanState)state));
 	}

@@ -1,6 +1,8 @@
 // Stand-in for the test executive engine's run of a testplan: walks the statements of the main
 // sequence (loops, conditions, calls, branches on failure), runs each test's actions plainly from
-// the values given, judges the limits and reports what happens through the events, in order.
+// the values given, judges the limits (at each UUT position of a multi-UUT testplan) and reports
+// what happens through the events, in order. A pause takes hold between statements of the main
+// sequence; Continue and Step take the run on from there.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -23,6 +25,8 @@ namespace TestExecSLEngine
 		void AfterSubSequenceEnd(string seqName, string fileName);
 		void UserDefinedMessage(int id, string message);
 		void ReportMessage(string message);
+		void ReportMessageEx1(string message, int position);
+		void AfterTestplanPause(int state, string testName);
 		void AdviseUpdate();
 		void AfterTestplanStop(int state);
 	}
@@ -51,17 +55,50 @@ namespace TestExecSLEngine
 			if (Active != null) return;
 			var runner = Active = new Runner(this, Host.Events, Host.TestEventsEnabled, Host.AdviseUpdateEventEnabled, Host.AdviseUpdateInterval);
 			State = Runner.Running;
-			SendOrPostCallback go = _ => { try { runner.Run(++runs); } finally { Active = null; } };
+			Go(() => runner.Run(++runs));
+		}
+
+		void Go(Func<int> run)
+		{
+			SendOrPostCallback go = _ => { try { run(); } finally { if (State != Runner.Paused) Active = null; } };
 			var context = SynchronizationContext.Current;
 			if (context != null && context.GetType() != typeof(SynchronizationContext)) context.Post(go, null);
 			else go(null);
+		}
+
+		/// <summary>Pauses a running plan before its next statement.</summary>
+		public void Pause()
+		{
+			if (Active == null || State != Runner.Running) return;
+			State = Runner.Paused;
+			Host.Events.AfterTestplanPause(Runner.Paused, CurrentTestExecuting);
+		}
+
+		/// <summary>Takes a paused run on: to its end, or (stepping) to the end of the next test.</summary>
+		void Resume(int state)
+		{
+			if (Active == null || State != Runner.Paused) return;
+			var runner = Active;
+			State = state;
+			Go(runner.Resume);
+		}
+
+		void DorveTor.ITestplan.Continue() => Resume(Runner.Running);
+		void DorveTor.ITestplan.Step() => Resume(Runner.StepPause);
+
+		/// <summary>Ends the run after the test in progress; a paused run ends at once.</summary>
+		void EndRun(bool abort)
+		{
+			if (Active == null) return;
+			Active.Stop(abort);
+			Resume(Runner.Running);
 		}
 	}
 
 	public class Runner
 	{
 		// 001's TestplanState numbers.
-		public const int NotRun = 1, Running = 2, Abort = 7, Stopped = 8, Passed = 9, Failed = 10, Exception = 11;
+		public const int NotRun = 1, Running = 2, Paused = 3, StepPause = 5, Abort = 7, Stopped = 8, Passed = 9, Failed = 10, Exception = 11;
 
 		readonly EngPlan plan;
 		readonly IRunEvents events;
@@ -69,6 +106,8 @@ namespace TestExecSLEngine
 		readonly int updateInterval;
 		DateTime lastUpdate = DateTime.MinValue;
 		bool failed, aborted, stopped, halted;
+		EngSequence selected;
+		int depth, pausedAt = -1;
 		readonly Dictionary<string, object> instances = new Dictionary<string, object>();
 		internal readonly HashSet<string> Connected = new HashSet<string>();
 
@@ -78,17 +117,29 @@ namespace TestExecSLEngine
 			this.updateInterval = adviseUpdate ? Math.Max(updateInterval, 0) : -1;
 		}
 
-		/// <summary>Runs the main sequence and returns the state it stopped in.</summary>
+		/// <summary>Runs the main sequence and returns the state it stopped (or paused) in.</summary>
 		public int Run(int count)
 		{
-			var selected = plan.Selected;
+			selected = plan.Selected;
 			plan.State = Running;
+			plan.CurrentTestCount = 0;
+			plan.ResetUutStates();
+			events.AdviseClearReport();
+			events.BeforeTestplanBegin(count);
+			pausedAt = 0;
+			return Resume();
+		}
+
+		/// <summary>Runs the main sequence from where it paused.</summary>
+		internal int Resume()
+		{
 			int state;
 			try
 			{
-				events.AdviseClearReport();
-				events.BeforeTestplanBegin(count);
-				RunSequence(plan, plan.Sequences.First());
+				int from = pausedAt;
+				pausedAt = -1;
+				RunSequence(plan, plan.Sequences.First(), from);
+				if (pausedAt >= 0) return Paused;
 				state = aborted ? Abort : halted ? Stopped : failed ? Failed : Passed;
 			}
 			catch (System.Exception ex)
@@ -100,6 +151,7 @@ namespace TestExecSLEngine
 			plan.SelectedStatement = null;
 			if (updateInterval >= 0) events.AdviseUpdate();
 			plan.State = state;
+			if (state == Passed || state == Failed) plan.CountUuts();
 			events.AfterTestplanStop(state);
 			return state;
 		}
@@ -109,21 +161,29 @@ namespace TestExecSLEngine
 		/// <summary>Ends the run after the test in progress; an abort ends it as aborted.</summary>
 		internal void Stop(bool abort = false) { if (abort) aborted = true; else stopped = halted = true; }
 
-		void RunSequence(EngPlan owner, EngSequence seq)
+		void RunSequence(EngPlan owner, EngSequence seq, int from = 0)
 		{
 			var before = owner.Selected;
 			var running = plan.RunningSequence;
 			owner.Selected = plan.RunningSequence = seq;
-			try { Walk(owner, seq.List, 0, seq.List.Count); }
+			try { Walk(owner, seq.List, from, seq.List.Count); }
 			finally { owner.Selected = before; plan.RunningSequence = running; }
 		}
 
 		/// <summary>Runs the statements from..to-1; a failed test may branch to another statement of the same list.</summary>
 		void Walk(EngPlan owner, List<EngStatement> list, int from, int to)
 		{
+			depth++;
+			try { WalkFrom(owner, list, from, to); }
+			finally { depth--; }
+		}
+
+		void WalkFrom(EngPlan owner, List<EngStatement> list, int from, int to)
+		{
 			int i = from;
 			while (i < to && !Ended)
 			{
+				if (depth == 1 && plan.State == Paused) { pausedAt = i; return; }
 				var st = list[i];
 				if (st.Skip || !st.Enabled)
 				{
@@ -133,7 +193,13 @@ namespace TestExecSLEngine
 				switch (st.Kind)
 				{
 					case EngStatement.Test:
-						if (!RunTest(owner, st))
+						bool passed = RunTest(owner, st);
+						if (plan.State == StepPause)
+						{
+							plan.State = Paused;
+							events.AfterTestplanPause(StepPause, st.Name);
+						}
+						if (!passed)
 						{
 							if (!st.PassFail) failed = true;
 							string to2 = st.OnFailBranchTo;
@@ -290,6 +356,8 @@ namespace TestExecSLEngine
 			string seq = owner.Selected.Name;
 			if (testEvents) events.BeforeTestBegin(st.Name, seq, owner.Path);
 			bool pass = true;
+			var positions = plan.PositionsToTest();
+			var failedAt = new bool[positions.DefaultIfEmpty().Max() + 1];
 			foreach (var action in st.Actions.List)
 			{
 				Dictionary<string, object> outputs;
@@ -301,13 +369,26 @@ namespace TestExecSLEngine
 					continue;
 				}
 				if (aborted) break;
-				foreach (var limit in action.Limits.Visible)
+				foreach (int position in positions)
 				{
-					bool ok = outputs.TryGetValue(limit.OutputName, out var v) && limit.Passes(v);
-					if (!ok && owner.Preference.ReportFail) events.ReportMessage(st.Name + ": " + limit.OutputName + " = " + Values.ToText(v) + " failed");
-					if (ok && owner.Preference.ReportPass) events.ReportMessage(st.Name + ": " + limit.OutputName + " = " + Values.ToText(v) + " passed");
-					pass &= ok;
+					plan.UutPosition = position;
+					foreach (var limit in action.Limits.Visible)
+					{
+						bool ok = outputs.TryGetValue(limit.OutputName, out var v) && limit.Passes(v = AtPosition(v, position));
+						string message = st.Name + ": " + limit.OutputName + " = " + Values.ToText(v) + (ok ? " passed" : " failed");
+						if (ok ? owner.Preference.ReportPass : owner.Preference.ReportFail)
+						{
+							events.ReportMessage(message);
+							events.ReportMessageEx1(message + "\r\n", position);
+						}
+						failedAt[position] |= !ok;
+					}
 				}
+			}
+			foreach (int position in positions)
+			{
+				plan.SetUutState(position, !failedAt[position]);
+				pass &= !failedAt[position];
 			}
 			plan.CurrentTestCount++;
 			if (testEvents) events.AfterTestDone(st.Name, seq, owner.Path);
@@ -317,6 +398,14 @@ namespace TestExecSLEngine
 				events.AdviseUpdate();
 			}
 			return pass;
+		}
+
+		/// <summary>The value measured at the position: one of a list given per position (separated by commas), else the value.</summary>
+		static object AtPosition(object value, int position)
+		{
+			if (position == 0 || !(value is string text) || !text.Contains(",")) return value;
+			string[] values = text.Split(',');
+			return values[Math.Min(Math.Max(position - 1, 0), values.Length - 1)];
 		}
 
 		Dictionary<string, object> RunAction(EngPlan owner, EngAction action)

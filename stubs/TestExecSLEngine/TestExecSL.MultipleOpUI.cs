@@ -1,15 +1,14 @@
 // Part of the engine stand-in (stubs/TestExecSLEngine): what the multi-UUT operator program (009) needs
 // of the engine: its preferences file (users, registered testplans and UUT types), the testplan's
-// variants, the UUT symbols of a multi-UUT testplan, and the tests' results at each UUT position. A
-// test's result comes from its actions' limits: the action's output symbol holds the measured value
-// (one value, or one per position separated by commas) and the limit's Low and High symbols the bounds.
+// variants and history, the UUT symbols of a multi-UUT testplan, and the tests' results at each UUT
+// position (the run judges each position's limits, see Runner).
 using System;
 using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Linq;
 using System.Xml.Linq;
-using TestExecSLEngine.Objects;
+using DorveTor;
 
 namespace TestExecSLEngine
 {
@@ -31,17 +30,13 @@ namespace TestExecSLEngine
 				((RegisteredUUTs)RegisteredUUTs).Add((string)uut.Attribute("Name"), (string)uut.Attribute("Description") ?? "", (int)uut.Attribute("Testplan"));
 		}
 	}
-}
 
-namespace TestExecSLEngine.Objects
-{
-	using DorveTor;
-
-	public partial class Testplan
+	public partial class EngPlan
 	{
-		public TestplanVariants Variants { get { return new TestplanVariants(variants); } }
+		public TestplanVariants Variants => new TestplanVariants(VariantList.Select(v => v.Key).ToList());
+		public TestplanHistory History { get; } = new TestplanHistory();
 
-		private SymbolTable Locals { get { return SymbolTables["SequenceLocals"]; } }
+		private EngSymbols Locals => Sequences.First().SequenceLocals.Symbols;
 
 		/// <summary>
 		/// Declares the symbols the engine keeps for the UUT: its serial number and type, and for a
@@ -50,24 +45,24 @@ namespace TestExecSLEngine.Objects
 		/// </summary>
 		internal void DeclareUutSymbols()
 		{
-			Declare(SymbolTables["System"], "SerialNumber", SymbolDataType.CyreLinString, "");
-			Declare(SymbolTables["System"], "ModuleType", SymbolDataType.CyreLinString, "");
-			if (!MultiUutTestplan)
+			Declare(SystemTable.Symbols, "SerialNumber", SymType.String, "");
+			Declare(SystemTable.Symbols, "ModuleType", SymType.String, "");
+			if (!Preference.MultiUUTEnabled)
 				return;
-			MultiUUTPath[] paths = Preference.MultiUUTPaths.All.ToArray();
-			Declare(Locals, "UutMinPosId", SymbolDataType.CyreLinInt32, 1);
-			Declare(Locals, "UutMaxPosId", SymbolDataType.CyreLinInt32, paths.Length);
-			Declare(Locals, "UutPosId", SymbolDataType.CyreLinInt32, 1);
-			Declare(Locals, "UutPosNames", SymbolDataType.CyreLinStringArray, PositionArray(paths.Select(p => p.Name)));
-			Declare(Locals, "UutSerialNumbers", SymbolDataType.CyreLinStringArray, PositionArray(paths.Select(p => "")));
-			Declare(Locals, "UutXoutFlags", SymbolDataType.CyreLinInt32Array, PositionArray(paths.Select(p => p.XOut ? 1 : 0)));
-			Declare(Locals, "UutTestingStates", SymbolDataType.CyreLinInt32Array, PositionArray(paths.Select(p => (int)TestplanState.TestplanNotRun)));
+			var paths = Preference.MultiUUTPaths.List;
+			Declare(Locals, "UutMinPosId", SymType.Int32, 1);
+			Declare(Locals, "UutMaxPosId", SymType.Int32, paths.Count);
+			Declare(Locals, "UutPosId", SymType.Int32, 1);
+			Declare(Locals, "UutPosNames", SymType.StringArray, PositionArray(paths.Select(p => p.Name)));
+			Declare(Locals, "UutSerialNumbers", SymType.StringArray, PositionArray(paths.Select(p => "")));
+			Declare(Locals, "UutXoutFlags", SymType.Int32Array, PositionArray(paths.Select(p => p.XOut ? 1 : 0)));
+			Declare(Locals, "UutTestingStates", SymType.Int32Array, PositionArray(paths.Select(p => (int)TestplanState.TestplanNotRun)));
 		}
 
-		private static void Declare(SymbolTable table, string name, SymbolDataType type, object value)
+		private static void Declare(EngSymbols symbols, string name, int type, object value)
 		{
-			if (table.Symbols.Find(name) == null)
-				table.Symbols.Add(name, type).Value = value;
+			if (symbols.Item(name) == null)
+				symbols.Add(name, type).Value = value;
 		}
 
 		private static Array PositionArray<T>(IEnumerable<T> values)
@@ -79,64 +74,57 @@ namespace TestExecSLEngine.Objects
 			return array;
 		}
 
-		/// <summary>
-		/// Runs the test at each position to test (every X-out flag of 0, or the one UUT), reports
-		/// each measurement and keeps each position's testing state.
-		/// </summary>
-		partial void ExecuteActions(Statement statement, ref bool failed)
+		private Array UutArray(string name)
 		{
-			if (!MultiUutTestplan)
-			{
-				failed |= !Measure(statement, 0);
-				return;
-			}
 			DeclareUutSymbols();
-			Array flags = (Array)Locals.Symbols["UutXoutFlags"].Value;
-			Array states = (Array)Locals.Symbols["UutTestingStates"].Value;
-			if (CurrentTestCount == 0)
-				for (int position = states.GetLowerBound(0); position <= states.GetUpperBound(0); position++)
-					states.SetValue((int)TestplanState.TestplanNotRun, position);
-			for (int position = flags.GetLowerBound(0); position <= flags.GetUpperBound(0); position++)
-			{
-				if (Convert.ToInt32(flags.GetValue(position)) != 0)
-					continue;
-				Locals.Symbols["UutPosId"].Value = position;
-				bool passed = Measure(statement, position);
-				failed |= !passed;
-				if (!passed || Convert.ToInt32(states.GetValue(position)) != (int)TestplanState.TestplanFailed)
-					states.SetValue(passed ? (int)TestplanState.TestplanPassed : (int)TestplanState.TestplanFailed, position);
-			}
+			return (Array)Locals.Item(name).Value;
 		}
 
-		/// <summary>The UUTs the run ended with the result: each position's testing state, or the one UUT's.</summary>
+		/// <summary>The positions a test runs at: each one whose X-out flag is 0, or 0 for the one UUT.</summary>
+		internal List<int> PositionsToTest()
+		{
+			if (!Preference.MultiUUTEnabled)
+				return new List<int> { 0 };
+			Array flags = UutArray("UutXoutFlags");
+			return Enumerable.Range(flags.GetLowerBound(0), flags.Length).Where(p => Convert.ToInt32(flags.GetValue(p)) == 0).ToList();
+		}
+
+		internal int UutPosition
+		{
+			set { if (value > 0) Locals.Item("UutPosId").Value = value; }
+		}
+
+		internal void ResetUutStates()
+		{
+			if (!Preference.MultiUUTEnabled)
+				return;
+			Array states = UutArray("UutTestingStates");
+			for (int position = states.GetLowerBound(0); position <= states.GetUpperBound(0); position++)
+				states.SetValue((int)TestplanState.TestplanNotRun, position);
+		}
+
+		/// <summary>Keeps a position's testing state: a failure stays failed for the rest of the run.</summary>
+		internal void SetUutState(int position, bool passed)
+		{
+			if (!Preference.MultiUUTEnabled)
+				return;
+			Array states = UutArray("UutTestingStates");
+			if (!passed || Convert.ToInt32(states.GetValue(position)) != (int)TestplanState.TestplanFailed)
+				states.SetValue(passed ? (int)TestplanState.TestplanPassed : (int)TestplanState.TestplanFailed, position);
+		}
+
+		/// <summary>Counts the UUTs of a finished run in the history: each position's testing state, or the one UUT's.</summary>
+		internal void CountUuts()
+		{
+			History.PassedUUTCount += UutsWith(TestplanState.TestplanPassed);
+			History.FailedUUTCount += UutsWith(TestplanState.TestplanFailed);
+		}
+
 		private int UutsWith(TestplanState result)
 		{
-			if (!MultiUutTestplan)
-				return State == result ? 1 : 0;
-			DeclareUutSymbols();
-			return ((Array)Locals.Symbols["UutTestingStates"].Value).Cast<object>().Count(s => Convert.ToInt32(s) == (int)result);
-		}
-
-		/// <summary>Checks each limit of the test's actions at the position; true when all are met.</summary>
-		private bool Measure(Statement statement, int position)
-		{
-			bool passed = true;
-			foreach (Action action in statement.Actions.All)
-				foreach (Limit limit in action.Limits.All)
-				{
-					string[] values = Convert.ToString(action.Symbols[limit.OutputName].Value, CultureInfo.InvariantCulture).Split(',');
-					double value = Number(values[Math.Min(Math.Max(position - 1, 0), values.Length - 1)]);
-					bool met = value >= Number(limit.Symbols["Low"].Value) && value <= Number(limit.Symbols["High"].Value);
-					passed &= met;
-					string message = statement.Name + ": " + limit.OutputName + " = " + value.ToString(CultureInfo.InvariantCulture) + (met ? " passed" : " failed") + "\r\n";
-					engine.Raise(s => s.ReportMessageEx1(message, position));
-				}
-			return passed;
-		}
-
-		private static double Number(object value)
-		{
-			return Convert.ToDouble(value, CultureInfo.InvariantCulture);
+			if (!Preference.MultiUUTEnabled)
+				return State == (int)result ? 1 : 0;
+			return UutArray("UutTestingStates").Cast<object>().Count(s => Convert.ToInt32(s) == (int)result);
 		}
 	}
 
@@ -152,5 +140,19 @@ namespace TestExecSLEngine.Objects
 
 		public int Count { get { return variants.Count; } }
 		public string this[object index] { get { return variants[Convert.ToInt32(index) - 1]; } }
+	}
+
+	/// <summary>How many UUTs the testplan's runs have tested, passed and failed.</summary>
+	public class TestplanHistory : DorveTor.TestplanHistory
+	{
+		public int PassedUUTCount { get; internal set; }
+		public int FailedUUTCount { get; internal set; }
+		public int TestedUUTCount { get { return PassedUUTCount + FailedUUTCount; } }
+
+		public void ClearHistory()
+		{
+			PassedUUTCount = 0;
+			FailedUUTCount = 0;
+		}
 	}
 }

@@ -7,30 +7,22 @@ using System;
 using System.Runtime.InteropServices;
 using ComTypes = System.Runtime.InteropServices.ComTypes;
 using HPTestExecSL;
-using TestExecSLEngine.Objects;
 
 namespace TestExecSLEngine
 {
 	[Guid("E359DAFB-BCDA-11D0-8873-080009B1F340")]
 	[ClassInterface(ClassInterfaceType.None)]
-	public partial class TestExecSL : DTestExecSL, ComTypes.IConnectionPointContainer
+	public partial class TestExecSL : DTestExecSL, ComTypes.IConnectionPointContainer, IEngineHost
 	{
 		private readonly ConnectionPoint<DTestExecSLEvents> events;
-		private Testplan testplan;
+		private EngPlan testplan;
+		private IRunEvents runEvents;
 
 		public TestExecSL()
 		{
 			events = new ConnectionPoint<DTestExecSLEvents>(this);
 			ReadPreferences();
-			testplan = Empty();
-		}
-
-		/// <summary>What stands while no testplan is loaded.</summary>
-		private Testplan Empty()
-		{
-			Testplan none = new Testplan(this, "");
-			none.State = DorveTor.TestplanState.NoTestplan;
-			return none;
+			testplan = new EngPlan { Host = this, State = (int)DorveTor.TestplanState.NoTestplan };
 		}
 
 		/// <summary>Raises one event on every advised sink.</summary>
@@ -39,44 +31,48 @@ namespace TestExecSLEngine
 			events.Raise(fire);
 		}
 
+		public IRunEvents Events => runEvents ?? (runEvents = new RunEventSinks(Raise));
+
 		/// <summary>
-		/// Loads the testplan at the path, or a new empty one for an empty path. A path that names no
-		/// testplan file leaves the loaded one in place and returns false.
+		/// Loads the testplan file, or a new empty testplan for an empty name. A path that holds no
+		/// testplan leaves the loaded one in place and returns false.
 		/// </summary>
 		public bool LoadTestplan(string Name)
 		{
-			if (ServesEditingModel)
-				return LoadEditingPlan(Name);
 			Raise(s => s.BeforeTestplanLoad(Name));
-			Testplan loaded = string.IsNullOrEmpty(Name) ? new Testplan(this, "") : Objects.Testplan.Read(this, Name);
-			if (loaded == null)
-				return false;
-			testplan = loaded;
-			loaded.DeclareUutSymbols();
+			EngPlan plan;
+			if (string.IsNullOrEmpty(Name))
+				plan = new EngPlan();
+			else
+			{
+				try { plan = PlanFile.Load(Name); }
+				catch (Exception) { return false; }
+			}
+			plan.Host = this;
+			testplan = plan;
+			plan.DeclareUutSymbols();
 			Raise(s => s.AfterTestplanLoad(Name));
 			return true;
 		}
 
-		/// <summary>Drops the loaded testplan; an empty one takes its place.</summary>
+		/// <summary>An unloaded control holds an empty plan in the NoTestplan state.</summary>
 		public bool UnloadTestplan()
 		{
-			if (ServesEditingModel)
-				return UnloadEditingPlan();
-			testplan = Empty();
+			testplan = new EngPlan { Host = this, State = (int)DorveTor.TestplanState.NoTestplan };
 			Raise(s => s.AfterTestplanUnload());
 			return true;
 		}
 
 		public DorveTor.Testplan Testplan
 		{
-			get { return editingPlan ?? (DorveTor.Testplan)testplan; }
-			set { testplan = (Testplan)value; }
+			get { return testplan; }
+			set { testplan = (EngPlan)value; }
 		}
 
 		public DorveTor.SymbolTables SymbolTables
 		{
-			get { return editingPlan != null ? new EngSymbolTables(editingPlan) : (DorveTor.SymbolTables)testplan.SymbolTables; }
-			set { testplan.SymbolTables = (SymbolTables)value; }
+			get { return new EngSymbolTables(testplan); }
+			set { throw new NotSupportedException("SymbolTables"); }
 		}
 
 		/// <summary>The engine's security and registrations, holding what the host adds to them.</summary>

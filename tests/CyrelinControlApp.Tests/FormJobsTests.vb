@@ -11,8 +11,6 @@ Public Class FormJobsTests
     Private ReadOnly form As FrmExampleCyrelinCtlApp
 
     Public Sub New()
-        ' What the program's .exe.config sets: the engine serves the object model that builds testplans.
-        AppDomain.CurrentDomain.SetData("TestExecSLEngine.ObjectModel", "Editing")
         ' The program runs from its install folder, <InstallDir>\Examples\CyrelinControlApp\bin.
         Environment.CurrentDirectory = Path.Combine(Path.GetDirectoryName(Me.GetType().Assembly.Location), "Examples", "CyrelinControlApp", "bin")
         form = New FrmExampleCyrelinCtlApp()
@@ -23,7 +21,6 @@ Public Class FormJobsTests
         form.Close()
         form.Dispose()
         Environment.CurrentDirectory = startDir
-        AppDomain.CurrentDomain.SetData("TestExecSLEngine.ObjectModel", Nothing)
     End Sub
 
     Private Function Ctl(Of T As Control)(name As String) As T

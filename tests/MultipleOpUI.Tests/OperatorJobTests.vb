@@ -22,7 +22,7 @@ Public Class OperatorJobTests
         WriteTestplan("Board.tpl", 4, "5.0,5.1,7.2,4.9")
         WriteTestplan("Single.tpl", 1, "5.0")
         File.WriteAllText("Preferences.upf", "<Preferences><User Name='op' Password='pw'/>" &
-            "<RegisteredTestplan Path='Board.tpl' DefaultVariant='Normal'/><RegisteredTestplan Path='Single.tpl' DefaultVariant='Default'/>" &
+            "<RegisteredTestplan Path='Board.tpl' DefaultVariant='Normal'/><RegisteredTestplan Path='Single.tpl' DefaultVariant='Normal'/>" &
             "<RegisteredUUT Name='BRD0001' Description='Board' Testplan='1'/><RegisteredUUT Name='SGL0001' Description='Single' Testplan='2'/></Preferences>")
         mMessageBoxes.Start()
         Forms.frmMain.Show()
@@ -40,23 +40,24 @@ Public Class OperatorJobTests
         Directory.Delete(msStation, True)
     End Sub
 
-    ''' <summary>A testplan with two tests measuring Volts (one value per position) against 4.5 to 5.5.</summary>
+    ''' <summary>A testplan with two tests measuring a voltage (one value per position) against 4.5 to 5.5.</summary>
     Private Shared Sub WriteTestplan(ByVal sPath As String, ByVal nPositions As Integer, ByVal sVolts As String)
         Dim engine As New TestExecSLEngine.TestExecSL()
         engine.LoadTestplan("")
-        Dim plan As TestExecSLEngine.Objects.Testplan = engine.Testplan
-        plan.AddVariant("Normal", "Default")
-        plan.AddVariant("Extended", "Default")
+        Dim plan As TestExecSLEngine.EngPlan = engine.Testplan
+        plan.AddVariant("Extended", "Normal")
+        plan.Preference.ReportPass = True
+        plan.Preference.ReportFail = True
         If nPositions > 1 Then plan.Preference.ConfigureMultiUUT(nPositions)
-        For Each uutPath In plan.Preference.MultiUUTPaths.All
-            uutPath.Name = "Slot" & (plan.Preference.MultiUUTPaths.All.ToList().IndexOf(uutPath) + 1)
+        For nPosition As Integer = 1 To plan.Preference.MultiUUTPaths.Count
+            plan.Preference.MultiUUTPaths.Item(nPosition).Name = "Slot" & nPosition
         Next
         For Each sTest As String In {"Supply", "Output"}
-            Dim action = plan.Statements.Add(0, "test " & sTest).Actions.Add(0, "Measure")
-            action.Symbols("Volts").Value = sVolts
-            Dim limit = action.Limits.Add("Volts", DorveTor.LimitType.LimitMinMax)
-            limit.Symbols("Low").Value = "4.5"
-            limit.Symbols("High").Value = "5.5"
+            Dim action = plan.Statements.Add(0, "test " & sTest).Actions.Add(0, "EchoString")
+            action.Symbols.Item("Input").Value = sVolts
+            Dim limit = action.Limits.Add("Result", DorveTor.LimitType.LimitMinMax)
+            limit.Symbols.Item("Minimum").Value = 4.5
+            limit.Symbols.Item("Maximum").Value = 5.5
         Next
         plan.Save(sPath)
     End Sub
@@ -77,22 +78,24 @@ Public Class OperatorJobTests
         End Get
     End Property
 
-    Private Shared ReadOnly Property Plan() As TestExecSLEngine.Objects.Testplan
+    Private Shared ReadOnly Property Plan() As TestExecSLEngine.EngPlan
         Get
             Return Main.TestExecSL1.Testplan
         End Get
     End Property
 
     Private Shared Function Locals(ByVal sName As String, ByVal nPosition As Integer) As Object
-        Return Plan.SymbolTables("SequenceLocals").Symbols(sName).Value.GetValue(nPosition)
+        Return Main.TestExecSL1.SymbolTables("SequenceLocals").Symbols(sName).Value.GetValue(nPosition)
     End Function
 
     Private Shared Sub Raise(ByVal target As Object, ByVal sMethod As String, ByVal args As EventArgs)
         target.GetType().GetMethod(sMethod, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {args})
     End Sub
 
+    ''' <summary>Presses the key; a run it starts goes on from the message loop, as the engine's run does.</summary>
     Private Shared Sub Press(ByVal key As Keys)
         Raise(Main, "OnKeyDown", New KeyEventArgs(key))
+        Application.DoEvents()
     End Sub
 
     Private Shared Sub LoadBoard()
@@ -127,7 +130,7 @@ Public Class OperatorJobTests
     Public Sub ABarCodeLoadsTheTestplanOfItsUutAndAWrongLengthIsRefused()
         Main.HandleBarCode("SGL0001")
         Assert.Equal(1, Forms.frmErrorDialog.ErrorCount)
-        Assert.Equal(DorveTor.TestplanState.NoTestplan, Plan.State)
+        Assert.Equal(DorveTor.TestplanState.NoTestplan, CType(Plan.State, DorveTor.TestplanState))
         Main.HandleBarCode("SGL0001123456789")
         Assert.EndsWith("Single.tpl", Plan.Path)
         Assert.Equal("123456789", Main.txtUutSn(1).Text)
@@ -187,7 +190,7 @@ Public Class OperatorJobTests
         LoadBoard()
         Press(Keys.F5)
         Main.optReport(3).Checked = True
-        Assert.Contains("Volts = 7.2 failed", Main.rtbReport.Text)
+        Assert.Contains("Result = 7.2 failed", Main.rtbReport.Text)
         Assert.DoesNotContain("5.1", Main.rtbReport.Text)
     End Sub
 
@@ -198,11 +201,11 @@ Public Class OperatorJobTests
         AddHandler Main.TestExecSL1.AfterTestDone, stopAfterTest
         Press(Keys.F5)
         RemoveHandler Main.TestExecSL1.AfterTestDone, stopAfterTest
-        Assert.Equal(DorveTor.TestplanState.TestplanStopped, Plan.State)
+        Assert.Equal(DorveTor.TestplanState.TestplanStopped, CType(Plan.State, DorveTor.TestplanState))
         Assert.Equal(1, Plan.CurrentTestCount)
         AddHandler Main.TestExecSL1.AfterTestDone, Sub() Press(Keys.F7 Or Keys.Shift)
         Press(Keys.F5)
-        Assert.Equal(DorveTor.TestplanState.TestplanAbort, Plan.State)
+        Assert.Equal(DorveTor.TestplanState.TestplanAbort, CType(Plan.State, DorveTor.TestplanState))
         Assert.Equal("Aborted", Main.rtbSystemStatus.Text)
         Assert.True(Main.cmdRun.Enabled)
     End Sub
@@ -214,11 +217,11 @@ Public Class OperatorJobTests
         AddHandler Main.TestExecSL1.AfterTestDone, pause
         Press(Keys.F5)
         RemoveHandler Main.TestExecSL1.AfterTestDone, pause
-        Assert.Equal(DorveTor.TestplanState.TestplanPaused, Plan.State)
+        Assert.Equal(DorveTor.TestplanState.TestplanPaused, CType(Plan.State, DorveTor.TestplanState))
         Assert.Equal("&Continue", Main.cmdRun.Text)
         Assert.Contains("Supply", Main.rtbReport.Text)
         Press(Keys.F5)
-        Assert.Equal(DorveTor.TestplanState.TestplanPassed, Plan.State)
+        Assert.Equal(DorveTor.TestplanState.TestplanPassed, CType(Plan.State, DorveTor.TestplanState))
         Assert.Equal("Passed", Main.rtbUutStatus(1).Text)
     End Sub
 
