@@ -122,7 +122,6 @@ namespace TestExecSLEngine
 		public string Name { get; set; }
 		public EngSymbols Symbols { get; }
 		public EngSymbolTable(EngPlan plan, string name) { Name = name; Symbols = new EngSymbols(plan); }
-		public EngSymbolTable(string name, EngSymbols symbols) { Name = name; Symbols = symbols; }
 	}
 
 	/// <summary>The tables in scope: the plan's globals, the selected sequence's and statement's tables, the attached external tables.</summary>

@@ -13,23 +13,17 @@ namespace TestExecSLEngine
 		static readonly CultureInfo Inv = CultureInfo.InvariantCulture;
 		static string T(object v) => Convert.ToString(v, Inv);
 
+		// The preferences kept as attributes: every plain setting (the positions are kept one by one).
+		static readonly System.Reflection.PropertyInfo[] Settings = typeof(EngPreference).GetProperties()
+			.Where(q => q.CanWrite && q.Name != "MultiUUTNumPositions").ToArray();
+
 		internal static void Save(EngPlan plan, string path)
 		{
 			var p = plan.Preference;
 			var root = new XElement("Testplan",
 				new XAttribute("Comment", plan.Revision.Comment), new XAttribute("Version", plan.Revision.CurrentVersion),
 				new XAttribute("Variant", plan.SelectedVariant),
-				new XElement("Preference",
-					new XAttribute("DataLogCaptureReport", p.DataLogCaptureReport), new XAttribute("DataLogDirectory", p.DataLogDirectory),
-					new XAttribute("DataLogEnabled", p.DataLogEnabled), new XAttribute("DataLogLevel", p.DataLogLevel),
-					new XAttribute("DataLogSampleRate", p.DataLogSampleRate), new XAttribute("FailCountLimit", p.FailCountLimit),
-					new XAttribute("HaltOnFailure", p.HaltOnFailure), new XAttribute("IgnoreFailures", p.IgnoreFailures),
-					new XAttribute("LoopMode", p.LoopMode), new XAttribute("ReportExceptions", p.ReportExceptions),
-					new XAttribute("ReportFail", p.ReportFail), new XAttribute("ReportPass", p.ReportPass),
-					new XAttribute("ThreadingTimeoutBehavior", p.ThreadingTimeoutBehavior),
-					new XAttribute("ThreadingMarkNonThreadSafe", p.ThreadingMarkNonThreadSafe),
-					new XAttribute("ThreadingForceSequentialMode", p.ThreadingForceSequentialMode),
-					new XAttribute("MultiUUTEnabled", p.MultiUUTEnabled), new XAttribute("Same", p.SameMultiUUT)),
+				new XElement("Preference", Settings.Select(q => new XAttribute(q.Name, q.GetValue(p))), new XAttribute("Same", p.SameMultiUUT)),
 				p.TopologyFiles.List.Select(t => new XElement("Topology", new XAttribute("Layer", t.LayerName), new XAttribute("File", t.FileName))),
 				p.MultiUUTPaths.List.Select(m => new XElement("Position", new XAttribute("Name", m.Name), new XAttribute("XOut", m.XOut))),
 				plan.PathCategories.Map.SelectMany(kv => kv.Value.List.Select(v => new XElement("Path", new XAttribute("Category", kv.Key), new XAttribute("Value", v)))),
@@ -52,15 +46,7 @@ namespace TestExecSLEngine
 			var p = plan.Preference;
 			if (x != null)
 			{
-				p.DataLogCaptureReport = (bool)x.Attribute("DataLogCaptureReport"); p.DataLogDirectory = (string)x.Attribute("DataLogDirectory");
-				p.DataLogEnabled = (bool)x.Attribute("DataLogEnabled"); p.DataLogLevel = (int)x.Attribute("DataLogLevel");
-				p.DataLogSampleRate = (int)x.Attribute("DataLogSampleRate"); p.FailCountLimit = (int)x.Attribute("FailCountLimit");
-				p.HaltOnFailure = (bool)x.Attribute("HaltOnFailure"); p.IgnoreFailures = (bool)x.Attribute("IgnoreFailures");
-				p.LoopMode = (int)x.Attribute("LoopMode"); p.ReportExceptions = (bool)x.Attribute("ReportExceptions");
-				p.ReportFail = (bool)x.Attribute("ReportFail"); p.ReportPass = (bool)x.Attribute("ReportPass");
-				p.ThreadingTimeoutBehavior = (int)x.Attribute("ThreadingTimeoutBehavior");
-				p.ThreadingMarkNonThreadSafe = (bool)x.Attribute("ThreadingMarkNonThreadSafe");
-				p.ThreadingForceSequentialMode = (bool)x.Attribute("ThreadingForceSequentialMode");
+				foreach (var q in Settings) q.SetValue(p, Convert.ChangeType((string)x.Attribute(q.Name), q.PropertyType, Inv));
 				p.SameMultiUUT = (int)x.Attribute("Same");
 			}
 			p.TopologyFiles.List.Clear();
@@ -68,7 +54,6 @@ namespace TestExecSLEngine
 				p.TopologyFiles.List.Add(new EngTopologyFile { LayerName = (string)t.Attribute("Layer"), FileName = (string)t.Attribute("File") });
 			foreach (var m in root.Elements("Position"))
 				p.MultiUUTPaths.List.Add(new EngMultiUUTPath { Name = (string)m.Attribute("Name"), XOut = (bool)m.Attribute("XOut") });
-			if (x != null) p.MultiUUTEnabled = (bool)x.Attribute("MultiUUTEnabled");
 			foreach (var e in root.Elements("Path")) plan.PathCategories.Item((int)e.Attribute("Category")).Add((string)e.Attribute("Value"));
 			foreach (var e in root.Elements("External")) plan.AddExternalSymbolTable((string)e.Attribute("Name"));
 			foreach (var v in root.Elements("Variant")) plan.AddVariant((string)v.Attribute("Name"), (string)v.Attribute("Base"));

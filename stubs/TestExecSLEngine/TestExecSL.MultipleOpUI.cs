@@ -4,7 +4,6 @@
 // position (the run judges each position's limits, see Runner).
 using System;
 using System.Collections.Generic;
-using System.Globalization;
 using System.IO;
 using System.Linq;
 using System.Xml.Linq;
