@@ -17,7 +17,7 @@
     <SymbolTable Name="SequenceLocals" />
     <SymbolTable Name="SequenceParms" />
     <SymbolTable Name="InterfaceParms" />
-    <Statement Text="test Voltage" File="" Description="" Summary="" Skip="false" Enabled="true" PassFail="false" OnFailBranchTo="" GenerateUniqueDatalogName="false" DatalogTestNameOverride="" ExecIndFail="false" ExecIndXOut="false" MultiUutControl="0" CurrentUUTView="0" Threaded="false" ThreadLockingMode="0" WaitThreadMaxWaitTime="0" Same="0">
+    <Statement Text="test Voltage" File="" Description="" Summary="" Skip="false" Enabled="true" PassFail="false" OnFailBranchTo="" GenerateUniqueDatalogName="false" DatalogTestNameOverride="" ExecIndFail="false" ExecIndXOut="false" MultiUutControl="1" CurrentUUTView="0" Threaded="false" ThreadLockingMode="0" WaitThreadMaxWaitTime="0" Same="0">
       <SymbolTable Name="TestStepLocals" />
       <SymbolTable Name="TestStepParms" />
       <SymbolTable Name="CallParameters" />

@@ -356,7 +356,7 @@ namespace TestExecSLEngine
 			string seq = owner.Selected.Name;
 			if (testEvents) events.BeforeTestBegin(st.Name, seq, owner.Path);
 			bool pass = true;
-			var positions = plan.PositionsToTest();
+			var positions = plan.PositionsToTest(st);
 			var failedAt = new bool[positions.DefaultIfEmpty().Max() + 1];
 			foreach (var action in st.Actions.List)
 			{
@@ -366,6 +366,7 @@ namespace TestExecSLEngine
 				{
 					if (owner.Preference.ReportExceptions) events.ReportMessage(st.Name + ": " + action.Name + ": " + (ex.InnerException ?? ex).Message);
 					pass = false;
+					foreach (int position in positions) failedAt[position] = true;
 					continue;
 				}
 				if (aborted) break;

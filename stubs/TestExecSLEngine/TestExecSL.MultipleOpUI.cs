@@ -79,10 +79,17 @@ namespace TestExecSLEngine
 			return (Array)Locals.Item(name).Value;
 		}
 
-		/// <summary>The positions a test runs at: each one whose X-out flag is 0, or 0 for the one UUT.</summary>
-		internal List<int> PositionsToTest()
+		/// <summary>
+		/// The positions a test is judged at, as its multi-UUT control says: every position whose X-out
+		/// flag is 0, or the one in UutPosId; 0 where it runs once (and for the one UUT).
+		/// </summary>
+		internal List<int> PositionsToTest(EngStatement test)
 		{
-			if (!Preference.MultiUUTEnabled)
+			int control = Preference.MultiUUTEnabled ? test.MultiUutControl : 0;
+			DeclareUutSymbols();
+			if (control == (int)UutControl.UutControlPosId)
+				return new List<int> { Convert.ToInt32(Locals.Item("UutPosId").Value) };
+			if (control != (int)UutControl.UutControlAll)
 				return new List<int> { 0 };
 			Array flags = UutArray("UutXoutFlags");
 			return Enumerable.Range(flags.GetLowerBound(0), flags.Length).Where(p => Convert.ToInt32(flags.GetValue(p)) == 0).ToList();
@@ -105,9 +112,11 @@ namespace TestExecSLEngine
 		/// <summary>Keeps a position's testing state: a failure stays failed for the rest of the run.</summary>
 		internal void SetUutState(int position, bool passed)
 		{
-			if (!Preference.MultiUUTEnabled)
+			if (position == 0)
 				return;
 			Array states = UutArray("UutTestingStates");
+			if (position > states.GetUpperBound(0))
+				return;
 			if (!passed || Convert.ToInt32(states.GetValue(position)) != (int)TestplanState.TestplanFailed)
 				states.SetValue(passed ? (int)TestplanState.TestplanPassed : (int)TestplanState.TestplanFailed, position);
 		}

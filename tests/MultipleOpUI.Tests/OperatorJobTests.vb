@@ -53,7 +53,9 @@ Public Class OperatorJobTests
             plan.Preference.MultiUUTPaths.Item(nPosition).Name = "Slot" & nPosition
         Next
         For Each sTest As String In {"Supply", "Output"}
-            Dim action = plan.Statements.Add(0, "test " & sTest).Actions.Add(0, "EchoString")
+            Dim test = plan.Statements.Add(0, "test " & sTest)
+            test.MultiUutControl = DorveTor.UutControl.UutControlAll
+            Dim action = test.Actions.Add(0, "EchoString")
             action.Symbols.Item("Input").Value = sVolts
             Dim limit = action.Limits.Add("Result", DorveTor.LimitType.LimitMinMax)
             limit.Symbols.Item("Minimum").Value = 4.5
