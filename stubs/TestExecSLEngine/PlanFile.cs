@@ -17,6 +17,11 @@ namespace TestExecSLEngine
 		static readonly System.Reflection.PropertyInfo[] Settings = typeof(EngPreference).GetProperties()
 			.Where(q => q.CanWrite && q.Name != "MultiUUTNumPositions").ToArray();
 
+		// A statement's options kept as attributes: each plain setting of it (its text and file apart).
+		static readonly System.Reflection.PropertyInfo[] Options = typeof(EngStatement).GetProperties()
+			.Where(q => q.GetSetMethod() != null && q.Name != "Text" && q.Name != "SelectedLimits"
+				&& (q.PropertyType == typeof(bool) || q.PropertyType == typeof(int) || q.PropertyType == typeof(string))).ToArray();
+
 		internal static void Save(EngPlan plan, string path)
 		{
 			var p = plan.Preference;
@@ -99,14 +104,8 @@ namespace TestExecSLEngine
 		static XElement TableElement(XElement parent, string name) => parent.Elements("SymbolTable").FirstOrDefault(t => (string)t.Attribute("Name") == name);
 
 		static XElement Statement(EngStatement s) => new XElement("Statement",
-			new XAttribute("Text", s.Text), new XAttribute("File", s.FileName), new XAttribute("Description", s.Description),
-			new XAttribute("Summary", s.Summary), new XAttribute("Skip", s.Skip), new XAttribute("Enabled", s.Enabled),
-			new XAttribute("PassFail", s.PassFail), new XAttribute("OnFailBranchTo", s.OnFailBranchTo),
-			new XAttribute("GenerateUniqueDatalogName", s.GenerateUniqueDatalogName), new XAttribute("DatalogTestNameOverride", s.DatalogTestNameOverride),
-			new XAttribute("ExecIndFail", s.ExecIndFail), new XAttribute("ExecIndXOut", s.ExecIndXOut),
-			new XAttribute("MultiUutControl", s.MultiUutControl), new XAttribute("CurrentUUTView", s.CurrentUUTView),
-			new XAttribute("Threaded", s.Threaded), new XAttribute("ThreadLockingMode", s.ThreadLockingMode),
-			new XAttribute("WaitThreadMaxWaitTime", s.WaitThreadMaxWaitTime), new XAttribute("Same", s.SameMultiUUT),
+			new XAttribute("Text", s.Text), new XAttribute("File", s.FileName),
+			Options.Select(q => new XAttribute(q.Name, q.GetValue(s))), new XAttribute("Same", s.SameMultiUUT),
 			s.Waits.Select(w => new XElement("Wait", new XAttribute("Name", w))),
 			Table("TestStepLocals", s.TestStepLocals.Symbols), Table("TestStepParms", s.TestStepParms.Symbols),
 			Table("CallParameters", s.CallParameters),
@@ -117,18 +116,12 @@ namespace TestExecSLEngine
 
 		static void ReadStatement(EngStatement s, XElement e, bool options = true)
 		{
-			bool B(string n) => (bool?)e.Attribute(n) ?? false;
 			if (options)
 			{
 				s.FileName = (string)e.Attribute("File") ?? "";
-				s.Description = (string)e.Attribute("Description") ?? ""; s.Summary = (string)e.Attribute("Summary") ?? "";
-				s.Skip = B("Skip"); s.Enabled = (bool?)e.Attribute("Enabled") ?? true; s.PassFail = B("PassFail");
-				s.OnFailBranchTo = (string)e.Attribute("OnFailBranchTo") ?? "";
-				s.GenerateUniqueDatalogName = B("GenerateUniqueDatalogName"); s.DatalogTestNameOverride = (string)e.Attribute("DatalogTestNameOverride") ?? "";
-				s.ExecIndFail = B("ExecIndFail"); s.ExecIndXOut = B("ExecIndXOut");
-				s.MultiUutControl = (int?)e.Attribute("MultiUutControl") ?? 0; s.CurrentUUTView = (int?)e.Attribute("CurrentUUTView") ?? 0;
-				s.Threaded = B("Threaded"); s.ThreadLockingMode = (int?)e.Attribute("ThreadLockingMode") ?? 0;
-				s.WaitThreadMaxWaitTime = (int?)e.Attribute("WaitThreadMaxWaitTime") ?? 0; s.SameMultiUUT = (int?)e.Attribute("Same") ?? 0;
+				foreach (var q in Options.Where(q => e.Attribute(q.Name) != null))
+					q.SetValue(s, Convert.ChangeType((string)e.Attribute(q.Name), q.PropertyType, Inv));
+				s.SameMultiUUT = (int?)e.Attribute("Same") ?? 0;
 				s.Waits.AddRange(e.Elements("Wait").Select(w => (string)w.Attribute("Name")));
 				var call = TableElement(e, "CallParameters");
 				if (call != null) { s.CallParameters = new EngSymbols(s.Plan); ReadTable(s.Plan, call, s.CallParameters); }
