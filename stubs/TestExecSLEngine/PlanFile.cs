@@ -13,29 +13,28 @@ namespace TestExecSLEngine
 		static readonly CultureInfo Inv = CultureInfo.InvariantCulture;
 		static string T(object v) => Convert.ToString(v, Inv);
 
+		// The preferences kept as attributes: every plain setting (the positions are kept one by one).
+		static readonly System.Reflection.PropertyInfo[] Settings = typeof(EngPreference).GetProperties()
+			.Where(q => q.CanWrite && q.Name != "MultiUUTNumPositions").ToArray();
+
+		// A statement's options kept as attributes: each plain setting of it (its text and file apart).
+		static readonly System.Reflection.PropertyInfo[] Options = typeof(EngStatement).GetProperties()
+			.Where(q => q.GetSetMethod() != null && q.Name != "Text" && q.Name != "SelectedLimits"
+				&& (q.PropertyType == typeof(bool) || q.PropertyType == typeof(int) || q.PropertyType == typeof(string))).ToArray();
+
 		internal static void Save(EngPlan plan, string path)
 		{
 			var p = plan.Preference;
 			var root = new XElement("Testplan",
 				new XAttribute("Comment", plan.Revision.Comment), new XAttribute("Version", plan.Revision.CurrentVersion),
 				new XAttribute("Variant", plan.SelectedVariant),
-				new XElement("Preference",
-					new XAttribute("DataLogCaptureReport", p.DataLogCaptureReport), new XAttribute("DataLogDirectory", p.DataLogDirectory),
-					new XAttribute("DataLogEnabled", p.DataLogEnabled), new XAttribute("DataLogLevel", p.DataLogLevel),
-					new XAttribute("DataLogSampleRate", p.DataLogSampleRate), new XAttribute("FailCountLimit", p.FailCountLimit),
-					new XAttribute("HaltOnFailure", p.HaltOnFailure), new XAttribute("IgnoreFailures", p.IgnoreFailures),
-					new XAttribute("LoopMode", p.LoopMode), new XAttribute("ReportExceptions", p.ReportExceptions),
-					new XAttribute("ReportFail", p.ReportFail), new XAttribute("ReportPass", p.ReportPass),
-					new XAttribute("ThreadingTimeoutBehavior", p.ThreadingTimeoutBehavior),
-					new XAttribute("ThreadingMarkNonThreadSafe", p.ThreadingMarkNonThreadSafe),
-					new XAttribute("ThreadingForceSequentialMode", p.ThreadingForceSequentialMode),
-					new XAttribute("MultiUUTEnabled", p.MultiUUTEnabled), new XAttribute("Same", p.SameMultiUUT)),
+				new XElement("Preference", Settings.Select(q => new XAttribute(q.Name, q.GetValue(p))), new XAttribute("Same", p.SameMultiUUT)),
 				p.TopologyFiles.List.Select(t => new XElement("Topology", new XAttribute("Layer", t.LayerName), new XAttribute("File", t.FileName))),
 				p.MultiUUTPaths.List.Select(m => new XElement("Position", new XAttribute("Name", m.Name), new XAttribute("XOut", m.XOut))),
 				plan.PathCategories.Map.SelectMany(kv => kv.Value.List.Select(v => new XElement("Path", new XAttribute("Category", kv.Key), new XAttribute("Value", v)))),
 				plan.Externals.Select(e => new XElement("External", new XAttribute("Name", e.Name))),
-				plan.Variants.Skip(1).Select(v => new XElement("Variant", new XAttribute("Name", v.Key), new XAttribute("Base", v.Value))),
-				Table(plan.Globals.Name, plan.Globals.Symbols),
+				plan.VariantList.Skip(1).Select(v => new XElement("Variant", new XAttribute("Name", v.Key), new XAttribute("Base", v.Value))),
+				Table(plan.Globals.Name, plan.Globals.Symbols), Table(plan.SystemTable.Name, plan.SystemTable.Symbols),
 				plan.Sequences.Select(s => new XElement("Sequence", new XAttribute("Name", s.Name),
 					Table("SequenceLocals", s.SequenceLocals.Symbols), Table("SequenceParms", s.SequenceParms.Symbols),
 					Table("InterfaceParms", s.InterfaceParms.Symbols), s.List.Select(Statement))));
@@ -52,15 +51,7 @@ namespace TestExecSLEngine
 			var p = plan.Preference;
 			if (x != null)
 			{
-				p.DataLogCaptureReport = (bool)x.Attribute("DataLogCaptureReport"); p.DataLogDirectory = (string)x.Attribute("DataLogDirectory");
-				p.DataLogEnabled = (bool)x.Attribute("DataLogEnabled"); p.DataLogLevel = (int)x.Attribute("DataLogLevel");
-				p.DataLogSampleRate = (int)x.Attribute("DataLogSampleRate"); p.FailCountLimit = (int)x.Attribute("FailCountLimit");
-				p.HaltOnFailure = (bool)x.Attribute("HaltOnFailure"); p.IgnoreFailures = (bool)x.Attribute("IgnoreFailures");
-				p.LoopMode = (int)x.Attribute("LoopMode"); p.ReportExceptions = (bool)x.Attribute("ReportExceptions");
-				p.ReportFail = (bool)x.Attribute("ReportFail"); p.ReportPass = (bool)x.Attribute("ReportPass");
-				p.ThreadingTimeoutBehavior = (int)x.Attribute("ThreadingTimeoutBehavior");
-				p.ThreadingMarkNonThreadSafe = (bool)x.Attribute("ThreadingMarkNonThreadSafe");
-				p.ThreadingForceSequentialMode = (bool)x.Attribute("ThreadingForceSequentialMode");
+				foreach (var q in Settings) q.SetValue(p, Convert.ChangeType((string)x.Attribute(q.Name), q.PropertyType, Inv));
 				p.SameMultiUUT = (int)x.Attribute("Same");
 			}
 			p.TopologyFiles.List.Clear();
@@ -68,12 +59,12 @@ namespace TestExecSLEngine
 				p.TopologyFiles.List.Add(new EngTopologyFile { LayerName = (string)t.Attribute("Layer"), FileName = (string)t.Attribute("File") });
 			foreach (var m in root.Elements("Position"))
 				p.MultiUUTPaths.List.Add(new EngMultiUUTPath { Name = (string)m.Attribute("Name"), XOut = (bool)m.Attribute("XOut") });
-			if (x != null) p.MultiUUTEnabled = (bool)x.Attribute("MultiUUTEnabled");
 			foreach (var e in root.Elements("Path")) plan.PathCategories.Item((int)e.Attribute("Category")).Add((string)e.Attribute("Value"));
 			foreach (var e in root.Elements("External")) plan.AddExternalSymbolTable((string)e.Attribute("Name"));
 			foreach (var v in root.Elements("Variant")) plan.AddVariant((string)v.Attribute("Name"), (string)v.Attribute("Base"));
 			plan.SelectedVariant = (string)root.Attribute("Variant") ?? "Normal";
-			ReadTable(plan, root.Elements("SymbolTable").FirstOrDefault(), plan.Globals.Symbols);
+			ReadTable(plan, TableElement(root, plan.Globals.Name), plan.Globals.Symbols);
+			ReadTable(plan, TableElement(root, plan.SystemTable.Name), plan.SystemTable.Symbols);
 			plan.Sequences.Clear();
 			foreach (var s in root.Elements("Sequence")) plan.CreateSequence((string)s.Attribute("Name"));
 			foreach (var s in root.Elements("Sequence"))
@@ -113,14 +104,8 @@ namespace TestExecSLEngine
 		static XElement TableElement(XElement parent, string name) => parent.Elements("SymbolTable").FirstOrDefault(t => (string)t.Attribute("Name") == name);
 
 		static XElement Statement(EngStatement s) => new XElement("Statement",
-			new XAttribute("Text", s.Text), new XAttribute("File", s.FileName), new XAttribute("Description", s.Description),
-			new XAttribute("Summary", s.Summary), new XAttribute("Skip", s.Skip), new XAttribute("Enabled", s.Enabled),
-			new XAttribute("PassFail", s.PassFail), new XAttribute("OnFailBranchTo", s.OnFailBranchTo),
-			new XAttribute("GenerateUniqueDatalogName", s.GenerateUniqueDatalogName), new XAttribute("DatalogTestNameOverride", s.DatalogTestNameOverride),
-			new XAttribute("ExecIndFail", s.ExecIndFail), new XAttribute("ExecIndXOut", s.ExecIndXOut),
-			new XAttribute("MultiUutControl", s.MultiUutControl), new XAttribute("CurrentUUTView", s.CurrentUUTView),
-			new XAttribute("Threaded", s.Threaded), new XAttribute("ThreadLockingMode", s.ThreadLockingMode),
-			new XAttribute("WaitThreadMaxWaitTime", s.WaitThreadMaxWaitTime), new XAttribute("Same", s.SameMultiUUT),
+			new XAttribute("Text", s.Text), new XAttribute("File", s.FileName),
+			Options.Select(q => new XAttribute(q.Name, q.GetValue(s))), new XAttribute("Same", s.SameMultiUUT),
 			s.Waits.Select(w => new XElement("Wait", new XAttribute("Name", w))),
 			Table("TestStepLocals", s.TestStepLocals.Symbols), Table("TestStepParms", s.TestStepParms.Symbols),
 			Table("CallParameters", s.CallParameters),
@@ -131,18 +116,12 @@ namespace TestExecSLEngine
 
 		static void ReadStatement(EngStatement s, XElement e, bool options = true)
 		{
-			bool B(string n) => (bool?)e.Attribute(n) ?? false;
 			if (options)
 			{
 				s.FileName = (string)e.Attribute("File") ?? "";
-				s.Description = (string)e.Attribute("Description") ?? ""; s.Summary = (string)e.Attribute("Summary") ?? "";
-				s.Skip = B("Skip"); s.Enabled = (bool?)e.Attribute("Enabled") ?? true; s.PassFail = B("PassFail");
-				s.OnFailBranchTo = (string)e.Attribute("OnFailBranchTo") ?? "";
-				s.GenerateUniqueDatalogName = B("GenerateUniqueDatalogName"); s.DatalogTestNameOverride = (string)e.Attribute("DatalogTestNameOverride") ?? "";
-				s.ExecIndFail = B("ExecIndFail"); s.ExecIndXOut = B("ExecIndXOut");
-				s.MultiUutControl = (int?)e.Attribute("MultiUutControl") ?? 0; s.CurrentUUTView = (int?)e.Attribute("CurrentUUTView") ?? 0;
-				s.Threaded = B("Threaded"); s.ThreadLockingMode = (int?)e.Attribute("ThreadLockingMode") ?? 0;
-				s.WaitThreadMaxWaitTime = (int?)e.Attribute("WaitThreadMaxWaitTime") ?? 0; s.SameMultiUUT = (int?)e.Attribute("Same") ?? 0;
+				foreach (var q in Options.Where(q => e.Attribute(q.Name) != null))
+					q.SetValue(s, Convert.ChangeType((string)e.Attribute(q.Name), q.PropertyType, Inv));
+				s.SameMultiUUT = (int?)e.Attribute("Same") ?? 0;
 				s.Waits.AddRange(e.Elements("Wait").Select(w => (string)w.Attribute("Name")));
 				var call = TableElement(e, "CallParameters");
 				if (call != null) { s.CallParameters = new EngSymbols(s.Plan); ReadTable(s.Plan, call, s.CallParameters); }
