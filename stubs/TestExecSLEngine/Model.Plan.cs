@@ -3,6 +3,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using ST = DorveTor.StatementType;
 
 namespace TestExecSLEngine
 {
@@ -39,8 +40,10 @@ namespace TestExecSLEngine
 		public int SelectedLimits { get; set; } = 1;
 
 		// 001's StatementType numbers.
-		public const int Unknown = 0, Comment = 1, IfThen = 2, Else = 3, EndIf = 4, ForTo = 5, ForIn = 6, Next = 7, Assign = 8,
-			Call = 12, Loop = 21, ExitIf = 22, EndLoop = 23, Test = 27, TestGroup = 28, EndTestGroup = 29, WaitThread = 30;
+		public const int Unknown = (int)ST.UnknownStmt, Comment = (int)ST.CommentStmt, IfThen = (int)ST.IfthenStmt, Else = (int)ST.ElseStmt,
+			EndIf = (int)ST.EndifStmt, ForTo = (int)ST.ForToStmt, ForIn = (int)ST.ForInStmt, Next = (int)ST.NextStmt, Assign = (int)ST.AssignStmt,
+			Call = (int)ST.CallStmt, Loop = (int)ST.LoopStmt, ExitIf = (int)ST.ExitifStmt, EndLoop = (int)ST.EndloopStmt, Test = (int)ST.TestStmt,
+			TestGroup = (int)ST.TestGrp, EndTestGroup = (int)ST.EndTestGrp, WaitThread = (int)ST.WaitThreadStmt;
 
 		public EngStatement(EngPlan plan, EngSequence seq, string text)
 		{

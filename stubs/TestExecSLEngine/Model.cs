@@ -5,6 +5,7 @@ using System;
 using System.Collections.Generic;
 using System.Globalization;
 using System.Linq;
+using SDT = DorveTor.SymbolDataType;
 
 namespace TestExecSLEngine
 {
@@ -71,8 +72,11 @@ namespace TestExecSLEngine
 	/// <summary>The numbers of 001's SymbolDataType (CyreLinInt32 = 1 …), and the extra boolean type.</summary>
 	public static class SymType
 	{
-		public const int Int32 = 1, Real64 = 2, String = 3, SwitchPath = 4, Inst = 5, Int32Array = 6, Real64Array = 7,
-			StringArray = 9, ObjectLifetime = 10, Complex = 12, Point = 13, PointArray = 14, Range = 15, RangeArray = 16, Unknown = 17, Boolean = 18;
+		public const int Int32 = (int)SDT.CyreLinInt32, Real64 = (int)SDT.CyreLinReal64, String = (int)SDT.CyreLinString,
+			SwitchPath = (int)SDT.CyreLinSwitchPath, Inst = (int)SDT.CyreLinInst, Int32Array = (int)SDT.CyreLinInt32Array,
+			Real64Array = (int)SDT.CyreLinReal64Array, StringArray = (int)SDT.CyreLinStringArray, ObjectLifetime = (int)SDT.CyreLinObjectLifetime,
+			Complex = (int)SDT.CyreLinComplex, Point = (int)SDT.CyreLinPoint, PointArray = (int)SDT.CyreLinPointArray, Range = (int)SDT.CyreLinRange,
+			RangeArray = (int)SDT.CyreLinRangeArray, Unknown = (int)SDT.CyrelinUnknown, Boolean = Unknown + 1;
 	}
 
 	public partial class EngDescription { public string Text { get; set; } = ""; }
@@ -147,7 +151,8 @@ namespace TestExecSLEngine
 		public string Variant;
 		public EngSymbols Symbols { get; }
 
-		public const int MinMax = 0, NominalTolerance = 1, Equivalence = 2;
+		public const int MinMax = (int)DorveTor.LimitType.LimitMinMax, NominalTolerance = (int)DorveTor.LimitType.LimitNominalTolerance,
+			Equivalence = (int)DorveTor.LimitType.LimitEquivalence;
 
 		public EngLimit(EngPlan plan, string outputName, int limitType, int dataType, string variant)
 		{

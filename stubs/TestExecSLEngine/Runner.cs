@@ -11,6 +11,7 @@ using System.Linq;
 using System.Threading;
 using System.Collections;
 using System.Collections.Specialized;
+using TS = DorveTor.TestplanState;
 
 namespace TestExecSLEngine
 {
@@ -98,7 +99,9 @@ namespace TestExecSLEngine
 	public class Runner
 	{
 		// 001's TestplanState numbers.
-		public const int NotRun = 1, Running = 2, Paused = 3, StepPause = 5, Abort = 7, Stopped = 8, Passed = 9, Failed = 10, Exception = 11;
+		public const int NotRun = (int)TS.TestplanNotRun, Running = (int)TS.TestplanRunning, Paused = (int)TS.TestplanPaused,
+			StepPause = (int)TS.TestplanStepPause, Abort = (int)TS.TestplanAbort, Stopped = (int)TS.TestplanStopped,
+			Passed = (int)TS.TestplanPassed, Failed = (int)TS.TestplanFailed, Exception = (int)TS.TestplanException;
 
 		readonly EngPlan plan;
 		readonly IRunEvents events;
