@@ -216,8 +216,8 @@ Partial Friend Class frmMain
                 End If
 
             Else
-                Err.Raise(45104, Source:=LocalSource, Description:=("The Uut bar code of " & txtUutSn(Index).Text & " is not valid."))
                 chkUutEnable(Index).CheckState = CheckState.Unchecked
+                Err.Raise(45104, Source:=LocalSource, Description:=("The Uut bar code of " & txtUutSn(Index).Text & " is not valid."))
             End If
             
         End If

@@ -3,6 +3,7 @@
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
+using System.Reflection;
 using System.Windows.Forms;
 
 namespace Microsoft.VisualBasic.Compatibility.VB6
@@ -36,16 +37,20 @@ namespace Microsoft.VisualBasic.Compatibility.VB6
 			return -1;
 		}
 
-		/// <summary>Makes a new, hidden and enabled element copied from the lowest one, in the same container.</summary>
+		/// <summary>Makes a new, hidden element copied from the lowest one, in the same container.</summary>
 		public void Load(short index)
 		{
 			T source = null;
 			foreach (var pair in items) { source = pair.Value; break; }
-			var c = new T { Location = source.Location, Size = source.Size, Font = source.Font, ForeColor = source.ForeColor, BackColor = source.BackColor, Text = source.Text, Cursor = source.Cursor, Visible = false };
+			var c = new T { Location = source.Location, Size = source.Size, Font = source.Font, ForeColor = source.ForeColor, BackColor = source.BackColor, Enabled = OwnEnabled(source), Text = source.Text, Cursor = source.Cursor, Visible = false };
 			if (c is TextBoxBase box) box.ReadOnly = ((TextBoxBase)(Control)source).ReadOnly;
 			source.Parent?.Controls.Add(c);
 			SetIndex(c, index);
 		}
+
+		// VB6 copies the element's own Enabled; WinForms' Enabled is also false inside a disabled
+		// container (Mono keeps the own value in is_enabled).
+		static bool OwnEnabled(Control c) => (bool?)typeof(Control).GetField("is_enabled", BindingFlags.NonPublic | BindingFlags.Instance)?.GetValue(c) ?? c.Enabled;
 
 		protected virtual void Hook(T control) { }
 		public void BeginInit() { }

@@ -37,7 +37,7 @@ namespace TestExecSLEngine
 		}
 	}
 
-	/// <summary>Registered items in order, found by 1-based position or by name; a name that isn't there is an error.</summary>
+	/// <summary>Registered items in order, found by 1-based position or by name; a name that isn't there gives null.</summary>
 	public class Registered<T>
 	{
 		private readonly List<T> items = new List<T>();
@@ -53,7 +53,9 @@ namespace TestExecSLEngine
 		public T Get(object index)
 		{
 			string name = index as string;
-			int position = name == null ? Convert.ToInt32(index) : items.FindIndex(i => string.Equals(nameOf(i), name, StringComparison.OrdinalIgnoreCase)) + 1;
+			if (name != null)
+				return items.Find(i => string.Equals(nameOf(i), name, StringComparison.OrdinalIgnoreCase));
+			int position = Convert.ToInt32(index);
 			if (position < 1 || position > items.Count)
 				throw new ArgumentException("No item " + index + " in the collection", "index");
 			return items[position - 1];

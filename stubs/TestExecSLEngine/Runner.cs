@@ -1,14 +1,18 @@
 // Stand-in for the test executive engine's run of a testplan: walks the statements of the main
 // sequence (loops, conditions, calls, branches on failure), runs each test's actions plainly from
 // the values given, judges the limits (at each UUT position of a multi-UUT testplan) and reports
-// what happens through the events, in order. A pause takes hold between statements of the main
-// sequence; Continue and Step take the run on from there.
+// what happens through the events, in order. On a window's message loop the window's messages go
+// through between statements and while a .NET action runs, as the engine's run goes on beside the
+// window. A pause takes hold between statements of the main sequence; Continue and Step take the
+// run on from there.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Linq;
 using System.Threading;
+using System.Threading.Tasks;
+using System.Windows.Forms;
 using System.Collections;
 using System.Collections.Specialized;
 using TS = DorveTor.TestplanState;
@@ -155,7 +159,9 @@ namespace TestExecSLEngine
 			if (updateInterval >= 0) events.AdviseUpdate();
 			plan.State = state;
 			if (state == Passed || state == Failed) plan.CountUuts();
-			events.AfterTestplanStop(state);
+			if (aborted || halted) plan.CutShortUuts();
+			// A run that the operator ended, by Stop as by Abort, stops with the reason TestplanAbort.
+			events.AfterTestplanStop(halted ? Abort : state);
 			return state;
 		}
 
@@ -184,8 +190,10 @@ namespace TestExecSLEngine
 		void WalkFrom(EngPlan owner, List<EngStatement> list, int from, int to)
 		{
 			int i = from;
-			while (i < to && !Ended)
+			while (i < to)
 			{
+				Pump();
+				if (Ended) break;
 				if (depth == 1 && plan.State == Paused) { pausedAt = i; return; }
 				var st = list[i];
 				if (st.Skip || !st.Enabled)
@@ -254,6 +262,11 @@ namespace TestExecSLEngine
 				i++;
 			}
 		}
+
+		static bool OnWindowLoop => SynchronizationContext.Current is WindowsFormsSynchronizationContext;
+
+		/// <summary>Lets the window's messages through (Stop, Abort, Pause, Exit act on the run then).</summary>
+		static void Pump() { if (OnWindowLoop) Application.DoEvents(); }
 
 		/// <summary>The statement closing the loop, condition or group opened at i (with else: the else of that level).</summary>
 		static int Match(List<EngStatement> list, int i, bool findElse = false)
@@ -489,9 +502,12 @@ namespace TestExecSLEngine
 			var args = new ListDictionary();
 			var outs = new ListDictionary();
 			foreach (var p in def.Inputs.Skip(1)) args[p.Name] = action.Symbols.Item(p.Name).Value;
-			foreach (var o in def.Outputs.Where(o => o.Name != "Return Value")) { args[o.Name] = null; outs[o.Name] = null; }
+			// A parameter that is both in and out keeps the value given.
+			foreach (var o in def.Outputs.Where(o => o.Name != "Return Value")) { if (!args.Contains(o.Name)) args[o.Name] = null; outs[o.Name] = null; }
 			var outputs = new Dictionary<string, object>();
-			foreach (DictionaryEntry r in call.ExecuteRoutine(0, instance, args, outs, library)) outputs[(string)r.Key] = r.Value;
+			var run = Task.Run(() => call.ExecuteRoutine(0, instance, args, outs, library));
+			while (OnWindowLoop && !run.IsCompleted) { Pump(); Thread.Sleep(10); }
+			foreach (DictionaryEntry r in run.GetAwaiter().GetResult()) outputs[(string)r.Key] = r.Value;
 			return outputs;
 		}
 	}

@@ -121,6 +121,17 @@ namespace TestExecSLEngine
 				states.SetValue(passed ? (int)TestplanState.TestplanPassed : (int)TestplanState.TestplanFailed, position);
 		}
 
+		/// <summary>Marks the positions that an ended run cut short: each one to test that hasn't failed.</summary>
+		internal void CutShortUuts()
+		{
+			if (!Preference.MultiUUTEnabled)
+				return;
+			Array states = UutArray("UutTestingStates"), flags = UutArray("UutXoutFlags");
+			for (int position = states.GetLowerBound(0); position <= states.GetUpperBound(0); position++)
+				if (Convert.ToInt32(flags.GetValue(position)) == 0 && Convert.ToInt32(states.GetValue(position)) != (int)TestplanState.TestplanFailed)
+					states.SetValue((int)TestplanState.TestplanAbort, position);
+		}
+
 		/// <summary>Counts the UUTs of a finished run in the history: each position's testing state, or the one UUT's.</summary>
 		internal void CountUuts()
 		{
