@@ -38,20 +38,21 @@ namespace TestExecSLEngine
 		private EngSymbols Locals => Sequences.First().SequenceLocals.Symbols;
 
 		/// <summary>
-		/// Declares the symbols the engine keeps for the UUT: its serial number and type, and for a
-		/// multi-UUT testplan the positions (1 to the number of positions), their names, serial
-		/// numbers, X-out flags (0 tests the position, 1 leaves it out) and testing states.
+		/// Declares the symbols the engine keeps for the UUT: its serial number and type, the position
+		/// in test (1 for the one UUT), and for a multi-UUT testplan the positions (1 to the number of
+		/// positions), their names, serial numbers, X-out flags (0 tests the position, 1 leaves it
+		/// out) and testing states.
 		/// </summary>
 		internal void DeclareUutSymbols()
 		{
 			Declare(SystemTable.Symbols, "SerialNumber", SymType.String, "");
 			Declare(SystemTable.Symbols, "ModuleType", SymType.String, "");
+			Declare(Locals, "UutPosId", SymType.Int32, 1);
 			if (!Preference.MultiUUTEnabled)
 				return;
 			var paths = Preference.MultiUUTPaths.List;
 			Declare(Locals, "UutMinPosId", SymType.Int32, 1);
 			Declare(Locals, "UutMaxPosId", SymType.Int32, paths.Count);
-			Declare(Locals, "UutPosId", SymType.Int32, 1);
 			Declare(Locals, "UutPosNames", SymType.StringArray, PositionArray(paths.Select(p => p.Name)));
 			Declare(Locals, "UutSerialNumbers", SymType.StringArray, PositionArray(paths.Select(p => "")));
 			Declare(Locals, "UutXoutFlags", SymType.Int32Array, PositionArray(paths.Select(p => p.XOut ? 1 : 0)));

@@ -129,10 +129,15 @@ Public Class OperatorJobTests
     End Sub
 
     <Fact>
-    Public Sub ABarCodeLoadsTheTestplanOfItsUutAndAWrongLengthIsRefused()
+    Public Sub ABarCodeLoadsTheTestplanOfItsUutAndAWrongLengthOrUnknownRevisionIsRefused()
         Main.HandleBarCode("SGL0001")
         Assert.Equal(1, Forms.frmErrorDialog.ErrorCount)
         Assert.Equal(DorveTor.TestplanState.NoTestplan, CType(Plan.State, DorveTor.TestplanState))
+        Main.HandleBarCode("BRD9999123456789")
+        Assert.StartsWith("45104", Forms.frmErrorDialog.rtbErrors.Lines(2))
+        Assert.Contains("BRD9999", Forms.frmErrorDialog.rtbErrors.Text)
+        Assert.True(Main.medBarCode.Enabled)
+        Assert.Equal("", Main.medBarCode.CtlText)
         Main.HandleBarCode("SGL0001123456789")
         Assert.EndsWith("Single.tpl", Plan.Path)
         Assert.Equal("123456789", Main.txtUutSn(1).Text)
@@ -205,6 +210,10 @@ Public Class OperatorJobTests
         RemoveHandler Main.TestExecSL1.AfterTestDone, stopAfterTest
         Assert.Equal(DorveTor.TestplanState.TestplanStopped, CType(Plan.State, DorveTor.TestplanState))
         Assert.Equal(1, Plan.CurrentTestCount)
+        ' The run and each position it cut short are incomplete; a failed position stays failed.
+        Assert.Equal("Aborted", Main.rtbSystemStatus.Text)
+        Assert.Equal("Aborted", Main.rtbUutStatus(1).Text)
+        Assert.Equal("Failed", Main.rtbUutStatus(3).Text)
         AddHandler Main.TestExecSL1.AfterTestDone, Sub() Press(Keys.F7 Or Keys.Shift)
         Press(Keys.F5)
         Assert.Equal(DorveTor.TestplanState.TestplanAbort, CType(Plan.State, DorveTor.TestplanState))
@@ -225,6 +234,7 @@ Public Class OperatorJobTests
         Press(Keys.F5)
         Assert.Equal(DorveTor.TestplanState.TestplanPassed, CType(Plan.State, DorveTor.TestplanState))
         Assert.Equal("Passed", Main.rtbUutStatus(1).Text)
+        Assert.Equal(0, Forms.frmErrorDialog.ErrorCount)
     End Sub
 
     <Fact>

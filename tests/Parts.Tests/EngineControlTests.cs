@@ -62,6 +62,32 @@ namespace Parts.Tests
 		}
 
 		[Fact]
+		public void ADotNetParameterThatIsInAndOutKeepsTheValueGiven()
+		{
+			string dir = Path.Combine(Path.GetTempPath(), "EngineControlTests" + Guid.NewGuid().ToString("N"));
+			Directory.CreateDirectory(dir);
+			File.WriteAllText(Path.Combine(dir, "InOut.actions"), "<Actions><Action Name='Some Types Ref' Assembly='" + typeof(DotNetExamples.Simple).Assembly.Location +
+				"' Type='DotNetExamples.Simple' Method='SomeTypes (Int32&amp; x, Double&amp; y, String&amp; msg) As Int32'>" +
+				"<In Name='x' Type='1'/><In Name='y' Type='2'/><In Name='msg' Type='3'/><Out Name='x' Type='1'/></Action></Actions>");
+			control.LoadTestplan("");
+			((TestExecSLEngine.EngPlan)control.Testplan).PathCategories.Item((int)PathCategory.ActionDefCat).Add(dir);
+			DorveTor.Action action = control.Testplan.Statements.Add(0, "test InOut").Actions.Add(0, "Some Types Ref");
+			action.Symbols["x"].Value = 9;
+			action.Symbols["y"].Value = 1.5;
+			action.Symbols["msg"].Value = "m";
+			Limit limit = action.Limits.Add("x", LimitType.LimitMinMax);
+			limit.Symbols["Minimum"].Value = 10;
+			limit.Symbols["Maximum"].Value = 10;
+
+			// Simple's trace file goes to the working directory of the action domain's first Simple.
+			string cwd = Environment.CurrentDirectory;
+			Environment.CurrentDirectory = dir;
+			try { control.Testplan.Run(); Application.DoEvents(); }
+			finally { Environment.CurrentDirectory = cwd; Directory.Delete(dir, true); }
+			Assert.Equal(TestplanState.TestplanPassed, (TestplanState)control.Testplan.State);
+		}
+
+		[Fact]
 		public void AReferenceSymbolReadsAndWritesTheSymbolItNames()
 		{
 			control.LoadTestplan("");
