@@ -106,6 +106,7 @@ namespace DotNetExamples
             this.Cancel.Name = "Cancel";
             this.Cancel.Size = new System.Drawing.Size(112, 36);
             this.Cancel.TabIndex = 5;
+            this.Cancel.CausesValidation = false;
             this.Cancel.Text = "Cancel";
             this.Cancel.UseVisualStyleBackColor = true;
             this.Cancel.Click += new System.EventHandler(this.Cancel_Click);
@@ -155,6 +156,7 @@ namespace DotNetExamples
         {
             // Validating has already rejected empty or non-digit text, so these conversions only
             // see digit strings; a value beyond Int32 range still throws here.
+            if (!ValidateChildren()) return;
             x = Convert.ToInt32(this.XValue.Text);
             y = Convert.ToInt32(this.YValue.Text);
             DialogResult = DialogResult.OK;
@@ -163,6 +165,7 @@ namespace DotNetExamples
 
         private void EditForm_FormClosing(object sender, System.Windows.Forms.FormClosingEventArgs e)
         {
+            if (DialogResult == DialogResult.Cancel) e.Cancel = false;
 
         }
 
