@@ -42,6 +42,7 @@ namespace galrabexIVI
         /// calls on one thread never use a connector obtained on another.
         /// </summary>
         private Dictionary<int, object> m_iviConnectorDict;
+        private readonly object m_connectorLock = new object();
         
         public Handler()
         {
@@ -292,7 +293,7 @@ namespace galrabexIVI
                 // A COM-backed driver only exposes its interface members to reflection invoke. A
                 // method declared on a class is therefore mapped to the matching interface method
                 // before it is called.
-                if (driverTypeName == "System.__ComObject" && !isInterface)
+                if (driverTypeName == "System.__ComObject" && !isInterface && !FindIsChildClassOrInterface(pMethod))
                 {
                     MethodInfo interfaceMethod = GetTheInterfaceMethodInfo(pMethod);
                     if (interfaceMethod != null)
@@ -310,7 +311,8 @@ namespace galrabexIVI
                     dynamic iviConnector = GetConnectorPointer(iThread);
                     if (iviConnector != null)
                     {
-                        pDynamicObject = pMethod.Invoke(iviConnector, parameters);
+                        MethodInfo childMethod = isInterface ? null : GetTheInterfaceMethodInfo(pMethod);
+                        pDynamicObject = (childMethod ?? pMethod).Invoke(iviConnector, parameters);
                     }
                     else
                     {
@@ -558,7 +560,10 @@ namespace galrabexIVI
                         if (j == iviInterfaces.Length)
                         {
                             m_childClassType = realClass[i].FullName;
-                            break;
+                            if (iviDriverInterface != "")
+                            {
+                                break;
+                            }
                         }
                     }
 
@@ -645,16 +650,19 @@ namespace galrabexIVI
 
         private void SetConnectorPointer(int ithread, dynamic dynamicobject)
         {
-            if (m_iviConnectorDict == null)
+            lock (m_connectorLock)
             {
-                m_iviConnectorDict = new Dictionary<int, dynamic>();
+                if (m_iviConnectorDict == null)
+                {
+                    m_iviConnectorDict = new Dictionary<int, dynamic>();
+                }
+                if (m_iviConnectorDict.ContainsKey(ithread))
+                {
+                    m_iviConnectorDict[ithread] = dynamicobject;
+                    return;
+                }
+                m_iviConnectorDict.Add(ithread, dynamicobject);
             }
-            if (m_iviConnectorDict.ContainsKey(ithread))
-            {
-                m_iviConnectorDict[ithread] = dynamicobject;
-                return;
-            }
-            m_iviConnectorDict.Add(ithread, dynamicobject);
  
         }
 
@@ -664,9 +672,12 @@ namespace galrabexIVI
         private dynamic GetConnectorPointer(int ithread)
         {
             dynamic dynamicObject = null;
-            if ((m_iviConnectorDict != null)&&(m_iviConnectorDict.ContainsKey(ithread)))
+            lock (m_connectorLock)
             {
-                dynamicObject = m_iviConnectorDict[ithread];
+                if ((m_iviConnectorDict != null)&&(m_iviConnectorDict.ContainsKey(ithread)))
+                {
+                    dynamicObject = m_iviConnectorDict[ithread];
+                }
             }
 
             return dynamicObject;
