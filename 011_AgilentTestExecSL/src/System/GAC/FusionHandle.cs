@@ -125,7 +125,7 @@ namespace System.GAC {
 	/// Field order must match the native structure, and cbSize is expected to hold its marshalled
 	/// size.
 	/// </summary>
-	[StructLayout(LayoutKind.Sequential)]
+	[StructLayout(LayoutKind.Sequential, CharSet = CharSet.Unicode)]
 	public struct FUSION_INSTALL_REFERENCE {
 		public int cbSize;			// size of the structure
 		public int dwFlags;			// must be 0, reserved
