@@ -136,6 +136,7 @@ namespace SampleHandler
             try
             {
                 string m_Module = module.Name;
+                this.module = module;
             }
             catch (Exception err)
             {
@@ -148,6 +149,7 @@ namespace SampleHandler
             try
             {
                 string m_Module = module.Name;
+                this.module = module;
 
                 if (privateParmBlock != null)
                 {
