@@ -379,16 +379,18 @@ namespace Agilent.TestExecSL.CInterop
 		/// </summary>
 		private static void OnTestBeginEx(IntPtr test, IntPtr sequence)
 		{
-			UserTestBeginExCallback(new CyreLinTest(test), new CyreLinSequence(sequence));
+			if (UserTestBeginExCallback != null)
+				UserTestBeginExCallback(new CyreLinTest(test), new CyreLinSequence(sequence));
 		}
 		[DllImport("pubapi.dll", ExactSpelling = true, CharSet = CharSet.Ansi, CallingConvention = CallingConvention.StdCall, EntryPoint = "_VUnregisterTestBeginEx@4")]
 		private static extern int UnRegisterTestBeginExUta(TestBeginExCallbackUta callback);
 		/// <summary>
-		/// Ignores its argument. Only the native registration of the shared wrapper is removed; the
-		/// managed handler list is left as it was.
+		/// Removes the given handler from the managed handler list, then removes the native
+		/// registration of the shared wrapper.
 		/// </summary>
 		public static int UnRegisterTestBeginEx(TestBeginExCallback callback)
 		{
+			UserTestBeginExCallback -= callback;
 			return UnRegisterTestBeginExUta(MyTestBeginExCallbackUta);
 		}
 
@@ -711,16 +713,18 @@ namespace Agilent.TestExecSL.CInterop
 		/// </summary>
 		private static void OnTestBeginEx1(IntPtr test, IntPtr sequence, int UutPosId)
 		{
-			UserTestBeginEx1Callback(new CyreLinTest(test), new CyreLinSequence(sequence), UutPosId);
+			if (UserTestBeginEx1Callback != null)
+				UserTestBeginEx1Callback(new CyreLinTest(test), new CyreLinSequence(sequence), UutPosId);
 		}
 		[DllImport("pubapi.dll", ExactSpelling = true, CharSet = CharSet.Ansi, CallingConvention = CallingConvention.StdCall, EntryPoint = "_VUnregisterTestBeginEx1@4")]
 		private static extern int UnRegisterTestBeginEx1Uta(TestBeginEx1CallbackUta callback);
 		/// <summary>
-		/// Ignores its argument and leaves the managed handler list as it was; only the native
-		/// registration of the shared wrapper is removed.
+		/// Removes the given handler from the managed handler list, then removes the native
+		/// registration of the shared wrapper.
 		/// </summary>
 		public static int UnRegisterTestBeginEx1(TestBeginEx1Callback callback)
 		{
+			UserTestBeginEx1Callback -= callback;
 			return UnRegisterTestBeginEx1Uta(MyTestBeginEx1CallbackUta);
 		}
 
