@@ -29,11 +29,11 @@ namespace Agilent.TestExecSL.CInterop
 		private static extern IntPtr NameGetUta();
 
 		/// <summary>
-		/// The buffer size is declared as a 64-bit long, matching the 16-byte argument suffix of
+		/// The buffer size is declared as a 32-bit int, matching the 16-byte argument suffix of
 		/// the export.
 		/// </summary>
 		[DllImport("pubapi.dll", EntryPoint = "_VGetSubContext@16", ExactSpelling = true, CharSet = CharSet.Ansi, CallingConvention = CallingConvention.StdCall)]
-		private static extern void VGetSubContext(IntPtr sequence, StringBuilder subName, StringBuilder callName, long buffSize);
+		private static extern void VGetSubContext(IntPtr sequence, StringBuilder subName, StringBuilder callName, int buffSize);
 
 		[DllImport("pubapi.dll", EntryPoint = "_VGetSeqName@4", ExactSpelling = true, CharSet = CharSet.Ansi, CallingConvention = CallingConvention.StdCall)]
 		private static extern IntPtr SeqNameGetUta(IntPtr hSeq);
@@ -93,7 +93,7 @@ namespace Agilent.TestExecSL.CInterop
 			long bufferSize = 2048L;
 			StringBuilder subNameBuffer = new StringBuilder((int)bufferSize);
 			StringBuilder callNameBuffer = new StringBuilder((int)bufferSize);
-			VGetSubContext(sequence.Handle, subNameBuffer, callNameBuffer, bufferSize);
+			VGetSubContext(sequence.Handle, subNameBuffer, callNameBuffer, (int)bufferSize);
 			subName = subNameBuffer.ToString();
 			callName = callNameBuffer.ToString();
 		}
