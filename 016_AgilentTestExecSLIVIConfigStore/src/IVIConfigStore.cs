@@ -119,9 +119,9 @@ namespace Agilent.TestExecSL.IVIConfigStore
             }
             catch (Exception)
             {
-                // After any failure the store is set to null, and later calls that use it,
-                // including MasterLocation and SerializeConfigStore, will throw.
-                configStore = null;
+                // After any failure the store is replaced with a new, empty one, so later calls
+                // that use it, including MasterLocation and LoadConfigStoreFrom, still work.
+                configStore = new IviConfigStore();
                 return false;
             }
         }

@@ -99,7 +99,8 @@ namespace Parts.Tests
 			string broken = IviInstall.Root + "broken.xml";
 			File.WriteAllText(broken, "not a store");
 			Assert.False(store.LoadConfigStoreFrom(broken));
-			Assert.Throws<NullReferenceException>(() => store.MasterLocation);
+			Assert.Equal(IviInstall.Master, store.MasterLocation);
+			Assert.True(store.LoadConfigStoreFrom(IviInstall.Master));
 		}
 	}
 }
