@@ -2889,20 +2889,22 @@ namespace TypicalOpUI
             // parameters are only read, so the caller's strings are left as they were.
             string TempLeft, TempString, TempRight;
             TempString = InputString_Renamed;
+            int SearchStart = 1;
             // The search uses CompareMethod.Binary, so it is case-sensitive: "%1" matches, but a
-            // differently cased marker would not. Each pass searches again from the start of the
-            // string that has already been partly replaced.
-            while (Strings.InStr(TempString, SearchString, CompareMethod.Binary) != 0)
+            // differently cased marker would not. Each pass searches from just after the text
+            // inserted by the previous pass, so inserted text is not searched again.
+            while (Strings.InStr(SearchStart, TempString, SearchString, CompareMethod.Binary) != 0)
             {
                 // Strings.InStr is 1-based, so the text before the marker is its position minus 1.
                 // For "Breakpoint at %1", the marker is at position 15, so TempLeft is the first
                 // 14 characters.
-                TempLeft = Strings.Left(TempString, Strings.InStr(TempString, SearchString, CompareMethod.Binary) - 1);
+                TempLeft = Strings.Left(TempString, Strings.InStr(SearchStart, TempString, SearchString, CompareMethod.Binary) - 1);
                 // The text after the marker is the total length minus the marker's position minus
                 // the marker's length, plus 1. For the same string, that is 16 - 15 - 2 + 1 = 0,
                 // so TempRight is empty.
-                TempRight = Strings.Right(TempString, Strings.Len(TempString) - Strings.InStr(TempString, SearchString, CompareMethod.Binary) - Strings.Len(SearchString) + 1);
+                TempRight = Strings.Right(TempString, Strings.Len(TempString) - Strings.InStr(SearchStart, TempString, SearchString, CompareMethod.Binary) - Strings.Len(SearchString) + 1);
                 TempString = TempLeft + InsertString + TempRight;
+                SearchStart = Strings.Len(TempLeft) + Strings.Len(InsertString) + 1;
             }
 
             return TempString;
