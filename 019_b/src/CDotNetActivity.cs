@@ -30,6 +30,7 @@ class CDotNetActivity : IDisposable
         Thread th1;
 
         m_pConstructedObj = null;
+        m_pExceptionObj = null;
         m_pConstructorObj = pCon;
         // Reset so the wait cannot return on the signal left by an earlier call.
         this.manualWaitHandle.Reset();
