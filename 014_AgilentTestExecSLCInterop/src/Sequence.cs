@@ -90,10 +90,10 @@ namespace Agilent.TestExecSL.CInterop
 		{
 			// Both buffers are sized with the same value that is passed to the native side, so it
 			// cannot write past either of them.
-			long bufferSize = 2048L;
-			StringBuilder subNameBuffer = new StringBuilder((int)bufferSize);
-			StringBuilder callNameBuffer = new StringBuilder((int)bufferSize);
-			VGetSubContext(sequence.Handle, subNameBuffer, callNameBuffer, (int)bufferSize);
+			int bufferSize = 2048;
+			StringBuilder subNameBuffer = new StringBuilder(bufferSize);
+			StringBuilder callNameBuffer = new StringBuilder(bufferSize);
+			VGetSubContext(sequence.Handle, subNameBuffer, callNameBuffer, bufferSize);
 			subName = subNameBuffer.ToString();
 			callName = callNameBuffer.ToString();
 		}
