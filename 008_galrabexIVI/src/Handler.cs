@@ -65,7 +65,6 @@ namespace galrabexIVI
             }
             catch (Exception ex)
             {
-                string message = ex.Message;
                 throw ex;
             }
 
@@ -101,7 +100,6 @@ namespace galrabexIVI
             }
             catch (Exception ex)
             {
-                string message = ex.Message;
                 throw ex;
             }
         }
@@ -129,7 +127,6 @@ namespace galrabexIVI
             }
             catch (Exception ex)
             {
-                string message = ex.Message;
                 throw ex;
             }
         }
@@ -208,7 +205,6 @@ namespace galrabexIVI
             }
             catch (Exception ex)
             {
-                string message = ex.Message;
                 throw ex;
             }
         }
@@ -267,7 +263,6 @@ namespace galrabexIVI
             }
             catch (Exception ex)
             {
-                string message = ex.Message;
                 throw ex;
             }
         }
@@ -333,7 +328,6 @@ namespace galrabexIVI
             }
             catch (Exception ex)
             {
-                string message = ex.Message;
                 throw ex;
             }
 
@@ -503,7 +497,6 @@ namespace galrabexIVI
             }
             catch (Exception ex)
             {
-                string message = ex.Message;
                 throw ex;
             }
             
@@ -616,7 +609,6 @@ namespace galrabexIVI
             }
             catch (Exception ex)
             {
-                string message = ex.Message;
                 throw ex;
             }
         }

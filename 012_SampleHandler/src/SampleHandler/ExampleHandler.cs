@@ -71,8 +71,7 @@ namespace SampleHandler
             }
             catch (Exception err)
             {
-                string erStr = err.Message;
-                throw (err); ;
+                throw (err);
             }
         }
         public void DeclareParms(TCModule module, TCParameters parameterBlock)
@@ -95,8 +94,7 @@ namespace SampleHandler
             }
             catch (Exception err)
             {
-                string erStr = err.Message;
-                throw (err); ;
+                throw (err);
             }
         }
 
@@ -109,8 +107,7 @@ namespace SampleHandler
             }
             catch (Exception err)
             {
-                string erStr = err.Message;
-                throw (err); ;
+                throw (err);
             }
         }
 
@@ -123,8 +120,7 @@ namespace SampleHandler
             }
             catch (Exception err)
             {
-                string erStr = err.Message;
-                throw (err); ;
+                throw (err);
             }
         }
 
@@ -140,8 +136,7 @@ namespace SampleHandler
             }
             catch (Exception err)
             {
-                string erStr = err.Message;
-                throw (err); ;
+                throw (err);
             }
         }
         public void Activate(TCModule module, TCParameters parmBlock, TCInst inst, TCParameters privateParmBlock)
@@ -158,8 +153,7 @@ namespace SampleHandler
             }
             catch (Exception err)
             {
-                string erStr = err.Message;
-                throw (err); ;
+                throw (err);
             }
         }
         public UInt16 GetPosition(UInt16 idElement)
@@ -250,7 +244,6 @@ namespace SampleHandler
             }
             catch (Exception err)
             {
-                string erStr = err.Message;
                 throw (err);
             }
         }
@@ -313,8 +306,7 @@ namespace SampleHandler
             }
             catch (Exception err)
             {
-                string erStr = err.Message;
-                throw (err); ;
+                throw (err);
             }
         }
 
@@ -332,8 +324,7 @@ namespace SampleHandler
             }
             catch (Exception err)
             {
-                string erStr = err.Message;
-                throw (err); ;
+                throw (err);
             }
         }
 
