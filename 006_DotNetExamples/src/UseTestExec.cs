@@ -20,7 +20,6 @@ namespace DotNetExamples
         public Int32 GetInt32Symbol(String symbolName)
         {
             CyreLinData symbolData;
-            IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
             // A zero handle from DataFind means the symbol was not found.
             if (symbolData == null)
@@ -34,7 +33,6 @@ namespace DotNetExamples
         public Int32 SetInt32Symbol(String symbolName, Int32 value)
         {
             CyreLinData symbolData;
-            IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
             if (symbolData == null)
                 return 0;
@@ -48,7 +46,6 @@ namespace DotNetExamples
         public double GetReal64Symbol(String symbolName)
         {
             CyreLinData symbolData;
-            IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
             if (symbolData == null)
                 return 0.0;
@@ -58,7 +55,6 @@ namespace DotNetExamples
         public int SetReal64Symbol(String symbolName, double value)
         {
             CyreLinData symbolData;
-            IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
             if (symbolData == null)
                 return 0;
@@ -73,7 +69,6 @@ namespace DotNetExamples
         {
             CyreLinData symbolData;
             String aString;
-            IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
             if (symbolData == null)
                 return "";
@@ -84,7 +79,6 @@ namespace DotNetExamples
         public Int32 SetStringSymbol(String symbolName, string value)
         {
             CyreLinData symbolData;
-            IntPtr none = System.IntPtr.Zero;
             symbolData = SymbolTable.DataFind(symbolName, false, "SequenceLocals", false);
             if (symbolData == null)
                 return 0;
