@@ -331,7 +331,7 @@ namespace galrabexIVI
                 throw ex;
             }
 
-            return (object)pDynamicObject; 
+            return pDynamicObject; 
         }
 
         /// <summary>
@@ -398,17 +398,17 @@ namespace galrabexIVI
         {
             RegistryKey lmKey = Registry.LocalMachine;
             // The Wow6432Node key is tried first, and the native key only when it is absent.
-            RegistryKey t1 = lmKey.OpenSubKey("SOFTWARE\\Wow6432Node\\IVI");
-            if (t1 == null)
+            RegistryKey iviKey = lmKey.OpenSubKey("SOFTWARE\\Wow6432Node\\IVI");
+            if (iviKey == null)
             {
-                t1 = lmKey.OpenSubKey("SOFTWARE\\IVI");
+                iviKey = lmKey.OpenSubKey("SOFTWARE\\IVI");
             }
-            if (t1 != null)
+            if (iviKey != null)
             {
-                String driverValue32 = t1.GetValue("IviStandardRootDir").ToString();
+                String iviStandardRootDir = iviKey.GetValue("IviStandardRootDir").ToString();
                 // The root dir value is joined directly, so it is expected to end with a path
                 // separator.
-                m_iviInteropPath = driverValue32 + "Bin\\Primary Interop Assemblies\\"; 
+                m_iviInteropPath = iviStandardRootDir + "Bin\\Primary Interop Assemblies\\"; 
                 return true;
             }
             return false;
@@ -427,10 +427,10 @@ namespace galrabexIVI
             String path = "SOFTWARE\\Wow6432Node\\IVI\\ConfigurationServer";
 
             RegistryKey lmKey = Registry.LocalMachine;
-            RegistryKey t1 = lmKey.OpenSubKey(path);
-            if (t1 != null)
+            RegistryKey configServerKey = lmKey.OpenSubKey(path);
+            if (configServerKey != null)
             {
-                return (string)t1.GetValue("MasterStore");
+                return (string)configServerKey.GetValue("MasterStore");
             }
 
             //
@@ -438,10 +438,10 @@ namespace galrabexIVI
             //
             path = "SOFTWARE\\IVI\\ConfigurationServer";
 
-            t1 = lmKey.OpenSubKey(path);
-            if (t1 != null)
+            configServerKey = lmKey.OpenSubKey(path);
+            if (configServerKey != null)
             {
-                return (string)t1.GetValue("MasterStore");
+                return (string)configServerKey.GetValue("MasterStore");
             }            
             
             return null;
@@ -583,8 +583,8 @@ namespace galrabexIVI
                     for (int iMethod = 0; iMethod < methodInfo.Length; iMethod++)
                     {
                         MethodInfo subMethodInfo = methodInfo[iMethod];
-                        string parentTypeName = subMethodInfo.ReturnType.FullName;
-                        if (string.Compare(parentTypeName, m_childClassType) == 0)
+                        string returnTypeName = subMethodInfo.ReturnType.FullName;
+                        if (string.Compare(returnTypeName, m_childClassType) == 0)
                         {
                             m_connectorMethod = subMethodInfo.Name;
                             break;
@@ -593,7 +593,7 @@ namespace galrabexIVI
                         {
                             for (int iInterface = 0; iInterface < m_childClassInterfaces.Length; iInterface++)
                             {
-                                if (string.Compare(parentTypeName, m_childClassInterfaces[iInterface]) == 0)
+                                if (string.Compare(returnTypeName, m_childClassInterfaces[iInterface]) == 0)
                                 {
                                     m_connectorMethod = subMethodInfo.Name;
                                     // Setting iMethod to Length also ends the outer loop once a
@@ -627,9 +627,9 @@ namespace galrabexIVI
 
                 if (m_childClassInterfaces != null)
                 {
-                    foreach (string iTemp in m_childClassInterfaces)
+                    foreach (string interfaceName in m_childClassInterfaces)
                     {
-                        if (methodType == iTemp)
+                        if (methodType == interfaceName)
                         {
                             return true;
                         }
