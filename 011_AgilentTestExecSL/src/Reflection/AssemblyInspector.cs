@@ -118,7 +118,7 @@ namespace Agilent.TestExecSL.Reflection
 				{
 					Type nextType = typeArray[i];
 					CyreLinTypeInfo nextTypeInfo = new CyreLinTypeInfo(nextType);
-					typeInfoArray[i] = (ICyreLinTypeInfo)nextTypeInfo;
+					typeInfoArray[i] = nextTypeInfo;
 				}
 			}
 			catch (System.Exception e)

@@ -533,11 +533,11 @@ namespace Agilent.TestExecSL.Reflection
 			}
 
 			// get handle to the SYSTEM layer in the node
-			System.IntPtr layer1 =UtaCore.UtaFPathCategoryFindLayerByType(cat, 
+			System.IntPtr systemLayer =UtaCore.UtaFPathCategoryFindLayerByType(cat, 
 				(int)DV_LAYER_TYPE.DV_SYSTEM_LAYER_TYPE); 
-			if (layer1 != System.IntPtr.Zero)
+			if (systemLayer != System.IntPtr.Zero)
 			{
-				UpdateTableWithLayer(layer1, SystemLayerDirTable);
+				UpdateTableWithLayer(systemLayer, SystemLayerDirTable);
 			}
 			
 			// When driver paths are requested, their layers are merged into the same two tables. A
@@ -562,11 +562,11 @@ namespace Agilent.TestExecSL.Reflection
 				}
 
 				// get handle to the SYSTEM layer in the node
-				layer1 = UtaCore.UtaFPathCategoryFindLayerByType(drvrCat, 
+				systemLayer = UtaCore.UtaFPathCategoryFindLayerByType(drvrCat, 
 					(int)DV_LAYER_TYPE.DV_SYSTEM_LAYER_TYPE); 
-				if (layer1 != System.IntPtr.Zero)
+				if (systemLayer != System.IntPtr.Zero)
 				{
-					UpdateTableWithLayer(layer1, SystemLayerDirTable);
+					UpdateTableWithLayer(systemLayer, SystemLayerDirTable);
 				}
 			}
 
@@ -656,13 +656,13 @@ namespace Agilent.TestExecSL.Reflection
 			}
 
 			// find SYSTEM layer for the search path category entry
-			System.IntPtr layer1 =UtaCore.UtaFPathCategoryFindLayerByType(cat, (int)DV_LAYER_TYPE.DV_SYSTEM_LAYER_TYPE); 
-			if (layer1 != System.IntPtr.Zero)
+			System.IntPtr systemLayer =UtaCore.UtaFPathCategoryFindLayerByType(cat, (int)DV_LAYER_TYPE.DV_SYSTEM_LAYER_TYPE); 
+			if (systemLayer != System.IntPtr.Zero)
 			{
-				int numEntries = UtaCore.UtaFPathLayerGetSize(layer1);
+				int numEntries = UtaCore.UtaFPathLayerGetSize(systemLayer);
 				for (int i = 1; i <= numEntries; ++i)
 				{ 
-					string searchPathDir = UtaCore.UtaFPathLayerGetDir(layer1, i);
+					string searchPathDir = UtaCore.UtaFPathLayerGetDir(systemLayer, i);
 					string expandedPath =UtaCore.UtaFPathExpandPath(searchPathDir);
 				
 					// if the search path entry exists in both TESTPLAN and SYSTEM layers,
@@ -1167,7 +1167,6 @@ namespace Agilent.TestExecSL.Reflection
 				Assembly corlib = Assembly.GetAssembly( typeof(System.Int32) );
 
 				String filePath = corlib.CodeBase;
-				int index = filePath.LastIndexOf("/");
 				filePath = new Uri(filePath).LocalPath;
 
 				m_AssemblyName = filePath;

@@ -91,7 +91,7 @@ namespace Agilent.TestExecSL.Reflection
 			{
 				for(int i=0; i<len; i++)
 				{
-					ParameterInfo parameter = (ParameterInfo)pi[i];
+					ParameterInfo parameter = pi[i];
 					prototype.Append(parameter.ParameterType.Name);
 					prototype.Append(" ");	
 					prototype.Append(parameter.Name);

@@ -112,12 +112,12 @@ namespace Agilent.TestExecSL.Reflection
             try
             {
                 ParameterInfo[] declaredParameters = methodInfo.GetParameters();
-                int globalCount = declaredParameters.Length;
-                CyreLinParameterInfo[] parameterInfo = new CyreLinParameterInfo[globalCount];
-                for (int localCount = 0; localCount < globalCount; localCount++)
+                int parameterCount = declaredParameters.Length;
+                CyreLinParameterInfo[] parameterInfo = new CyreLinParameterInfo[parameterCount];
+                for (int i = 0; i < parameterCount; i++)
                 {
-                    CyreLinParameterInfo pInfo = new CyreLinParameterInfo(declaredParameters[localCount]);
-                    parameterInfo[localCount] = pInfo;
+                    CyreLinParameterInfo pInfo = new CyreLinParameterInfo(declaredParameters[i]);
+                    parameterInfo[i] = pInfo;
                 }
                 return parameterInfo;
             }
