@@ -32,9 +32,9 @@ Partial Friend Class frmMain
         tmrFailure.Enabled = False
 
         Dim ctr As Short
-        Dim mnNumberPassing As Integer
-        Dim mnNumberFailing As Integer
-        Dim mnNonTestedResults() As TestplanState
+        Dim nNumberPassing As Integer
+        Dim nNumberFailing As Integer
+        Dim tpsUutStates() As TestplanState
         Dim eUutXoutFlags() As UutXoutFlagEnum
 
         ' Multi-UUT runs show results per display position; single-UUT runs use only position 1
@@ -64,48 +64,48 @@ Partial Friend Class frmMain
 
             ' The status shown for each position is read through UutPosId(ctr), so display order
             ' may differ from position id order.
-            ReDim mnNonTestedResults(0)
-            GetUutTestingStates(mnNonTestedResults)
+            ReDim tpsUutStates(0)
+            GetUutTestingStates(tpsUutStates)
             'For each UUT position
             For ctr = mnUutDisplayMinPosID To mnUutDisplayMaxPosID
 
                 'Initialize background color
                 rtbUutStatus(ctr).BackColor = System.Drawing.SystemColors.Window
                 'Set test status message and color
-                Select Case mnNonTestedResults(UutPosId(ctr))
+                Select Case tpsUutStates(UutPosId(ctr))
                     Case TestplanState.Passed
                         rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Lime
-                        rtbUutStatus(ctr).Text = LangLookup(194) 'PASSED
+                        rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnPassed) 'PASSED
                     Case TestplanState.Failed
                         rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Red
-                        rtbUutStatus(ctr).Text = LangLookup(99) 'FAIL
+                        rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnFailed) 'FAIL
                     Case TestplanState.TerminatedFailure
                         ' For terminated runs, a checked position gets a run message and an
                         ' unchecked one gets the disabled text.
                         If chkUutEnable(ctr).CheckState = CheckState.Checked Then
                             rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Red
-                            rtbUutStatus(ctr).Text = LangLookup(296) 'Login failed
+                            rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnStopped) 'Login failed
                         Else
                             rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Red
-                            rtbUutStatus(ctr).Text = LangLookup(174) 'disabled TBD
+                            rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnNotRun) 'disabled TBD
                         End If
                     Case TestplanState.TerminatedOperator
                         If chkUutEnable(ctr).CheckState = CheckState.Checked Then
                             rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Red
-                            rtbUutStatus(ctr).Text = LangLookup(3) 'Incomplete
+                            rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnAborted) 'Incomplete
                         Else
                             rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Red
-                            rtbUutStatus(ctr).Text = LangLookup(174) 'disabled TBD
+                            rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnNotRun) 'disabled TBD
                         End If
                     Case TestplanState.Failed_BIN
                         rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Red
-                        rtbUutStatus(ctr).Text = LangLookup(87) 'BIN
+                        rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnException) 'BIN
                     Case TestplanState.Failed_BIN_NPA
                         rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Red
-                        rtbUutStatus(ctr).Text = LangLookup(361) 'Failed DB
+                        rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnUnRecoverableException) 'Failed DB
                     Case TestplanState.Ready 'Not used??
                         rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Red
-                        rtbUutStatus(ctr).Text = LangLookup(174) 'disabled TBD
+                        rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnNotRun) 'disabled TBD
                     Case TestplanState.SyncInconsistent 'Not used??
                         rtbUutStatus(ctr).SelectionColor = Color.Red
                         rtbUutStatus(ctr).Text = "Synch Up"
@@ -113,8 +113,8 @@ Partial Friend Class frmMain
                     ' answers, once for each such position.
                     Case Else
                         rtbUutStatus(ctr).SelectionColor = System.Drawing.Color.Red
-                        rtbUutStatus(ctr).Text = LangLookup(81) 'INTERNAL ERROR: Unknown UUT Status
-                        MsgBox(LangLookup(82), MsgBoxStyle.OkOnly, My.Application.Info.Title) 'Call for help
+                        rtbUutStatus(ctr).Text = LangLookup(cyrelinLangIndex.gnError) 'INTERNAL ERROR: Unknown UUT Status
+                        MsgBox(LangLookup(cyrelinLangIndex.gnErrorExitOpMsg), MsgBoxStyle.OkOnly, My.Application.Info.Title) 'Call for help
                 End Select
 
             Next ctr
@@ -123,40 +123,40 @@ Partial Friend Class frmMain
             ' position 3 reads element 2.
             rtbReport.Text = msReportStrings(mnUutDisplayReportPos - 1) ' viewpoint
             'Count Failures - calculate ONLY for tested UUT's
-            mnNumberPassing = TestExecSL1.Testplan.History.PassedUUTCount - mnNumberPassingAtTpBegin
-            mnNumberFailing = TestExecSL1.Testplan.History.FailedUUTCount - mnNumberFailingAtTpBegin
+            nNumberPassing = TestExecSL1.Testplan.History.PassedUUTCount - mnNumberPassingAtTpBegin
+            nNumberFailing = TestExecSL1.Testplan.History.FailedUUTCount - mnNumberFailingAtTpBegin
 
             ' Run status uses the stop reason from the event, not the per-position states above.
             Select Case eventArgs.reason
                 Case TestplanState.Passed
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Lime
-                    rtbSystemStatus.Text = mnNumberPassing & " Passed"
+                    rtbSystemStatus.Text = nNumberPassing & " Passed"
                     'Notify shared I/O form that the testplan stopped
                     If gbCyreLinSharedIO Then frmCyreLinSharedIO.AfterTestplanStop(eventArgs.reason)
                 Case TestplanState.Failed
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = mnNumberPassing & " Passed, " & mnNumberFailing & " Failed"
+                    rtbSystemStatus.Text = nNumberPassing & " Passed, " & nNumberFailing & " Failed"
                 Case TestplanState.TerminatedFailure
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(296) 'Login Failed
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnStopped) 'Login Failed
                 Case TestplanState.TerminatedOperator
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(3) 'Incomplete
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnAborted) 'Incomplete
                 Case TestplanState.Failed_BIN
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(87) 'BIN
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnException) 'BIN
                 Case TestplanState.Failed_BIN_NPA
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(361) 'Failed DB
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnUnRecoverableException) 'Failed DB
                 Case TestplanState.Ready
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(174) 'disabled TBD
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnNotRun) 'disabled TBD
                 Case TestplanState.SyncInconsistent
                     rtbSystemStatus.SelectionColor = Color.Red
                     rtbSystemStatus.Text = "Synch Up"
                 Case Else
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(81) 'INTERNAL ERROR: Unknown UUT Status
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnError) 'INTERNAL ERROR: Unknown UUT Status
             End Select
 
         Else             ' Single UUT TP  --------------------------
@@ -172,43 +172,43 @@ Partial Friend Class frmMain
             Select Case eventArgs.reason
                 Case TestplanState.Passed
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Lime
-                    rtbSystemStatus.Text = LangLookup(194) 'Passed
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnPassed) 'Passed
                     rtbUutStatus(1).BackColor = System.Drawing.Color.Lime
                     rtbUutStatus(1).SelectionColor = System.Drawing.Color.Lime
-                    rtbUutStatus(1).Text = LangLookup(194) 'Passed
+                    rtbUutStatus(1).Text = LangLookup(cyrelinLangIndex.gnPassed) 'Passed
                     rtbUutStatus(1).BackColor = System.Drawing.SystemColors.Window
 
                     'Notify shared I/O form that the testplan stopped
                     If gbCyreLinSharedIO Then frmCyreLinSharedIO.AfterTestplanStop(eventArgs.reason)
                 Case TestplanState.Failed
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(99) 'FAIL
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnFailed) 'FAIL
                     rtbUutStatus(1).BackColor = System.Drawing.SystemColors.Window
                     rtbUutStatus(1).SelectionColor = System.Drawing.Color.Red
-                    rtbUutStatus(1).Text = LangLookup(99) 'FAIL
+                    rtbUutStatus(1).Text = LangLookup(cyrelinLangIndex.gnFailed) 'FAIL
                 Case TestplanState.TerminatedFailure
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(296) 'Login Failed
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnStopped) 'Login Failed
                     rtbUutStatus(1).SelectionColor = System.Drawing.Color.Red
-                    rtbUutStatus(1).Text = LangLookup(296) 'Login Failed
+                    rtbUutStatus(1).Text = LangLookup(cyrelinLangIndex.gnStopped) 'Login Failed
                     rtbUutStatus(1).BackColor = System.Drawing.SystemColors.Window
                 Case TestplanState.TerminatedOperator
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(3) 'Incomplete
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnAborted) 'Incomplete
                     rtbUutStatus(1).SelectionColor = System.Drawing.Color.Red
-                    rtbUutStatus(1).Text = LangLookup(3) 'Incomplete
+                    rtbUutStatus(1).Text = LangLookup(cyrelinLangIndex.gnAborted) 'Incomplete
                     rtbUutStatus(1).BackColor = System.Drawing.SystemColors.Window
                 Case TestplanState.Failed_BIN
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(87) 'FAIL BIN
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnException) 'FAIL BIN
                     rtbUutStatus(1).SelectionColor = System.Drawing.Color.Red
-                    rtbUutStatus(1).Text = LangLookup(87) 'FAIL BIN
+                    rtbUutStatus(1).Text = LangLookup(cyrelinLangIndex.gnException) 'FAIL BIN
                     rtbUutStatus(1).BackColor = System.Drawing.SystemColors.Window
                 Case TestplanState.Failed_BIN_NPA
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(361) 'FAIL BIN NPA
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnUnRecoverableException) 'FAIL BIN NPA
                     rtbUutStatus(1).SelectionColor = System.Drawing.Color.Red
-                    rtbUutStatus(1).Text = LangLookup(361) 'FAIL BIN NPA
+                    rtbUutStatus(1).Text = LangLookup(cyrelinLangIndex.gnUnRecoverableException) 'FAIL BIN NPA
                     rtbUutStatus(1).BackColor = System.Drawing.SystemColors.Window
                 Case TestplanState.SyncInconsistent 'Not used??
                     rtbSystemStatus.SelectionColor = Color.Red
@@ -218,11 +218,11 @@ Partial Friend Class frmMain
                     rtbUutStatus(1).BackColor = System.Drawing.SystemColors.Window
                 Case Else
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Red
-                    rtbSystemStatus.Text = LangLookup(81) 'INTERNAL ERROR: Unknown UUT Status 
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnError) 'INTERNAL ERROR: Unknown UUT Status 
                     rtbUutStatus(1).SelectionColor = System.Drawing.Color.Red
-                    rtbUutStatus(1).Text = LangLookup(81) 'INTERNAL ERROR: Unknown UUT Status
+                    rtbUutStatus(1).Text = LangLookup(cyrelinLangIndex.gnError) 'INTERNAL ERROR: Unknown UUT Status
                     rtbUutStatus(1).BackColor = System.Drawing.SystemColors.Window
-                    MsgBox(LangLookup(82), MsgBoxStyle.OkOnly, My.Application.Info.Title) 'Call for help
+                    MsgBox(LangLookup(cyrelinLangIndex.gnErrorExitOpMsg), MsgBoxStyle.OkOnly, My.Application.Info.Title) 'Call for help
             End Select
 
         End If
@@ -239,14 +239,14 @@ Partial Friend Class frmMain
         rtbReport.SelectionStart = 1000000
         rtbReport.ScrollToCaret()
 
-        staStats.Items(iPASSED).Text = cyrelinFormatString1(LangLookup(194), TestExecSL1.Testplan.History.PassedUUTCount) 'Passed
-        staStats.Items(iPASSED).Text = cyrelinFormatString1(LangLookup(195), TestExecSL1.Testplan.History.PassedUUTCount) 'LangLookup(195) = Passed: 12
-        staStats.Items(iFAILED).Text = cyrelinFormatString1(LangLookup(100), TestExecSL1.Testplan.History.FailedUUTCount) 'LangLookup(100) = FAIL
-        staStats.Items(iTOTALTESTED).Text = cyrelinFormatString1(LangLookup(310), TestExecSL1.Testplan.History.TestedUUTCount) 'LangLookup(310) = Tested
+        staStats.Items(iPASSED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnPassed), TestExecSL1.Testplan.History.PassedUUTCount) 'Passed
+        staStats.Items(iPASSED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnPassed1Param), TestExecSL1.Testplan.History.PassedUUTCount) 'LangLookup(cyrelinLangIndex.gnPassed1Param) = Passed: 12
+        staStats.Items(iFAILED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnFailed1Param), TestExecSL1.Testplan.History.FailedUUTCount) 'LangLookup(cyrelinLangIndex.gnFailed1Param) = FAIL
+        staStats.Items(iTOTALTESTED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTested1param), TestExecSL1.Testplan.History.TestedUUTCount) 'LangLookup(cyrelinLangIndex.gnTested1param) = Tested
         ' The VB6 "Percent" format multiplies by 100 and adds a percent sign. For example, 0.925
         ' becomes 92.50%.
-        staStats.Items(iYIELD).Text = cyrelinFormatString1(LangLookup(393), VB6.Format(YieldCalculation(), "Percent")) 'LangLookup(393) = Yield
-        staDescriptions.Items(iCURRENTTESTNAME).Text = cyrelinFormatString1(LangLookup(308), TestExecSL1.Testplan.CurrentTestExecuting)
+        staStats.Items(iYIELD).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnYield1param), VB6.Format(YieldCalculation(), "Percent")) 'LangLookup(cyrelinLangIndex.gnYield1param) = Yield
+        staDescriptions.Items(iCURRENTTESTNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTest1Param), TestExecSL1.Testplan.CurrentTestExecuting)
         With staDescriptions.Items(iCURRENTUUTPOSITION)
             ' The displayed name comes from the operator position naming, not the raw position id.
             .Text = SmartPositionName(UutDisplayPosId(GetUutPosId)) 'rename with operator position names
@@ -264,26 +264,26 @@ Partial Friend Class frmMain
         'reset the testplan status to zero in case of stop failure or stop operator
         prbTestplan.Value = 0
         prbTestplan.Enabled = False
-        Dim mnTestplanUutResults() As TestplanState
-        Dim mnUutPosCtr As Short
+        Dim tpsUutResults() As TestplanState
+        Dim nUutPosCtr As Short
         If mbMultiUutTestplan = True Then
-            ReDim mnTestplanUutResults(1)
-            GetUutTestingStates(mnTestplanUutResults)
-            For mnUutPosCtr = mnUutDisplayMinPosID To mnUutDisplayMaxPosID  'Multi UUT positions
+            ReDim tpsUutResults(1)
+            GetUutTestingStates(tpsUutResults)
+            For nUutPosCtr = mnUutDisplayMinPosID To mnUutDisplayMaxPosID  'Multi UUT positions
                 ' The pass and non-pass flags are checked separately. The two conditions exclude
                 ' each other, so a position prints at most once. With both flags set, every
                 ' position prints.
                 If gbStripPrinterAvailable Then
                     'AutoPrint PASS
-                    If gbAutoPrintPass And mnTestplanUutResults(UutPosId(mnUutPosCtr)) = TestplanState.Passed Then
-                        frmStripPrinter.AfterTestplanStop(msReportStrings(mnUutPosCtr - 1))
+                    If gbAutoPrintPass And tpsUutResults(UutPosId(nUutPosCtr)) = TestplanState.Passed Then
+                        frmStripPrinter.AfterTestplanStop(msReportStrings(nUutPosCtr - 1))
                     End If
                     'AutoPrint NONPASS
-                    If gbAutoPrintNonPass And Not mnTestplanUutResults(UutPosId(mnUutPosCtr)) = TestplanState.Passed Then
-                        frmStripPrinter.AfterTestplanStop(msReportStrings(mnUutPosCtr - 1))
+                    If gbAutoPrintNonPass And Not tpsUutResults(UutPosId(nUutPosCtr)) = TestplanState.Passed Then
+                        frmStripPrinter.AfterTestplanStop(msReportStrings(nUutPosCtr - 1))
                     End If
                 End If
-            Next mnUutPosCtr
+            Next nUutPosCtr
         Else 'Single UUT
             ' The single-UUT printout depends on the run's stop reason, not on a per-position
             ' state.

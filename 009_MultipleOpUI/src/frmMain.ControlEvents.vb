@@ -33,10 +33,10 @@ Partial Friend Class frmMain
                 SetUutXoutFlag(Index, UutXoutFlagEnum.Test)
                 optReport(Index).Enabled = True
                 txtUutSn(Index).Enabled = True
-                rtbUutStatus(Index).Text = LangLookup(74)
+                rtbUutStatus(Index).Text = LangLookup(cyrelinLangIndex.gnEnabled)
             Else
                 SetUutXoutFlag(Index, UutXoutFlagEnum.NoTest)
-                rtbUutStatus(Index).Text = LangLookup(65)
+                rtbUutStatus(Index).Text = LangLookup(cyrelinLangIndex.gnDisabled)
                 ' A position unchecked during a run is locked, so it cannot be enabled again until
                 ' the run ends. Checking a position never locks it.
                 If TestExecSL1.Testplan.State = DorveTor.TestplanState.Running Then
@@ -105,7 +105,7 @@ Partial Friend Class frmMain
                 msCommandAttempt = "Abort"
 
                 rtbSystemStatus.SelectionColor = System.Drawing.Color.Black
-                rtbSystemStatus.Text = LangLookup(11)
+                rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnAttemptingAbort)
 
                 ' Stop and Abort are disabled at once, so a second click cannot send another
                 ' command while the abort is under way.
@@ -222,7 +222,7 @@ eTrap:
                     msCommandAttempt = "Run"
 
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Black
-                    rtbSystemStatus.Text = LangLookup(15)
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnAttemptingRun)
 
                     TestExecSL1.Testplan.Run()
 
@@ -234,7 +234,7 @@ eTrap:
                     msCommandAttempt = "Continue"
 
                     rtbSystemStatus.SelectionColor = System.Drawing.Color.Black
-                    rtbSystemStatus.Text = LangLookup(12)
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnAttemptingContinue)
 
                     TestExecSL1.Testplan.Continue()
 
@@ -310,7 +310,7 @@ eTrap:
                 msCommandAttempt = "Stop"
 
                 rtbSystemStatus.SelectionColor = System.Drawing.Color.Black
-                rtbSystemStatus.Text = LangLookup(17)
+                rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnAttemptingStop)
 
                 cmdStop.Enabled = False
 
@@ -522,7 +522,7 @@ LoadErrorTrap:
         End Select
 
         rtbSystemStatus.SelectionColor = System.Drawing.Color.Black
-        rtbSystemStatus.Text = LangLookup(13)
+        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnAttemptingExit)
 
         'Allows for clean shutdown of all open forms
         For iFormIndex = My.Application.OpenForms.Count - 1 To 0 Step -1
@@ -570,7 +570,7 @@ eTrap:
 
     Private Sub medBarCode_ValidationError(ByVal eventSender As System.Object, ByVal eventArgs As AxMSMask.MaskEdBoxEvents_ValidationErrorEvent) Handles medBarCode.ValidationError
 
-        MsgBox(LangLookup(360))
+        MsgBox(LangLookup(cyrelinLangIndex.gnUnMatchedBarCode))
 
     End Sub
 
@@ -605,14 +605,14 @@ eTrap:
             ' re-enables the box and beeps, without showing a dialog.
             Case HPTestExecSL.TestplanState.Aborting, HPTestExecSL.TestplanState.Paused, HPTestExecSL.TestplanState.Pausing, HPTestExecSL.TestplanState.Running, HPTestExecSL.TestplanState.Stopping
 
-                Err.Raise(45106, LocalSource, cyrelinFormatString1(LangLookup(131), CStr(CyreLinState)))
+                Err.Raise(45106, LocalSource, cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnImproperState), CStr(CyreLinState)))
 
         End Select
 
         ' A code must be exactly 16 characters: 7 for the revision and 9 for the serial number (7
         ' + 9 = 16). The 64-character check above runs first, before the text is written into the
         ' mask box.
-        If Len(BarCode) <> iNumBarChar Then Err.Raise(45105, LocalSource, cyrelinFormatString2(LangLookup(130), BarCode, CStr(iNumBarChar)))
+        If Len(BarCode) <> iNumBarChar Then Err.Raise(45105, LocalSource, cyrelinFormatString2(LangLookup(cyrelinLangIndex.gnImproperBarCodeLength), BarCode, CStr(iNumBarChar)))
 
         sUutRevision = Mid(BarCode, 1, 7)
         sSerialNumber = Mid(BarCode, 8, 9)
@@ -625,7 +625,7 @@ eTrap:
         If frmLoadTestplan.LoadTestplan(sTestplanPath, sVariantName) Then
             medBarCode.Enabled = True
             medBarCode.CtlText = ""
-            staDescriptions.Items.Item(iUUTNAME).Text = cyrelinFormatString1(LangLookup(376), TestExecSL1.RegisteredUUTs.Item(sUutRevision).Description)
+            staDescriptions.Items.Item(iUUTNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnUUT1Param), TestExecSL1.RegisteredUUTs.Item(sUutRevision).Description)
 
             ' In a multi-UUT plan the serial number read from the code is not copied into any box.
             If Not mbMultiUutTestplan Then
@@ -644,7 +644,7 @@ eTrap:
             ' Error 91 (object variable not set) is reported as 45104 and names the revision that
             ' was read from the code.
             Case 91
-                frmErrorDialog.ErrorHandler(45104, Err.Source & LocalSource, cyrelinFormatString1(LangLookup(381), sUutRevision))
+                frmErrorDialog.ErrorHandler(45104, Err.Source & LocalSource, cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnUUTRegistryError), sUutRevision))
                 ConfigControlsAfterLoadFailed()
             Case 45105
                 frmErrorDialog.ErrorHandler(Err.Number, Err.Source, Err.Description)

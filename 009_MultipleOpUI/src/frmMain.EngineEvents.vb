@@ -178,26 +178,26 @@ On Error GoTo Err_Handler
         With staStats
 
             'Passed
-            .Items(iPASSED).Text = cyrelinFormatString1(LangLookup(195), CStr(TestExecSL1.Testplan.History.PassedUUTCount))
+            .Items(iPASSED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnPassed1Param), CStr(TestExecSL1.Testplan.History.PassedUUTCount))
             .Items(iPASSED).Enabled = True
 
             'Failed
-            .Items(iFAILED).Text = cyrelinFormatString1(LangLookup(100), CStr(TestExecSL1.Testplan.History.FailedUUTCount))
+            .Items(iFAILED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnFailed1Param), CStr(TestExecSL1.Testplan.History.FailedUUTCount))
             .Items(iFAILED).Enabled = True
 
             'Tested
-            .Items(iTOTALTESTED).Text = cyrelinFormatString1(LangLookup(310), CStr(TestExecSL1.Testplan.History.TestedUUTCount))
+            .Items(iTOTALTESTED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTested1param), CStr(TestExecSL1.Testplan.History.TestedUUTCount))
             .Items(iTOTALTESTED).Enabled = True
 
             'Yield
-            .Items(iYIELD).Text = cyrelinFormatString1(LangLookup(393), VB6.Format(YieldCalculation(), "Percent"))
+            .Items(iYIELD).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnYield1param), VB6.Format(YieldCalculation(), "Percent"))
             ' The Percent format used above multiplies by 100 and adds a percent sign, so a yield
             ' of 0.9 shows as 90.00%.
             .Items(iYIELD).Enabled = True
 
             'Since
 
-            .Items(iSINCE).Text = cyrelinFormatString1(LangLookup(272), VB6.Format(Now, "General Date"))
+            .Items(iSINCE).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnSince1param), VB6.Format(Now, "General Date"))
             ' The Since time set above is the moment of this load, not the start of the stored
             ' history counts.
             .Items(iSINCE).Enabled = True
@@ -205,15 +205,15 @@ On Error GoTo Err_Handler
         End With
 
         With staDescriptions
-            .Items(iCURRENTTESTNAME).Text = cyrelinFormatString1(LangLookup(308), "")
+            .Items(iCURRENTTESTNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTest1Param), "")
             .Items(iTESTPLANNAME).Enabled = True
-            .Items(iTESTPLANNAME).Text = cyrelinFormatString1(LangLookup(322), frmLoadTestplan.txtCurrentTestplanName.Text)
+            .Items(iTESTPLANNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTestplan1Param), frmLoadTestplan.txtCurrentTestplanName.Text)
             .Items(iCURRENTVARIANTNAME).Enabled = True
-            .Items(iCURRENTVARIANTNAME).Text = cyrelinFormatString1(LangLookup(383), frmSelectVariant.rtbCurrentVariant.Text)
+            .Items(iCURRENTVARIANTNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnVariant1Param), frmSelectVariant.rtbCurrentVariant.Text)
             .Items(iUUTNAME).Enabled = True
-            .Items(iUUTNAME).Text = cyrelinFormatString1(LangLookup(376), TestExecSL1.SymbolTables.Item("System").Symbols.Item("ModuleType").Value)
+            .Items(iUUTNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnUUT1Param), TestExecSL1.SymbolTables.Item("System").Symbols.Item("ModuleType").Value)
             With .Items(iCURRENTUUTPOSITION)
-                .Text = cyrelinFormatString1(LangLookup(218), SmartPositionName(-9999))
+                .Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnPosition), SmartPositionName(NOPOSITION))
                 If mbMultiUutTestplan Then
                     .Enabled = True
                 Else
@@ -312,10 +312,10 @@ On Error GoTo Err_Handler
                 ' unchecked with the other status text.
                 If abUutXoutFlag(UutPosId(nIndex)) = UutXoutFlagEnum.Test Then
                     chkUutEnable(nIndex).CheckState = System.Windows.Forms.CheckState.Checked
-                    rtbUutStatus(nIndex).Text = LangLookup(74)
+                    rtbUutStatus(nIndex).Text = LangLookup(cyrelinLangIndex.gnEnabled)
                 Else
                     chkUutEnable(nIndex).CheckState = System.Windows.Forms.CheckState.Unchecked
-                    rtbUutStatus(nIndex).Text = LangLookup(65)
+                    rtbUutStatus(nIndex).Text = LangLookup(cyrelinLangIndex.gnDisabled)
                 End If
                 fraUut(nIndex).Enabled = True
                 fraUut(nIndex).Visible = True
@@ -382,7 +382,7 @@ On Error GoTo Err_Handler
             txtUutSn(1).Visible = True
 
             'Uut1 Status Textbox
-            rtbUutStatus(1).Text = LangLookup(232)
+            rtbUutStatus(1).Text = LangLookup(cyrelinLangIndex.gnReady)
             rtbUutStatus(1).BackColor = System.Drawing.SystemColors.Window
             rtbUutStatus(1).Visible = True
             rtbUutStatus(1).SelectionColor = System.Drawing.Color.Black
@@ -449,7 +449,7 @@ Err_Handler:
 		cmdStop.Enabled = False
 		cmdAbort.Enabled = False
 
-		cmdRun.Text = LangLookup(249)
+		cmdRun.Text = LangLookup(cyrelinLangIndex.gnRun1)
 		cmdRun.Enabled = True
 		cmdRun.Visible = True
 		' With a keyboard-wedge scanner, focus goes to the barcode box so scanned keystrokes land
@@ -462,7 +462,7 @@ Err_Handler:
 			cmdRun.Focus()
 		End If
 
-		staDescriptions.Items(iCURRENTTESTNAME).Text = cyrelinFormatString1(LangLookup(308), "")
+		staDescriptions.Items(iCURRENTTESTNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTest1Param), "")
 
 		prbTestplan.Value = 0
 
@@ -514,7 +514,7 @@ On Error GoTo Err_Handler
 
 
         rtbSystemStatus.SelectionColor = System.Drawing.Color.Black
-        rtbSystemStatus.Text = LangLookup(70)
+        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnEmpty)
 
 
 
@@ -531,35 +531,35 @@ On Error GoTo Err_Handler
         With staStats
 
             'Passed
-            .Items(iPASSED).Text = cyrelinFormatString1(LangLookup(195), "")
+            .Items(iPASSED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnPassed1Param), "")
             .Items(iPASSED).Enabled = False
 
             'Failed
-            .Items(iFAILED).Text = cyrelinFormatString1(LangLookup(100), "")
+            .Items(iFAILED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnFailed1Param), "")
             .Items(iFAILED).Enabled = False
 
             'Tested
-            .Items(iTOTALTESTED).Text = cyrelinFormatString1(LangLookup(310), "")
+            .Items(iTOTALTESTED).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTested1param), "")
             .Items(iTOTALTESTED).Enabled = False
 
             'Yield
-            .Items(iYIELD).Text = cyrelinFormatString1(LangLookup(393), "")
+            .Items(iYIELD).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnYield1param), "")
             .Items(iYIELD).Enabled = False
 
             'Since        
-            .Items(iSINCE).Text = cyrelinFormatString1(LangLookup(272), "")
+            .Items(iSINCE).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnSince1param), "")
             .Items(iSINCE).Enabled = False
 
         End With
 
         With staDescriptions
-            .Items(iCURRENTTESTNAME).Text = cyrelinFormatString1(LangLookup(308), "")
+            .Items(iCURRENTTESTNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTest1Param), "")
             .Items(iTESTPLANNAME).Enabled = False
-            .Items(iTESTPLANNAME).Text = cyrelinFormatString1(LangLookup(322), "")
+            .Items(iTESTPLANNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTestplan1Param), "")
             .Items(iCURRENTVARIANTNAME).Enabled = False
-            .Items(iCURRENTVARIANTNAME).Text = cyrelinFormatString1(LangLookup(383), "")
+            .Items(iCURRENTVARIANTNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnVariant1Param), "")
             .Items(iUUTNAME).Enabled = False
-            .Items(iUUTNAME).Text = cyrelinFormatString1(LangLookup(376), TestExecSL1.SymbolTables.Item("System").Symbols.Item("ModuleType").Value)
+            .Items(iUUTNAME).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnUUT1Param), TestExecSL1.SymbolTables.Item("System").Symbols.Item("ModuleType").Value)
             With .Items(iCURRENTUUTPOSITION)
                 .Text = ""
                 .Enabled = False
@@ -612,7 +612,7 @@ Err_Handler:
 		End If
 
         rtbSystemStatus.SelectionColor = System.Drawing.Color.Black
-        rtbSystemStatus.Text = LangLookup(144)
+        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnLoadingTestplan)
 
 
         'In this OI variant file load dialog is disabled Modal.
@@ -635,7 +635,6 @@ Err_Handler:
 			'Convert from Symbol Array index to start at 0
 
 			Dim nUutSymbolArrayIndex As Short
-            Dim nTrueUutPosId As Short
             Dim nUutDisplayPosId As Short
             ' The engine reports the symbol-array position, which may start at any lower bound.
             ' Subtracting that bound below gives the zero-based index used by the report arrays:

@@ -36,7 +36,6 @@ Partial Friend Class frmMain
         '              04-21-09  fixed bug in process state, deleted revisions prior to 2000
         ' **************************************************************
 
-        Const KsSUBNAME As String = "TestExecSL1_AfterTestplanPause"
 
         ' Errors from here on are passed to frmErrorDialog and end the handler.
         On Error GoTo ErrorHandler
@@ -55,7 +54,7 @@ Partial Friend Class frmMain
         muCyreLinSimpleState = CyreLinSimpleState.paused
 
         ' assign correct messages to the status bar
-        staDescriptions.Items(iCurrentTestName).Text = cyrelinFormatString1(LangLookup(308), eventArgs.testName) 'The last test to Pass Pass was '
+        staDescriptions.Items(iCurrentTestName).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTest1Param), eventArgs.testName) 'The last test to Pass Pass was '
 
         If mbMultiUutTestplan Then
 
@@ -75,32 +74,32 @@ Partial Friend Class frmMain
 
                     Case TestplanState.tpComplete
                         rtbUutStatus(nUutPosition).SelectionColor = Color.Blue
-                        rtbUutStatus(nUutPosition).Text = LangLookup(207) 'The testplan was Successfully Completed. 
+                        rtbUutStatus(nUutPosition).Text = LangLookup(cyrelinLangIndex.gnPaused) 'The testplan was Successfully Completed. 
                     Case TestplanState.tpAborting
                         rtbUutStatus(nUutPosition).SelectionColor = Color.Blue
-                        rtbUutStatus(nUutPosition).Text = LangLookup(25) 'The testplan is currently Aborting. Please Wait... 
+                        rtbUutStatus(nUutPosition).Text = LangLookup(cyrelinLangIndex.gnBreakpoint) 'The testplan is currently Aborting. Please Wait... 
                     Case TestplanState.tpException
                         rtbUutStatus(nUutPosition).SelectionColor = Color.Blue
-                        rtbUutStatus(nUutPosition).Text = LangLookup(291) 'The testplan encounterd an unhandled exception in a test
+                        rtbUutStatus(nUutPosition).Text = LangLookup(cyrelinLangIndex.gnStepPause) 'The testplan encounterd an unhandled exception in a test
                     Case TestplanState.tpMeasurementFailed
                         ' A measurement failure on a unit whose enable box is cleared is reported
                         ' as Disabled rather than as a failed unit.
                         If chkUutEnable(nUutPosition).CheckState = CheckState.Checked Then
                             rtbUutStatus(nUutPosition).SelectionColor = Color.Red
-                            rtbUutStatus(nUutPosition).Text = LangLookup(296)    '"Unit Failed"
+                            rtbUutStatus(nUutPosition).Text = LangLookup(cyrelinLangIndex.gnStopped)    '"Unit Failed"
                         Else
                             rtbUutStatus(nUutPosition).SelectionColor = Color.Red
-                            rtbUutStatus(nUutPosition).Text = LangLookup(174)    '"Disabled"
+                            rtbUutStatus(nUutPosition).Text = LangLookup(cyrelinLangIndex.gnNotRun)    '"Disabled"
                         End If
                     Case TestplanState.tpSynching
                         rtbUutStatus(nUutPosition).SelectionColor = Color.Red
                         rtbUutStatus(nUutPosition).Text = "Synch Up"
                     Case Else
                         rtbUutStatus(nUutPosition).SelectionColor = Color.Red
-                        rtbUutStatus(nUutPosition).Text = LangLookup(211) 'UNKNOWN UUT STATUS
+                        rtbUutStatus(nUutPosition).Text = LangLookup(cyrelinLangIndex.gnPauseError) 'UNKNOWN UUT STATUS
                         ' This dialog is modal and sits inside the loop, so one dialog appears for
                         ' each unit in an unrecognised state.
-                        MsgBox(LangLookup(212)) 'default case should never occur
+                        MsgBox(LangLookup(cyrelinLangIndex.gnPauseErrorOpMsg)) 'default case should never occur
                 End Select
 
             Next nUutPosition
@@ -114,20 +113,20 @@ Partial Friend Class frmMain
 
                     Case TestplanState.tpComplete
                         rtbSystemStatus.SelectionColor = Color.Blue
-                        rtbSystemStatus.Text = LangLookup(208) 'The testplan was Successfully Completed.  
+                        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnPausedAtAllPositions) 'The testplan was Successfully Completed.  
                     Case TestplanState.tpAborting
                         rtbSystemStatus.SelectionColor = Color.Blue
-                        rtbSystemStatus.Text = LangLookup(26) 'The testplan is currently Aborting. Please Wait...    
+                        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnBreakpointAtAllPositions) 'The testplan is currently Aborting. Please Wait...    
                     Case TestplanState.tpException
                         rtbSystemStatus.SelectionColor = Color.Blue
-                        rtbSystemStatus.Text = LangLookup(289) 'The testplan encounterd an unhandled exception in a test  
+                        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnStepAtAllPositions) 'The testplan encounterd an unhandled exception in a test  
                     Case TestplanState.tpSynching
                         rtbSystemStatus.SelectionColor = Color.Red
                         rtbSystemStatus.Text = "Synch Up"
                     Case Else
                         rtbSystemStatus.SelectionColor = Color.Red
-                        rtbSystemStatus.Text = LangLookup(211) 'UNKNOWN UUT STATUS
-                        MsgBox(LangLookup(212)) 'default case should never occur
+                        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnPauseError) 'UNKNOWN UUT STATUS
+                        MsgBox(LangLookup(cyrelinLangIndex.gnPauseErrorOpMsg)) 'default case should never occur
                 End Select
 
                 ' The report index is read only after this call, so the text shown follows
@@ -149,20 +148,20 @@ Partial Friend Class frmMain
 
                     Case TestplanState.tpComplete
                         rtbSystemStatus.SelectionColor = Color.Blue
-                        rtbSystemStatus.Text = cyrelinFormatString1(LangLookup(209), CStr(UutDisplayPosId(GetUutPosId)))
+                        rtbSystemStatus.Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnPausedAtPosition1Param), CStr(UutDisplayPosId(GetUutPosId)))
                     Case TestplanState.tpAborting
                         rtbSystemStatus.SelectionColor = Color.Blue
-                        rtbSystemStatus.Text = cyrelinFormatString1(LangLookup(27), CStr(UutDisplayPosId(GetUutPosId)))
+                        rtbSystemStatus.Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnBreakpointAtPosition1Param), CStr(UutDisplayPosId(GetUutPosId)))
                     Case TestplanState.tpException
                         rtbSystemStatus.SelectionColor = Color.Blue
-                        rtbSystemStatus.Text = cyrelinFormatString1(LangLookup(290), CStr(UutDisplayPosId(GetUutPosId)))
+                        rtbSystemStatus.Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnStepAtPosition1Param), CStr(UutDisplayPosId(GetUutPosId)))
                     Case TestplanState.tpSynching
                         rtbSystemStatus.SelectionColor = Color.Red
                         rtbSystemStatus.Text = "Synch Up"
                     Case Else
                         rtbSystemStatus.SelectionColor = Color.Red
-                        rtbSystemStatus.Text = LangLookup(211) 'UNKNOWN UUT STATUS
-                        MsgBox(LangLookup(212)) 'default case should never occur
+                        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnPauseError) 'UNKNOWN UUT STATUS
+                        MsgBox(LangLookup(cyrelinLangIndex.gnPauseErrorOpMsg)) 'default case should never occur
                 End Select
 
                 'bug fix: 03/03/06
@@ -189,26 +188,26 @@ Partial Friend Class frmMain
 
                 Case TestplanState.tpComplete
                     rtbSystemStatus.SelectionColor = Color.Blue
-                    rtbSystemStatus.Text = LangLookup(207) 'The testplan was Successfully Completed. 
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnPaused) 'The testplan was Successfully Completed. 
                     ' The report background is reset in every branch except tpSynching, so a
                     ' resynchronisation leaves the background unchanged.
                     rtbReport.BackColor = SystemColors.Window
                 Case TestplanState.tpAborting
                     rtbSystemStatus.SelectionColor = Color.Blue
-                    rtbSystemStatus.Text = LangLookup(25) 'The testplan is currently Aborting. Please Wait...   
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnBreakpoint) 'The testplan is currently Aborting. Please Wait...   
                     rtbReport.BackColor = SystemColors.Window
                 Case TestplanState.tpException
                     rtbSystemStatus.SelectionColor = Color.Blue
-                    rtbSystemStatus.Text = LangLookup(291) 'The testplan encounterd an unhandled exception in a test
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnStepPause) 'The testplan encounterd an unhandled exception in a test
                     rtbReport.BackColor = SystemColors.Window
                 Case TestplanState.tpSynching
                     rtbSystemStatus.SelectionColor = Color.Red
                     rtbSystemStatus.Text = "Synch Up"
                 Case Else
                     rtbSystemStatus.SelectionColor = Color.Red
-                    rtbSystemStatus.Text = LangLookup(211) 'UNKNOWN UUT STATUS
+                    rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnPauseError) 'UNKNOWN UUT STATUS
                     rtbReport.BackColor = SystemColors.Window
-                    MsgBox(LangLookup(212)) 'default case should never occur
+                    MsgBox(LangLookup(cyrelinLangIndex.gnPauseErrorOpMsg)) 'default case should never occur
             End Select
 
         End If
@@ -216,7 +215,7 @@ Partial Friend Class frmMain
         ' After a pause, Run, Stop and Abort are all enabled and the Run caption changes, so the
         ' operator can resume or end the run.
         prbTestplan.Enabled = False
-        cmdRun.Text = LangLookup(44)
+        cmdRun.Text = LangLookup(cyrelinLangIndex.gnContinue1)
         cmdRun.Enabled = True
         cmdStop.Enabled = True
         cmdAbort.Enabled = True
@@ -266,7 +265,6 @@ ErrorHandler:
         '                         processing states
         ' **************************************************************
 
-        Const KsSUBNAME As String = "TestExecSL1_BeforeTestplanBegin"
 
         ' Errors from here on are passed to frmErrorDialog and end the handler, which also skips
         ' the focus and unit-display updates.
@@ -313,7 +311,7 @@ ErrorHandler:
         medBarCode.BackColor = SystemColors.InactiveBorder
 
         rtbSystemStatus.SelectionColor = Color.Cyan
-        rtbSystemStatus.Text = LangLookup(317) 'Executing Testplan.  Please wait...
+        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnTesting) 'Executing Testplan.  Please wait...
         rtbReport.BackColor = SystemColors.Window
 
         With prbTestplan
@@ -388,9 +386,9 @@ ErrorHandler:
 
                 ' Units left unchecked are shown as skipped for this run.
                 If chkUutEnable(CShort(nUutPosition)).CheckState = CheckState.Checked Then
-                    rtbUutStatus(CShort(nUutPosition)).Text = LangLookup(317) 'executing testplan
+                    rtbUutStatus(CShort(nUutPosition)).Text = LangLookup(cyrelinLangIndex.gnTesting) 'executing testplan
                 Else
-                    rtbUutStatus(CShort(nUutPosition)).Text = LangLookup(65) 'skipped
+                    rtbUutStatus(CShort(nUutPosition)).Text = LangLookup(cyrelinLangIndex.gnDisabled) 'skipped
                 End If
 
                 ' Report blinking is stopped before the run. Setting this in every pass of the
@@ -405,7 +403,7 @@ ErrorHandler:
             txtUutSn(1).Enabled = False
             rtbUutStatus(1).BackColor = SystemColors.Window
             rtbUutStatus(1).SelectionColor = Color.Cyan
-            rtbUutStatus(1).Text = LangLookup(317) 'Executing Testplan.  Please wait...
+            rtbUutStatus(1).Text = LangLookup(cyrelinLangIndex.gnTesting) 'Executing Testplan.  Please wait...
 
         End If
 
@@ -477,7 +475,7 @@ ErrorHandler:
         fraSystemStatus.Enabled = True
         With rtbSystemStatus
             .SelectionColor = Color.Black
-            .Text = LangLookup(70) ' Waiting for an Action
+            .Text = LangLookup(cyrelinLangIndex.gnEmpty) ' Waiting for an Action
         End With
 
         ' The focus goes to wherever the operator's next input comes from: the scanner box in
@@ -523,7 +521,6 @@ ErrorHandler:
         '              06-03-09   changed uuts tested to active uuts tested
         ' **************************************************************
 
-        Const KsSUBNAME As String = "YieldCalculation"
 
         Dim theHistory As TestplanHistory
 
@@ -577,7 +574,6 @@ ErrorHandler:
         '              08-09-06  Txx00 component interfaces
         ' **************************************************************
 
-        Const KsSUBNAME As String = "tmrFailure_Timer"
 
         If gbCyreLinDebugEvents Then
         End If
@@ -591,7 +587,7 @@ ErrorHandler:
             Case "Run"
 
                 rtbSystemStatus.SelectionColor = Color.Black
-                rtbSystemStatus.Text = LangLookup(252) 'Disk (flash) access is complete. Run is now enabled.
+                rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnRunFailed) 'Disk (flash) access is complete. Run is now enabled.
                 ' For a pending Run, both the before-run and after-stop button sets are applied,
                 ' in that order.
                 Call ConfigButtonsBeforeRun()
@@ -600,27 +596,27 @@ ErrorHandler:
             Case "Stop"
 
                 rtbSystemStatus.SelectionColor = Color.Black
-                rtbSystemStatus.Text = LangLookup(295) 'Disk access is complete. Stop is now enabled. This will be your last chance to exit gracefully
+                rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnStopFailed) 'Disk access is complete. Stop is now enabled. This will be your last chance to exit gracefully
                 Call ConfigButtonsToStop()
 
             Case "Abort"
 
                 rtbSystemStatus.SelectionColor = Color.Black
-                rtbSystemStatus.Text = LangLookup(5) 'Disk access is complete. Abort is now enabled.
+                rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnAbortFailed) 'Disk access is complete. Abort is now enabled.
                 Call ConfigButtonsToStop()
 
             Case "Exit"
 
                 rtbSystemStatus.SelectionColor = Color.Black
-                rtbSystemStatus.Text = LangLookup(96) 'Disk access is complete. Exit is now enabled.
+                rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnExitFailed) 'Disk access is complete. Exit is now enabled.
                 cmdCyreLinExit.Enabled = False
 
             Case "Continue"
 
                 rtbSystemStatus.SelectionColor = Color.Black
-                rtbSystemStatus.Text = LangLookup(45) 'Disk access is complete. Run is now enabled
+                rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnContinueFailed) 'Disk access is complete. Run is now enabled
                 Call ConfigButtonsBeforeRun()
-                cmdRun.Text = LangLookup(43)
+                cmdRun.Text = LangLookup(cyrelinLangIndex.gnContinue)
 
             Case Else
 
@@ -661,7 +657,6 @@ ErrorHandler:
         '              01-29-06  Temporarily disabled the update of the input and output lines
         ' **************************************************************
 
-        Const KsSUBNAME As String = "UpdateOperatorInterface"
 
         ' Errors from here on are passed to frmErrorDialog and end this refresh.
         On Error GoTo ErrorHandler
@@ -711,7 +706,7 @@ ErrorHandler:
                 End If
             Else
 
-                staDescriptions.Items(iCurrentTestName).Text = cyrelinFormatString1(LangLookup(308), sCurrentTestExecuting)
+                staDescriptions.Items(iCurrentTestName).Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTest1Param), sCurrentTestExecuting)
 
                 If mbMultiUutTestplan Then
 
@@ -720,11 +715,11 @@ ErrorHandler:
                     sCurrentUUTPosition = SmartPositionName(UutDisplayPosId(GetUutPosId))
                     staDescriptions.Items(iCurrentUUTPosition).Text = sCurrentUUTPosition
 
-                    rtbSystemStatus.Text = cyrelinFormatString2(LangLookup(343), sCurrentTestExecuting, sCurrentUUTPosition)
+                    rtbSystemStatus.Text = cyrelinFormatString2(LangLookup(cyrelinLangIndex.gnTestTOnPositionP), sCurrentTestExecuting, sCurrentUUTPosition)
 
                 Else
                     'single Uut interface
-                    rtbSystemStatus.Text = cyrelinFormatString1(LangLookup(308), sCurrentTestExecuting)
+                    rtbSystemStatus.Text = cyrelinFormatString1(LangLookup(cyrelinLangIndex.gnTest1Param), sCurrentTestExecuting)
 
                 End If
 
@@ -786,7 +781,7 @@ ErrorHandler:
         'otherwise, it causes an invalid state tansition when the click handlers are triggered
 
         rtbSystemStatus.SelectionColor = Color.Red
-        rtbSystemStatus.Text = LangLookup(142) 'Load Testplan Failed...
+        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnLoadFailed) 'Load Testplan Failed...
     End Sub
 
     ''' <summary>
@@ -852,7 +847,7 @@ ErrorHandler:
 
         rtbSystemStatus.SelectionColor = Color.Red
 
-        rtbSystemStatus.Text = LangLookup(142) 'Load Testplan Failed...
+        rtbSystemStatus.Text = LangLookup(cyrelinLangIndex.gnLoadFailed) 'Load Testplan Failed...
 
     End Sub
 
@@ -913,7 +908,6 @@ ErrorHandler:
         '              09-05-01  Copied from WT6xxEX Development
         ' **************************************************************
 
-        Const KsSUBNAME As String = "Synch"
 
         ' The buttons and status are rebuilt from the testplan's current state, because event
         ' handlers may have been missed while a dialog was open.

@@ -152,7 +152,7 @@ Partial Friend Class frmMain
             SmartPositionName = ""
 
         ElseIf UutDisplayPosIdAppliesToAll(DisplayPosId) Then
-            SmartPositionName = LangLookup(9)                 'All or L8 "All"
+            SmartPositionName = LangLookup(cyrelinLangIndex.gnAll)                 'All or L8 "All"
         Else
             ' The names array is 0-based, so the display id is converted first.
             SmartPositionName = msUutPosNames(UutPosId(DisplayPosId))
@@ -163,15 +163,15 @@ Partial Friend Class frmMain
 
     Private Sub ReadUutXoutFlagsFromFixture(ByRef NewUutXoutFlags() As UutXoutFlagEnum)
 
-        Dim TestNumber As Short
+        Dim nUutPosId As Short
 
         ' The flags array is indexed by position id, but the check boxes are indexed by display
         ' id. The caller sizes the array.
-        For TestNumber = LBound(NewUutXoutFlags) To UBound(NewUutXoutFlags)
-            If chkUutEnable(UutDisplayPosId(TestNumber)).CheckState = CheckState.Checked Then
-                NewUutXoutFlags(TestNumber) = UutXoutFlagEnum.Test
+        For nUutPosId = LBound(NewUutXoutFlags) To UBound(NewUutXoutFlags)
+            If chkUutEnable(UutDisplayPosId(nUutPosId)).CheckState = CheckState.Checked Then
+                NewUutXoutFlags(nUutPosId) = UutXoutFlagEnum.Test
             Else
-                NewUutXoutFlags(TestNumber) = UutXoutFlagEnum.NoTest
+                NewUutXoutFlags(nUutPosId) = UutXoutFlagEnum.NoTest
             End If
         Next
 
@@ -265,15 +265,14 @@ ErrorHandler:
 
         Dim i As Short
         Dim UutNumber As Short
-        Dim LoadCounter As Short
         Dim RowCounter As Short
         Dim OptIndex As Short
         Dim UutRowCounter As Short
 
-        Me.mnNumberofDisplayUuts = 30
-        UutRowCounter = 6
+        Me.mnNumberofDisplayUuts = up_UUTCOUNTMAX
+        UutRowCounter = TARGETNUMBEROFCOLUMNS
 
-        For RowCounter = 1 To 5
+        For RowCounter = 1 To TARGETNUMBEROFROWS
             'Height offset is the difference in the top of the fraUut1 and fraUut8
 
             Me.Top = TwipsToPixelsY(PixelsToTwipsY(fraUut(1).Top) + (PixelsToTwipsY((fraUut(1).Height)) + 0) * (RowCounter - 1))
@@ -285,16 +284,16 @@ ErrorHandler:
                 ' Position 1 already exists on the form and is only relabelled. Every other
                 ' position is loaded and placed inside its own frame.
                 If OptIndex = 1 Then
-                    fraUut(1).Text = LangLookup(375) & " " & 1
-                    chkUutEnable(1).Text = LangLookup(72) 'Enabled
-                    optReport(1).Text = LangLookup(236) '"Select Uut as Driver"
+                    fraUut(1).Text = LangLookup(cyrelinLangIndex.gnUUT) & " " & 1
+                    chkUutEnable(1).Text = LangLookup(cyrelinLangIndex.gnEnable) 'Enabled
+                    optReport(1).Text = LangLookup(cyrelinLangIndex.gnReport) '"Select Uut as Driver"
                 Else
                     Me.Left = TwipsToPixelsX(PixelsToTwipsX(fraUut(1).Left) + (i - 1) * PixelsToTwipsX(fraUut(1).Width))
 
                     fraUut.Load(OptIndex)
                     fraUut(OptIndex).Left = TwipsToPixelsX(PixelsToTwipsX(Me.Left))
                     fraUut(OptIndex).Top = TwipsToPixelsY(PixelsToTwipsY(Me.Top))
-                    fraUut(OptIndex).Text = LangLookup(375) & " " & OptIndex
+                    fraUut(OptIndex).Text = LangLookup(cyrelinLangIndex.gnUUT) & " " & OptIndex
                     fraUut(OptIndex).Visible = True
 
                     chkUutEnable.Load(OptIndex)
