@@ -513,7 +513,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
             cyrelin1.Testplan.Preference.ConfigureTestplanForMultiUUTSameParametersAndLimits()
             cyrelin1.Testplan.Preference.ThreadingMarkNonThreadSafe = False
             cyrelin1.Testplan.Preference.ThreadingForceSequentialMode = True
-            cyrelin1.Testplan.Preference.ThreadingTimeoutBehavior = CType(2, TimeoutMode)
+            cyrelin1.Testplan.Preference.ThreadingTimeoutBehavior = TimeoutMode.TimeoutPromptDialog
 
             ' Add a comment
             cyrelin1.Testplan.Statements.Add(cyrelin1.Testplan.Statements.Count + 1, "! Threading + Throughput Multiplier examples.")
@@ -523,7 +523,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
             ' first test is to execute on all UUT positions
             st = cyrelin1.Testplan.Statements.Add(cyrelin1.Testplan.Statements.Count + 1, "test Execute All Positions")
             st.Threaded = True
-            st.ThreadLockingMode = 15 ' Of all available resources 
+            st.ThreadLockingMode = LockingMode.ltmAllResources ' Of all available resources 
             st.MultiUutControl = UutControl.AdjacentPositions
             action = st.Actions.Add(1, "EchoInt32")
             'Create a string test 
@@ -547,7 +547,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
             st.Threaded = True
             action = st.Actions.Add(1, "EchoInt32")
             action.Symbols.Item("Input").Value = 3
-            action.Limits.Add("Result", CType(0, LimitType))
+            action.Limits.Add("Result", DorveTor.LimitType.tpLimitTypeMinMax)
             st.MultiUutControl = UutControl.Virtual
             action.Limits.Item("Result").Symbols.Item("Minimum").Value = 2
             ' With Input 3, a Minimum of 2 and a Maximum of 4 bracket the input value.

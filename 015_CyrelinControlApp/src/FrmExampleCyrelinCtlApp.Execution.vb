@@ -15,7 +15,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
         Dim TestCount As Long
         Dim StatementCount As Long
         Dim i As Long
-        TestCount = DirectCast(cyrelin1.Testplan, ITestplan).Tests.Count
+        TestCount = cyrelin1.Testplan.Tests.Count
         If (TestCount <> 9) Then
             DisplayText = String.Format("Error. This example expected to find exactly 9 Tests, but found {0:D} Tests.", TestCount)
             StatusListBox.Items.Add(DisplayText)
@@ -23,13 +23,13 @@ Partial Public Class FrmExampleCyrelinCtlApp
         End If
         ' The loop indexes from 1 up to Count. It does not run when Count is 0.
         For i = 1 To TestCount
-            tmpTest = DirectCast(cyrelin1.Testplan, ITestplan).Tests.Item(i)
+            tmpTest = cyrelin1.Testplan.Tests.Item(i)
             If tmpTest Is Nothing Then
                 StatusListBox.Items.Add("Error. Internal error with the Tests collection.")
                 errorCount = errorCount + 1
             End If
         Next i
-        tmpTest = DirectCast(cyrelin1.Testplan, ITestplan).Tests.Item("StatementObj Same Parameters")
+        tmpTest = cyrelin1.Testplan.Tests.Item("StatementObj Same Parameters")
         If tmpTest Is Nothing Then
             StatusListBox.Items.Add("Error. This example expected to find a test named 'StatementObj Same Parameters'")
             errorCount = errorCount + 1
@@ -49,7 +49,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
             StatusListBox.Items.Add("Error. This example expected to find no resource locked.")
             errorCount = errorCount + 1
         End If
-        tmpTest = DirectCast(cyrelin1.Testplan, ITestplan).Tests.Item("Execute Once")
+        tmpTest = cyrelin1.Testplan.Tests.Item("Execute Once")
         If tmpTest Is Nothing Then
             StatusListBox.Items.Add("Error. This example expected to find a test named 'Execute Once'")
             errorCount = errorCount + 1
@@ -68,7 +68,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
         End If
         ' The Test called "Execute Once" is expected to have an empty limits name. The Statement
         ' of the same name, checked next, is expected to have "EchoInt32 Result".
-        tmpTest = DirectCast(cyrelin1.Testplan, ITestplan).Tests.Item("Execute Once")
+        tmpTest = cyrelin1.Testplan.Tests.Item("Execute Once")
         If tmpTest Is Nothing Then
             StatusListBox.Items.Add("Error. This example expected to find a test named 'Execute Once'")
             errorCount = errorCount + 1
@@ -79,7 +79,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
                 errorCount = errorCount + 1
             End If
         End If
-        tmpStatement = DirectCast(cyrelin1.Testplan, ITestplan).Statements.Item("Execute Once")
+        tmpStatement = cyrelin1.Testplan.Statements.Item("Execute Once")
         If tmpStatement Is Nothing Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'Execute Once'")
             errorCount = errorCount + 1
@@ -90,7 +90,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
                 errorCount = errorCount + 1
             End If
         End If
-        StatementCount = DirectCast(cyrelin1.Testplan, ITestplan).Statements.Count
+        StatementCount = cyrelin1.Testplan.Statements.Count
         ' The expected count of 22 includes control statements such as the for loop, not only test
         ' calls.
         If (StatementCount <> 22) Then
@@ -99,13 +99,13 @@ Partial Public Class FrmExampleCyrelinCtlApp
             errorCount = errorCount + 1
         End If
         For i = 1 To StatementCount
-            tmpStatement = DirectCast(cyrelin1.Testplan, ITestplan).Statements.Item(i)
+            tmpStatement = cyrelin1.Testplan.Statements.Item(i)
             If tmpStatement Is Nothing Then
                 StatusListBox.Items.Add("Error. Internal error with the statements collection.")
                 errorCount = errorCount + 1
             End If
         Next i
-        tmpStatement = DirectCast(cyrelin1.Testplan, ITestplan).Statements.Item("TestObj Same Parameters")
+        tmpStatement = cyrelin1.Testplan.Statements.Item("TestObj Same Parameters")
         If tmpStatement Is Nothing Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'TestObj Same Parameters'")
             errorCount = errorCount + 1
@@ -117,7 +117,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
         ' Statements are looked up by the full statement text with the keyword included, while
         ' Name holds only the object name. The checks expect the key "test TestObj Same
         ' Parameters" to give the Name "TestObj Same Parameters".
-        tmpStatement = DirectCast(cyrelin1.Testplan, ITestplan).Statements.Item("test TestObj Same Parameters")
+        tmpStatement = cyrelin1.Testplan.Statements.Item("test TestObj Same Parameters")
         If (tmpStatement.Name <> "TestObj Same Parameters") Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'test TestObj Same Parameters'")
             errorCount = errorCount + 1
@@ -132,7 +132,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
         End If
         ' This follows the same keyed-by-statement-text rule: the key "waitthread TestObj" is
         ' expected to give the Name "TestObj".
-        tmpStatement = DirectCast(cyrelin1.Testplan, ITestplan).Statements.Item("waitthread TestObj")
+        tmpStatement = cyrelin1.Testplan.Statements.Item("waitthread TestObj")
         If tmpStatement Is Nothing Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'waitthread TestObj'")
             errorCount = errorCount + 1
@@ -143,12 +143,12 @@ Partial Public Class FrmExampleCyrelinCtlApp
         End If
         ' The two literals join into exactly the text compared on the next line. For a for-loop
         ' statement, the Name is expected to be the whole statement text.
-        tmpStatement = DirectCast(cyrelin1.Testplan, ITestplan).Statements.Item("for SequenceLocals.UutPosId = SequenceLocals.UutMinPosId to" & " SequenceLocals.UutMaxPosId step 1")
+        tmpStatement = cyrelin1.Testplan.Statements.Item("for SequenceLocals.UutPosId = SequenceLocals.UutMinPosId to" & " SequenceLocals.UutMaxPosId step 1")
         If (tmpStatement.Name <> "for SequenceLocals.UutPosId = SequenceLocals.UutMinPosId to SequenceLocals.UutMaxPosId step 1") Then
             StatusListBox.Items.Add("Error. This example expected to find the statement text for a 'for loop'")
             errorCount = errorCount + 1
         End If
-        tmpStatement = DirectCast(cyrelin1.Testplan, ITestplan).Statements.Item("Execute Once")
+        tmpStatement = cyrelin1.Testplan.Statements.Item("Execute Once")
         If tmpStatement Is Nothing Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'Execute Once'")
             errorCount = errorCount + 1
@@ -234,10 +234,10 @@ Partial Public Class FrmExampleCyrelinCtlApp
             errorCount = 0
             ' The plan is not unloaded or restarted while it is aborting, paused, running or
             ' waiting. The attempt is reported and marked red instead.
-            If (DirectCast(cyrelin1.Testplan, ITestplan).State = TestplanState.tsAborting _
-                Or DirectCast(cyrelin1.Testplan, ITestplan).State = TestplanState.tsPaused _
-                Or DirectCast(cyrelin1.Testplan, ITestplan).State = TestplanState.tsRunning _
-                Or DirectCast(cyrelin1.Testplan, ITestplan).State = TestplanState.tsWaiting) Then
+            If (cyrelin1.Testplan.State = TestplanState.tsAborting _
+                Or cyrelin1.Testplan.State = TestplanState.tsPaused _
+                Or cyrelin1.Testplan.State = TestplanState.tsRunning _
+                Or cyrelin1.Testplan.State = TestplanState.tsWaiting) Then
                 StatusListBox.Items.Add("Can not execute a testplan while it is running")
                 errorCount = errorCount + 1
                 ExecuteCheckBox.BackColor = System.Drawing.Color.Red
@@ -262,7 +262,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
                 Exit Sub
             End If
 
-            DirectCast(cyrelin1.Testplan, ITestplan).Run()
+            cyrelin1.Testplan.Run()
         Catch
             StatusListBox.Items.Add("Fatal error during execution.")
             errorCount = errorCount + 1
@@ -301,10 +301,10 @@ Partial Public Class FrmExampleCyrelinCtlApp
         btnCreate.Enabled = False
         Try
             errorCount = 0
-            If (DirectCast(cyrelin1.Testplan, ITestplan).State = TestplanState.tsAborting _
-                Or DirectCast(cyrelin1.Testplan, ITestplan).State = TestplanState.tsPaused _
-                Or DirectCast(cyrelin1.Testplan, ITestplan).State = TestplanState.tsRunning _
-                Or DirectCast(cyrelin1.Testplan, ITestplan).State = TestplanState.tsWaiting) Then
+            If (cyrelin1.Testplan.State = TestplanState.tsAborting _
+                Or cyrelin1.Testplan.State = TestplanState.tsPaused _
+                Or cyrelin1.Testplan.State = TestplanState.tsRunning _
+                Or cyrelin1.Testplan.State = TestplanState.tsWaiting) Then
                 StatusListBox.Items.Add("Can not execute a testplan while it is running")
                 errorCount = errorCount + 1
                 StressTestCheckBox.BackColor = System.Drawing.Color.Red
@@ -323,7 +323,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
                 Exit Sub
             End If
 
-            DirectCast(cyrelin1.Testplan, ITestplan).Run()
+            cyrelin1.Testplan.Run()
         Catch
             StatusListBox.Items.Add("Fatal error during execution.")
             errorCount = errorCount + 1

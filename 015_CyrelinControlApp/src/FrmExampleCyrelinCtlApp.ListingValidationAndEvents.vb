@@ -20,86 +20,86 @@ Partial Public Class FrmExampleCyrelinCtlApp
         installDir = installDir.Remove(installDir.Length - 30, 30)
 
         'ActionDef
-        If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.ActionDefCat)).Count > 0) Then
+        If ((cyrelin1.Testplan.PathCategories.Item(PathCategory.ActionDefCat)).Count > 0) Then
             sw.WriteLine("ActionDefCat:")
             ' The category collection is walked from 1 to Count, so it is treated as 1-based.
-            For index = 1 To (CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.ActionDefCat)).Count
+            For index = 1 To (cyrelin1.Testplan.PathCategories.Item(PathCategory.ActionDefCat)).Count
                 ' Paths under the install root are written with the prefix "<InstallDir>\" so the
                 ' text does not depend on where the program runs. Any change to this masking
                 ' changes line lengths, and ValidateListing judges a listing by its size alone.
-                sw.WriteLine(((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.ActionDefCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
+                sw.WriteLine(((cyrelin1.Testplan.PathCategories.Item(PathCategory.ActionDefCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
             Next
             sw.WriteLine()
         End If
 
         'DLL
-        If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.DLLCat)).Count > 0) Then
+        If ((cyrelin1.Testplan.PathCategories.Item(PathCategory.DLLCat)).Count > 0) Then
             sw.WriteLine("DLLCat:")
-            For index = 1 To (CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.DLLCat)).Count
-                sw.WriteLine(((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.DLLCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
+            For index = 1 To (cyrelin1.Testplan.PathCategories.Item(PathCategory.DLLCat)).Count
+                sw.WriteLine(((cyrelin1.Testplan.PathCategories.Item(PathCategory.DLLCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
             Next
             sw.WriteLine()
         End If
 
         'LabView Library
-        If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.LabViewLibCat)).Count > 0) Then
+        If ((cyrelin1.Testplan.PathCategories.Item(PathCategory.LabViewLibCat)).Count > 0) Then
             sw.WriteLine("LabViewLibCat:")
-            For index = 1 To (CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.LabViewLibCat)).Count
-                sw.WriteLine(((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.LabViewLibCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
+            For index = 1 To (cyrelin1.Testplan.PathCategories.Item(PathCategory.LabViewLibCat)).Count
+                sw.WriteLine(((cyrelin1.Testplan.PathCategories.Item(PathCategory.LabViewLibCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
             Next
             sw.WriteLine()
         End If
 
         'Symbol Table
-        If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.SymTableCat)).Count > 0) Then
+        If ((cyrelin1.Testplan.PathCategories.Item(PathCategory.SymTableCat)).Count > 0) Then
             sw.WriteLine("SymTableCat:")
-            For index = 1 To (CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.SymTableCat)).Count
-                sw.WriteLine(((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.SymTableCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
+            For index = 1 To (cyrelin1.Testplan.PathCategories.Item(PathCategory.SymTableCat)).Count
+                sw.WriteLine(((cyrelin1.Testplan.PathCategories.Item(PathCategory.SymTableCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
             Next
             sw.WriteLine()
         End If
 
         'TestDef 
-        If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.TestDefCat)).Count > 0) Then
+        If ((cyrelin1.Testplan.PathCategories.Item(PathCategory.TestDefCat)).Count > 0) Then
             sw.WriteLine("TestDefCat:")
-            For index = 1 To (CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.TestDefCat)).Count
-                sw.WriteLine(((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.TestDefCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
+            For index = 1 To (cyrelin1.Testplan.PathCategories.Item(PathCategory.TestDefCat)).Count
+                sw.WriteLine(((cyrelin1.Testplan.PathCategories.Item(PathCategory.TestDefCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
             Next
             sw.WriteLine()
         End If
 
         'Topology File
-        If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.TopologyFileCat)).Count > 0) Then
+        If ((cyrelin1.Testplan.PathCategories.Item(PathCategory.TopologyFileCat)).Count > 0) Then
             sw.WriteLine("TopologyFileCat:")
-            For index = 1 To (CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.TopologyFileCat)).Count
-                sw.WriteLine(((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.TopologyFileCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
+            For index = 1 To (cyrelin1.Testplan.PathCategories.Item(PathCategory.TopologyFileCat)).Count
+                sw.WriteLine(((cyrelin1.Testplan.PathCategories.Item(PathCategory.TopologyFileCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
             Next
             sw.WriteLine()
         End If
 
         'VBATools
-        If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.VBACat)).Count > 0) Then
+        If ((cyrelin1.Testplan.PathCategories.Item(PathCategory.VBACat)).Count > 0) Then
             sw.WriteLine("VBACat:")
-            For index = 1 To (CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.VBACat)).Count
-                sw.WriteLine(((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.VBACat)).Item(index)).Replace(installDir, "<InstallDir>\"))
+            For index = 1 To (cyrelin1.Testplan.PathCategories.Item(PathCategory.VBACat)).Count
+                sw.WriteLine(((cyrelin1.Testplan.PathCategories.Item(PathCategory.VBACat)).Item(index)).Replace(installDir, "<InstallDir>\"))
             Next
             sw.WriteLine()
         End If
 
         'VEE Library
-        If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.VEELibCat)).Count > 0) Then
+        If ((cyrelin1.Testplan.PathCategories.Item(PathCategory.VEELibCat)).Count > 0) Then
             sw.WriteLine("VEELibCat: ")
-            For index = 1 To (CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.VEELibCat)).Count
-                sw.WriteLine(((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.VEELibCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
+            For index = 1 To (cyrelin1.Testplan.PathCategories.Item(PathCategory.VEELibCat)).Count
+                sw.WriteLine(((cyrelin1.Testplan.PathCategories.Item(PathCategory.VEELibCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
             Next
             sw.WriteLine()
         End If
 
         'Sequence Library Path 
-        If ((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.SequenceLibCat)).Count > 0) Then
+        If ((cyrelin1.Testplan.PathCategories.Item(PathCategory.SequenceLibCat)).Count > 0) Then
             sw.WriteLine("SequenceLibCat: ")
-            For index = 1 To (CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.SequenceLibCat)).Count
-                sw.WriteLine(((CType(cyrelin1.Testplan, ITestplan).PathCategories.Item(PathCategory.SequenceLibCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
+            For index = 1 To (cyrelin1.Testplan.PathCategories.Item(PathCategory.SequenceLibCat)).Count
+                sw.WriteLine(((cyrelin1.Testplan.PathCategories.Item(PathCategory.SequenceLibCat)).Item(index)).Replace(installDir, "<InstallDir>\"))
             Next
             sw.WriteLine()
         End If
@@ -267,7 +267,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
         rtntstxName = ""
         rtnsFullSeqName = ""
         rtnScopeName = ""
-        rtnstxNm = CType(cyrelin1.Testplan, ITestplan).Statements.Item(e.testName).GetStmtContext(rtntstxName, rtnsFullSeqName, rtnScopeName)
+        rtnstxNm = cyrelin1.Testplan.Statements.Item(e.testName).GetStmtContext(rtntstxName, rtnsFullSeqName, rtnScopeName)
         StatusListBox.Items.Add("AfterTestDoneEx" + " for test : " + e.testName + " in sequence : " + e.seqName)
         eventStatus.AfterTestDoneEx = True
     End Sub

@@ -15,9 +15,9 @@ Partial Public Class FrmExampleCyrelinCtlApp
 
         Dim savedOk As Boolean
         Dim temp_variant As VariantType
-        Dim loopLength As Integer
+        Dim waitCount As Integer
         Dim index As Integer
-        Dim uuttoFindIndexFor As String
+        Dim waitTestName As String
         Dim statement As DorveTor.Statement
         Dim action As DorveTor.Action
         Dim testObj As DorveTor.Test
@@ -209,16 +209,16 @@ Partial Public Class FrmExampleCyrelinCtlApp
             ' statement's text is renamed, its wait entry must be renamed to match.
             statement.WaitThreadAddWait("test Execute All Positions")
             statement.WaitThreadAddWait("test Execute Once")
-            loopLength = statement.WaitThreadGetWaitCount()
+            waitCount = statement.WaitThreadGetWaitCount()
 
-            uuttoFindIndexFor = ""
-            ' WaitThreadGetWaitAt is given loopLength - 1, so indexes run from zero. With two
+            waitTestName = ""
+            ' WaitThreadGetWaitAt is given waitCount - 1, so indexes run from zero. With two
             ' waits added the count is 2, index 1 is the last entry, and after the removal the
             ' count is 1.
-            statement.WaitThreadGetWaitAt(loopLength - 1, uuttoFindIndexFor)
-            index = statement.WaitThreadGetWaitIndex(uuttoFindIndexFor)
-            statement.WaitThreadRemoveWait(uuttoFindIndexFor)
-            loopLength = statement.WaitThreadGetWaitCount()
+            statement.WaitThreadGetWaitAt(waitCount - 1, waitTestName)
+            index = statement.WaitThreadGetWaitIndex(waitTestName)
+            statement.WaitThreadRemoveWait(waitTestName)
+            waitCount = statement.WaitThreadGetWaitCount()
 
             ' At this point the testplan should be correct.  
             ' Need to save the test and re-read it in again.
@@ -286,18 +286,18 @@ Partial Public Class FrmExampleCyrelinCtlApp
             statement.WaitThreadAddWait("test StatementObj Same Parameters")
             statement.WaitThreadAddWait("test StatementObj Same Limits")
             statement.WaitThreadAddWait("test StatementObj Same Parameters And Limits")
-            loopLength = statement.WaitThreadGetWaitCount()
+            waitCount = statement.WaitThreadGetWaitCount()
             ' Now remove the following test from the wait list and then veriy that
             ' teh wait list has been changed accordingly.
-            uuttoFindIndexFor = ""
+            waitTestName = ""
             ' Index 0 is the first entry in the wait list. The count drops from 3 to 2, so the max
             ' wait time set below is 2 * 150 = 300.
-            statement.WaitThreadGetWaitAt(0, uuttoFindIndexFor)
-            index = statement.WaitThreadGetWaitIndex(uuttoFindIndexFor)
-            statement.WaitThreadRemoveWait(uuttoFindIndexFor)
-            loopLength = statement.WaitThreadGetWaitCount()
+            statement.WaitThreadGetWaitAt(0, waitTestName)
+            index = statement.WaitThreadGetWaitIndex(waitTestName)
+            statement.WaitThreadRemoveWait(waitTestName)
+            waitCount = statement.WaitThreadGetWaitCount()
             ' The timeout is scaled by the number of waits left after the removal.
-            statement.WaitThreadMaxWaitTime = loopLength * 150
+            statement.WaitThreadMaxWaitTime = waitCount * 150
             ' Now lets add threading on a Test Object
             ' At this point the testplan should be correct.  
             ' Need to save the test and re-read it in again.
@@ -375,17 +375,17 @@ Partial Public Class FrmExampleCyrelinCtlApp
             statement.WaitThreadAddWait("test TestObj Same Parameters")
             statement.WaitThreadAddWait("test TestObj Same Limits")
             statement.WaitThreadAddWait("test TestObj Same Parameters And Limits")
-            loopLength = statement.WaitThreadGetWaitCount()
+            waitCount = statement.WaitThreadGetWaitCount()
             ' Now remove the TestObjects same parameters and limits from the wait list and then veriy that
             ' teh wait list has been changed accordingly.
-            uuttoFindIndexFor = ""
+            waitTestName = ""
             ' Index 1 is the middle one of the three entries. After the removal the count is 2, so
             ' the max wait time is 2 * 200 = 400.
-            statement.WaitThreadGetWaitAt(1, uuttoFindIndexFor)
-            index = statement.WaitThreadGetWaitIndex(uuttoFindIndexFor)
-            statement.WaitThreadRemoveWait(uuttoFindIndexFor)
-            loopLength = statement.WaitThreadGetWaitCount()
-            statement.WaitThreadMaxWaitTime = loopLength * 200
+            statement.WaitThreadGetWaitAt(1, waitTestName)
+            index = statement.WaitThreadGetWaitIndex(waitTestName)
+            statement.WaitThreadRemoveWait(waitTestName)
+            waitCount = statement.WaitThreadGetWaitCount()
+            statement.WaitThreadMaxWaitTime = waitCount * 200
 
             ' Validation runs before the final save.
             ValidateThreadedTestplan()
