@@ -65,8 +65,8 @@ namespace Agilent.TestExecSL.CInterop
         /// </summary>
         public static CyreLinSelector SelectorCurrentGet()
         {
-            CyreLinTestplan Handle = Testplan.HandleGet();
-            IntPtr ptr = SelectorCurrentGetUta(Handle.Handle);
+            CyreLinTestplan testplan = Testplan.HandleGet();
+            IntPtr ptr = SelectorCurrentGetUta(testplan.Handle);
             if (ptr == IntPtr.Zero)
             {
                 return null;

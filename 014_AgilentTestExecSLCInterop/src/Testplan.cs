@@ -55,7 +55,7 @@ namespace Agilent.TestExecSL.CInterop
         static extern void TestRemoveUta(int lineNumber);
 
         [DllImport("pubapi.dll", ExactSpelling = true, CharSet = CharSet.Ansi, CallingConvention = CallingConvention.StdCall, EntryPoint = "_VIsThreading@0")]
-        static extern bool IsTestTreading();
+        static extern bool IsThreadingUta();
 
         [DllImport("seq.dll", ExactSpelling = true, CharSet = CharSet.Ansi, CallingConvention = CallingConvention.Cdecl, EntryPoint = "cutStmt")]
         public static extern IntPtr TestCutUta(IntPtr testsuiteHandle, int index);
@@ -193,14 +193,14 @@ namespace Agilent.TestExecSL.CInterop
         /// </summary>
         public static void TestActivate(int index)
         {
-            CyreLinTestplan Handle = HandleGet();
-            TestActivate(Handle.Handle, index);
+            CyreLinTestplan testplan = HandleGet();
+            TestActivate(testplan.Handle, index);
         }
 
         public static CyreLinTest TestActivatedGet()
         {
-            CyreLinTestplan Handle = HandleGet();
-            IntPtr handle = TestActivatedGet(Handle.Handle);
+            CyreLinTestplan testplan = HandleGet();
+            IntPtr handle = TestActivatedGet(testplan.Handle);
             if (handle == IntPtr.Zero)
             {
                 return null;
@@ -243,7 +243,7 @@ namespace Agilent.TestExecSL.CInterop
 
         public static bool IsThreading()
         {
-            return IsTestTreading();
+            return IsThreadingUta();
         }
 
         /// <summary>
@@ -252,8 +252,8 @@ namespace Agilent.TestExecSL.CInterop
         /// </summary>
         public static CyreLinTest TestCut(int index)
         {
-            CyreLinTestplan Handle = HandleGet();
-            IntPtr handle = TestCutUta(Handle.Handle, index);
+            CyreLinTestplan testplan = HandleGet();
+            IntPtr handle = TestCutUta(testplan.Handle, index);
             if (handle == IntPtr.Zero)
             {
                 return null;
@@ -267,8 +267,8 @@ namespace Agilent.TestExecSL.CInterop
         /// </summary>
         public static int TestPaste(int index, CyreLinTest handle)
         {
-            CyreLinTestplan Handle = HandleGet();
-            return TestPaste(Handle.Handle, index, handle.Handle);
+            CyreLinTestplan testplan = HandleGet();
+            return TestPaste(testplan.Handle, index, handle.Handle);
         }
 
         /// <summary>
@@ -276,8 +276,8 @@ namespace Agilent.TestExecSL.CInterop
         /// </summary>
         public static int TestDisplayReindent(int startIndex)
         {
-            CyreLinTestplan Handle = HandleGet();
-            int i = TestDisplayReindent(Handle.Handle, startIndex);
+            CyreLinTestplan testplan = HandleGet();
+            int i = TestDisplayReindent(testplan.Handle, startIndex);
             return i;
         }
 
