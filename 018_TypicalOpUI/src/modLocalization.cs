@@ -453,9 +453,8 @@ namespace TypicalOpUI
         /// </summary>
         private const short MAX_LANG = 5; // The maximum number of languages supported
         /// <summary>
-        /// The table is sized with the literal 401 rather than from this constant, so the two must
-        /// be changed together. 400 texts need rows 1 to 400, which is 401 rows counting the unused
-        /// row 0.
+        /// The table is sized from this constant: 400 texts need rows 1 to 400, which is 401 rows
+        /// counting the unused row 0.
         /// </summary>
         private const short MAX_MESSAGES = 400; // The maximum number of language strings supported
 
@@ -471,7 +470,7 @@ namespace TypicalOpUI
         // ' Language Array Variables
         // ' language Strings are stored here. The first dimension index is the value of the enumerated types
         // ' prepended with cyrelinLangIndex, the second is the language number.
-        public static string[,] gsLangArray = new string[401, MAX_LANG + 1];
+        public static string[,] gsLangArray = new string[MAX_MESSAGES + 1, MAX_LANG + 1];
 
         // ' This subroutine initializes the Language array.  Add 1 new row, and the appropriate
         // ' line of text for each language supported.
