@@ -124,8 +124,8 @@ using System.Diagnostics;
         /// </summary>
         public Array GetEnumArray()
         {
-            Array names = Enum.GetValues(m_obj.GetType());
-            int n = names.Length;
+            Array enumValues = Enum.GetValues(m_obj.GetType());
+            int n = enumValues.Length;
             if (n > 0)
             {
                 Array strings = Array.CreateInstance(typeof(String), n);
@@ -133,7 +133,7 @@ using System.Diagnostics;
                 {
                     // Each array element is the value's ToString form, which is the member name
                     // for defined enum values.
-                    String str = names.GetValue(i).ToString();
+                    String str = enumValues.GetValue(i).ToString();
                     strings.SetValue(str, i);
                 }
                 return strings;

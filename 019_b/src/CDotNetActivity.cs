@@ -27,7 +27,7 @@ class CDotNetActivity : IDisposable
     {
 
         Exception ex;
-        Thread th1;
+        Thread worker;
 
         m_pConstructedObj = null;
         m_pExceptionObj = null;
@@ -35,10 +35,10 @@ class CDotNetActivity : IDisposable
         // Reset so the wait cannot return on the signal left by an earlier call.
         this.manualWaitHandle.Reset();
 
-        th1 = new Thread(new ParameterizedThreadStart(ConstructInstanceStaticProc));
-        th1.SetApartmentState(ApartmentState.MTA);      //Need to dispatch with threads in the MTA so that they interleave during COM calls...
+        worker = new Thread(new ParameterizedThreadStart(ConstructInstanceStaticProc));
+        worker.SetApartmentState(ApartmentState.MTA);      //Need to dispatch with threads in the MTA so that they interleave during COM calls...
 
-        th1.Start(this);
+        worker.Start(this);
         // Waits at most 20000 ms (20 s). On timeout no exception is raised, and the result is
         // whatever the worker has stored so far, normally null.
         this.manualWaitHandle.WaitOne(20000);
@@ -49,24 +49,24 @@ class CDotNetActivity : IDisposable
         }
         return m_pConstructedObj;
     }
-    public static void ConstructInstanceStaticProc(object m_obj)
+    public static void ConstructInstanceStaticProc(object activity)
     {
         ConstructorInfo cInfo;
 
         // A null argument array only matches a parameterless constructor.
         object[] parametersArray = null;
 
-        cInfo = (ConstructorInfo)((CDotNetActivity)m_obj).m_pConstructorObj;
+        cInfo = (ConstructorInfo)((CDotNetActivity)activity).m_pConstructorObj;
 
         try
         {
-            ((CDotNetActivity)m_obj).m_pConstructedObj = cInfo.Invoke(parametersArray);
-            ((CDotNetActivity)m_obj).manualWaitHandle.Set();
+            ((CDotNetActivity)activity).m_pConstructedObj = cInfo.Invoke(parametersArray);
+            ((CDotNetActivity)activity).manualWaitHandle.Set();
         }
         catch (Exception ex)
         {
-            ((CDotNetActivity)m_obj).m_pExceptionObj = ex;
-            ((CDotNetActivity)m_obj).manualWaitHandle.Set();
+            ((CDotNetActivity)activity).m_pExceptionObj = ex;
+            ((CDotNetActivity)activity).manualWaitHandle.Set();
         }
     }
     protected virtual void Dispose(bool bfreeManaged)

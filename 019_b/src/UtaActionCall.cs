@@ -442,7 +442,7 @@ using System.Diagnostics;
                 }
 
                 ParameterInfo[] parameters;
-                int i, j, nParms, numCorrect;				
+                int i, nParms, numCorrect;				
 
                 // GetType returns null here if typeName is not found in the parent assembly, and
                 // the GetConstructors call then throws.
@@ -641,7 +641,7 @@ using System.Diagnostics;
         {
             if (pObj.GetType().IsArray)
             {
-                Type arrayType = (Type)pObj.GetType().GetElementType();
+                Type arrayType = pObj.GetType().GetElementType();
 
                 if (!arrayType.IsEnum &&
                     !(arrayType == (typeof(Int16))) &&
