@@ -32,11 +32,11 @@ namespace DorveTor
             // Builds the interface ID of the event source interface that the engine's container is
             // asked for. The 16 bytes follow the Guid(byte[]) layout, in which the first three
             // fields are stored low byte first.
-            Guid tmp = new Guid(new byte[] { 0xe9, 0x2, 0xa, 0xbd, 0xa9, 0xb2, 0xd0, 0x11, 0x88, 0x73, 0x8, 0x0, 0x9, 0xb1, 0xf3, 0x40 });
+            Guid iid = new Guid(new byte[] { 0xe9, 0x2, 0xa, 0xbd, 0xa9, 0xb2, 0xd0, 0x11, 0x88, 0x73, 0x8, 0x0, 0x9, 0xb1, 0xf3, 0x40 });
             // The ComTypes declaration returns void, so a failing HRESULT arrives as an exception.
             // In that case m_ConnectionPoint stays null and the list is not created, so the next
             // add calls Init again.
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pCP);
+            m_ConnectionPointContainer.FindConnectionPoint(ref iid, out pCP);
             m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }

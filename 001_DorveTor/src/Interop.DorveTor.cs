@@ -124,22 +124,22 @@ namespace DorveTor
         }
 
         /// <summary>
-        /// The state and message reach the handler exactly as the engine passed them.
+        /// The reason and test name reach the handler exactly as the engine passed them.
         /// </summary>
-        public void AfterTestplanPause(TestplanState state, string message)
+        public void AfterTestplanPause(TestplanState reason, string testName)
         {
             if (m_AfterTestplanPauseDelegate != null)
             {
-                m_AfterTestplanPauseDelegate(state, message);
+                m_AfterTestplanPauseDelegate(reason, testName);
                 return;
             }
         }
 
-        public void AfterTestplanStop(TestplanState state)
+        public void AfterTestplanStop(TestplanState reason)
         {
             if (m_AfterTestplanStopDelegate != null)
             {
-                m_AfterTestplanStopDelegate(state);
+                m_AfterTestplanStopDelegate(reason);
                 return;
             }
         }
@@ -181,23 +181,23 @@ namespace DorveTor
         }
 
         /// <summary>
-        /// The sequence name and sub-sequence name are passed in the same order they arrive.
+        /// The sequence name and file name are passed in the same order they arrive.
         /// Swapping them here would mislabel every sub-sequence for the handler.
         /// </summary>
-        public void BeforeSubSequenceBegin(string sequenceName, string subSequenceName)
+        public void BeforeSubSequenceBegin(string sequenceName, string fileName)
         {
             if (m_BeforeSubSequenceBeginDelegate != null)
             {
-                m_BeforeSubSequenceBeginDelegate(sequenceName, subSequenceName);
+                m_BeforeSubSequenceBeginDelegate(sequenceName, fileName);
                 return;
             }
         }
 
-        public void AfterSubSequenceEnd(string sequenceName, string subSequenceName)
+        public void AfterSubSequenceEnd(string sequenceName, string fileName)
         {
             if (m_AfterSubSequenceEndDelegate != null)
             {
-                m_AfterSubSequenceEndDelegate(sequenceName, subSequenceName);
+                m_AfterSubSequenceEndDelegate(sequenceName, fileName);
                 return;
             }
         }
@@ -207,62 +207,62 @@ namespace DorveTor
         /// attached only to BeforeTestBegin never sees the calls that arrive through
         /// BeforeTestBeginEx or BeforeTestBeginEx1, and the same holds for the other Ex variants.
         /// </summary>
-        public void BeforeTestBeginEx(string testName, string sequenceName, string testInfo)
+        public void BeforeTestBeginEx(string testName, string sequenceName, string fileName)
         {
             if (m_BeforeTestBeginExDelegate != null)
             {
-                m_BeforeTestBeginExDelegate(testName, sequenceName, testInfo);
+                m_BeforeTestBeginExDelegate(testName, sequenceName, fileName);
                 return;
             }
         }
 
-        public void AfterTestDoneEx(string testName, string sequenceName, string testInfo)
+        public void AfterTestDoneEx(string testName, string sequenceName, string fileName)
         {
             if (m_AfterTestDoneExDelegate != null)
             {
-                m_AfterTestDoneExDelegate(testName, sequenceName, testInfo);
+                m_AfterTestDoneExDelegate(testName, sequenceName, fileName);
                 return;
             }
         }
 
         /// <summary>
-        /// The level is passed through unchecked, so the handler must accept any int.
+        /// The uutPosId is passed through unchecked, so the handler must accept any int.
         /// </summary>
-        public void ReportMessageEx1(string message, int level)
+        public void ReportMessageEx1(string message, int uutPosId)
         {
             if (m_ReportMessageEx1Delegate != null)
             {
-                m_ReportMessageEx1Delegate(message, level);
+                m_ReportMessageEx1Delegate(message, uutPosId);
                 return;
             }
         }
 
         /// <summary>
-        /// The messageId and value are forwarded without any interpretation here.
+        /// The messageId and uutPosId are forwarded without any interpretation here.
         /// </summary>
-        public void UserDefinedMessageEx1(int messageId, string message, int value)
+        public void UserDefinedMessageEx1(int messageId, string message, int uutPosId)
         {
             if (m_UserDefinedMessageEx1Delegate != null)
             {
-                m_UserDefinedMessageEx1Delegate(messageId, message, value);
+                m_UserDefinedMessageEx1Delegate(messageId, message, uutPosId);
                 return;
             }
         }
 
-        public void BeforeTestBeginEx1(string testName, string sequenceName, string testInfo, int value)
+        public void BeforeTestBeginEx1(string testName, string sequenceName, string fileName, int uutPosId)
         {
             if (m_BeforeTestBeginEx1Delegate != null)
             {
-                m_BeforeTestBeginEx1Delegate(testName, sequenceName, testInfo, value);
+                m_BeforeTestBeginEx1Delegate(testName, sequenceName, fileName, uutPosId);
                 return;
             }
         }
 
-        public void AfterTestDoneEx1(string testName, string sequenceName, string testInfo, int value)
+        public void AfterTestDoneEx1(string testName, string sequenceName, string fileName, int uutPosId)
         {
             if (m_AfterTestDoneEx1Delegate != null)
             {
-                m_AfterTestDoneEx1Delegate(testName, sequenceName, testInfo, value);
+                m_AfterTestDoneEx1Delegate(testName, sequenceName, fileName, uutPosId);
                 return;
             }
         }
