@@ -142,12 +142,12 @@ namespace HPTestExecSL
         /// A false return is a failure to load, not an exception, because PreserveSig passes the
         /// native result straight back.
         /// </summary>
-        [DispIdAttribute(((int)(9)))]
+        [DispIdAttribute(9)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern bool LoadTestplan([In()] [MarshalAs(UnmanagedType.BStr)] string Name);
         
-        [DispIdAttribute(((int)(10)))]
+        [DispIdAttribute(10)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern bool UnloadTestplan();
@@ -155,12 +155,12 @@ namespace HPTestExecSL
         /// <summary>
         /// Returns false on failure, like LoadTestplan, rather than throwing.
         /// </summary>
-        [DispIdAttribute(((int)(11)))]
+        [DispIdAttribute(11)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern bool LoadSymbolTable([In()] [MarshalAs(UnmanagedType.BStr)] string Name);
         
-        [DispIdAttribute(((int)(12)))]
+        [DispIdAttribute(12)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void SendUserDefinedMessage(int Id, [In()] [MarshalAs(UnmanagedType.BStr)] string Message);
@@ -169,7 +169,7 @@ namespace HPTestExecSL
         /// Id should match the one received with the query being answered, or the waiting sender
         /// cannot pair them up.
         /// </summary>
-        [DispIdAttribute(((int)(13)))]
+        [DispIdAttribute(13)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void SendUserDefinedResponse(int Id, [In()] [MarshalAs(UnmanagedType.BStr)] string Message);
@@ -178,7 +178,7 @@ namespace HPTestExecSL
         /// Blocks the caller until a response arrives or the timeout runs out. The timeout is in
         /// seconds, not milliseconds.
         /// </summary>
-        [DispIdAttribute(((int)(14)))]
+        [DispIdAttribute(14)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         [return: MarshalAs(UnmanagedType.BStr)]
@@ -188,7 +188,7 @@ namespace HPTestExecSL
         /// Dispatch id -552 is the standard COM id for an About box, so containers can find it
         /// without knowing this type library.
         /// </summary>
-        [DispIdAttribute(((int)(-552)))]
+        [DispIdAttribute(-552)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void AboutBox();
@@ -208,31 +208,31 @@ namespace HPTestExecSL
         /// TypeLibFunc flag 64 hides these members from browsers. They remain callable.
         /// </summary>
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(1)))]
+        [DispIdAttribute(1)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireBeforeTestplanLoad([In()] [MarshalAs(UnmanagedType.BStr)] string Path);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(2)))]
+        [DispIdAttribute(2)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAfterTestplanLoad([In()] [MarshalAs(UnmanagedType.BStr)] string Path);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(3)))]
+        [DispIdAttribute(3)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAfterTestplanUnload();
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(4)))]
+        [DispIdAttribute(4)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAdviseClearReport();
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(5)))]
+        [DispIdAttribute(5)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireReportMessage([In()] [MarshalAs(UnmanagedType.BStr)] string Message);
@@ -242,7 +242,7 @@ namespace HPTestExecSL
         /// check its range.
         /// </summary>
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(6)))]
+        [DispIdAttribute(6)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireBeforeTestplanBegin(int Count);
@@ -252,49 +252,49 @@ namespace HPTestExecSL
         /// execution paused.
         /// </summary>
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(7)))]
+        [DispIdAttribute(7)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAfterTestplanPause(TestplanState Reason, [In()] [MarshalAs(UnmanagedType.BStr)] string TestName);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(8)))]
+        [DispIdAttribute(8)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAfterTestplanStop(TestplanState Reason);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(9)))]
+        [DispIdAttribute(9)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireBeforeTestBegin([In()] [MarshalAs(UnmanagedType.BStr)] string TestName);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(10)))]
+        [DispIdAttribute(10)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAfterTestDone([In()] [MarshalAs(UnmanagedType.BStr)] string TestName);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(11)))]
+        [DispIdAttribute(11)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireUserDefinedMessage(int Id, [In()] [MarshalAs(UnmanagedType.BStr)] string Message);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(12)))]
+        [DispIdAttribute(12)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAdviseUpdate();
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(13)))]
+        [DispIdAttribute(13)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireBeforeSubSequenceBegin([In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(14)))]
+        [DispIdAttribute(14)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAfterSubSequenceEnd([In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
@@ -304,13 +304,13 @@ namespace HPTestExecSL
         /// subsequences can be told apart.
         /// </summary>
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(15)))]
+        [DispIdAttribute(15)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireBeforeTestBeginEx([In()] [MarshalAs(UnmanagedType.BStr)] string TestName, [In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(16)))]
+        [DispIdAttribute(16)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAfterTestDoneEx([In()] [MarshalAs(UnmanagedType.BStr)] string TestName, [In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
@@ -320,25 +320,25 @@ namespace HPTestExecSL
         /// Listeners handling several positions should key on it.
         /// </summary>
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(17)))]
+        [DispIdAttribute(17)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireReportMessageEx1([In()] [MarshalAs(UnmanagedType.BStr)] string Message, int UutPosId);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(18)))]
+        [DispIdAttribute(18)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireUserDefinedMessageEx1(int Id, [In()] [MarshalAs(UnmanagedType.BStr)] string Message, int UutPosId);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(19)))]
+        [DispIdAttribute(19)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireBeforeTestBeginEx1([In()] [MarshalAs(UnmanagedType.BStr)] string TestName, [In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName, int UutPosId);
         
         [TypeLibFuncAttribute(((short)(64)))]
-        [DispIdAttribute(((int)(20)))]
+        [DispIdAttribute(20)]
         [MethodImplAttribute(MethodImplOptions.InternalCall)]
         [PreserveSigAttribute()]
         public virtual extern void FireAfterTestDoneEx1([In()] [MarshalAs(UnmanagedType.BStr)] string TestName, [In()] [MarshalAs(UnmanagedType.BStr)] string SeqName, [In()] [MarshalAs(UnmanagedType.BStr)] string FileName, int UutPosId);
