@@ -58,10 +58,10 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         [MethodImpl(MethodImplOptions.InternalCall), SpecialName, DispId(0x68030001)]
         public virtual extern short get_ColumnWidth([In] short Column);
         /// <summary>
-        /// A_2 is the width value being set for the given Column.
+        /// width is the value being set for the given Column.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall), SpecialName, DispId(0x68030001)]
-        public virtual extern void set_ColumnWidth([In] short Column, [In] short A_2);
+        public virtual extern void set_ColumnWidth([In] short Column, [In] short width);
         /// <summary>
         /// Leaving out both arguments reads the "DataEditors" section with an empty file name. What
         /// the control does with an empty name is decided natively.
@@ -176,7 +176,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         [MethodImpl(MethodImplOptions.InternalCall), SpecialName, DispId(0x68030002)]
         public virtual extern short get_ColumnWidth([In] short Column);
         [MethodImpl(MethodImplOptions.InternalCall), SpecialName, DispId(0x68030002)]
-        public virtual extern void set_ColumnWidth([In] short Column, [In] short A_2);
+        public virtual extern void set_ColumnWidth([In] short Column, [In] short width);
         /// <summary>
         /// TablePath is passed in and out as a BSTR, so the control may replace the caller's
         /// string. A literal cannot be passed; use a variable.

@@ -104,11 +104,11 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 
 		/// <summary>
 		/// This shares DispId 1745027074 with get_ColumnWidth, so late-bound clients see the two as
-		/// one indexed property. The value goes last, as A_2, in the order COM property setters
+		/// one indexed property. The value goes last, as width, in the order COM property setters
 		/// use.
 		/// </summary>
 		[DispId(1745027074)]
-		void set_ColumnWidth([In] short Column, [In] short A_2);
+		void set_ColumnWidth([In] short Column, [In] short width);
 
 		/// <summary>
 		/// TablePath is passed by reference and may be rewritten by the callee.

@@ -186,10 +186,10 @@ public interface _LimitsEditor
     short get_ColumnWidth([In] short Column);
     /// <summary>
     /// Shares DispId 0x68030001 with get_ColumnWidth; together they form one indexed COM property
-    /// keyed by Column, and A_2 carries the new width.
+    /// keyed by Column, and width carries the new width.
     /// </summary>
     [DispId(0x68030001), MethodImpl(MethodImplOptions.InternalCall), SpecialName]
-    void set_ColumnWidth([In] short Column, [In] short A_2);
+    void set_ColumnWidth([In] short Column, [In] short width);
     /// <summary>
     /// With no arguments the ini filename is empty and the section is "DataEditors"; pass both to
     /// load editors from another file or section.

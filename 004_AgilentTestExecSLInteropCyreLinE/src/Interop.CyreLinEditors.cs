@@ -36,9 +36,9 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
 
             // FindConnectionPoint takes the IID of the outgoing interface this provider listens
             // on, and each provider here passes its own.
-            System.Guid tmp_guid = new System.Guid(new byte[] { 61, 154, 98, 13, 93, 219, 212, 17, 145, 163, 0, 16, 181, 72, 18, 87 });
-            ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref tmp_guid, out tempConnectionPoint);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint) tempConnectionPoint;
+            System.Guid iid = new System.Guid(new byte[] { 61, 154, 98, 13, 93, 219, 212, 17, 145, 163, 0, 16, 181, 72, 18, 87 });
+            ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tempConnectionPoint);
+            m_ConnectionPoint = tempConnectionPoint;
             // The list is created together with the connection point, and removal clears both, so
             // they are null or non-null together.
             m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -71,13 +71,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         {
             System.Runtime.InteropServices.ComTypes.IConnectionPoint tempConnectionPoint = null;
 
-            System.Guid tmp_guid = new System.Guid(new byte[] { 59, 154, 98, 13, 93, 219, 212, 17, 145, 163, 0, 16, 181, 72, 18, 87 });
-            ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref tmp_guid, out tempConnectionPoint);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint) tempConnectionPoint;
+            System.Guid iid = new System.Guid(new byte[] { 59, 154, 98, 13, 93, 219, 212, 17, 145, 163, 0, 16, 181, 72, 18, 87 });
+            ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tempConnectionPoint);
+            m_ConnectionPoint = tempConnectionPoint;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 
-        public void add_HideEdit(__DataEditor_HideEditEventHandler A_1)
+        public void add_HideEdit(__DataEditor_HideEditEventHandler handler)
         {
             // Locking on the provider itself serializes every add and remove for all events of
             // this editor, including the lazy Init and the release after the last removal.
@@ -97,7 +97,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                 // The cookie is kept on the helper because Unadvise needs it to end this one
                 // connection.
                 wrapper.m_dwCookie = cookie;
-                wrapper.m_HideEditDelegate = A_1;
+                wrapper.m_HideEditDelegate = handler;
                 m_aEventSinkHelpers.Add(wrapper);
             }
             finally
@@ -106,7 +106,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
             }
         }
 
-        public void remove_HideEdit(__DataEditor_HideEditEventHandler A_1)
+        public void remove_HideEdit(__DataEditor_HideEditEventHandler handler)
         {
             System.Threading.Monitor.Enter(this);
             try
@@ -124,7 +124,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                         __DataEditor_SinkHelper wrapper = (__DataEditor_SinkHelper) m_aEventSinkHelpers[i];
                         // Delegate Equals compares target and method, so a new delegate for the
                         // same method on the same object still matches.
-                        if ((wrapper.m_HideEditDelegate != null) && (wrapper.m_HideEditDelegate.Equals(A_1)))
+                        if ((wrapper.m_HideEditDelegate != null) && (wrapper.m_HideEditDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             // The helper leaves the list before Unadvise, so it stays out of the
@@ -153,7 +153,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         /// <summary>
         /// Same steps as add_HideEdit; only the delegate field set on the helper differs.
         /// </summary>
-        public void add_ShowEdit(__DataEditor_ShowEditEventHandler A_1)
+        public void add_ShowEdit(__DataEditor_ShowEditEventHandler handler)
         {
             System.Threading.Monitor.Enter(this);
             try
@@ -166,7 +166,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                 int cookie = 0;
                 m_ConnectionPoint.Advise(wrapper, out cookie);
                 wrapper.m_dwCookie = cookie;
-                wrapper.m_ShowEditDelegate = A_1;
+                wrapper.m_ShowEditDelegate = handler;
                 m_aEventSinkHelpers.Add(wrapper);
             }
             finally
@@ -178,7 +178,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         /// <summary>
         /// Same steps as remove_HideEdit, matching on m_ShowEditDelegate.
         /// </summary>
-        public void remove_ShowEdit(__DataEditor_ShowEditEventHandler A_1)
+        public void remove_ShowEdit(__DataEditor_ShowEditEventHandler handler)
         {
             System.Threading.Monitor.Enter(this);
             try
@@ -189,7 +189,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                     for (int i = 0; i < count; i++)
                     {
                         __DataEditor_SinkHelper wrapper = (__DataEditor_SinkHelper) m_aEventSinkHelpers[i];
-                        if ((wrapper.m_ShowEditDelegate != null) && (wrapper.m_ShowEditDelegate.Equals(A_1)))
+                        if ((wrapper.m_ShowEditDelegate != null) && (wrapper.m_ShowEditDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(wrapper.m_dwCookie);
@@ -213,7 +213,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         /// <summary>
         /// Same steps as add_HideEdit, storing the handler in m_AcceptEditDelegate.
         /// </summary>
-        public void add_AcceptEdit(__DataEditor_AcceptEditEventHandler A_1)
+        public void add_AcceptEdit(__DataEditor_AcceptEditEventHandler handler)
         {
             System.Threading.Monitor.Enter(this);
             try
@@ -226,7 +226,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                 int cookie = 0;
                 m_ConnectionPoint.Advise(wrapper, out cookie);
                 wrapper.m_dwCookie = cookie;
-                wrapper.m_AcceptEditDelegate = A_1;
+                wrapper.m_AcceptEditDelegate = handler;
                 m_aEventSinkHelpers.Add(wrapper);
             }
             finally
@@ -238,7 +238,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         /// <summary>
         /// Same steps as remove_HideEdit, matching on m_AcceptEditDelegate.
         /// </summary>
-        public void remove_AcceptEdit(__DataEditor_AcceptEditEventHandler A_1)
+        public void remove_AcceptEdit(__DataEditor_AcceptEditEventHandler handler)
         {
             System.Threading.Monitor.Enter(this);
             try
@@ -249,7 +249,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                     for (int i = 0; i < count; i++)
                     {
                         __DataEditor_SinkHelper wrapper = (__DataEditor_SinkHelper) m_aEventSinkHelpers[i];
-                        if ((wrapper.m_AcceptEditDelegate != null) && (wrapper.m_AcceptEditDelegate.Equals(A_1)))
+                        if ((wrapper.m_AcceptEditDelegate != null) && (wrapper.m_AcceptEditDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(wrapper.m_dwCookie);
@@ -273,7 +273,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         /// <summary>
         /// Same steps as add_HideEdit, storing the handler in m_CancelEditDelegate.
         /// </summary>
-        public void add_CancelEdit(__DataEditor_CancelEditEventHandler A_1)
+        public void add_CancelEdit(__DataEditor_CancelEditEventHandler handler)
         {
             System.Threading.Monitor.Enter(this);
             try
@@ -286,7 +286,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                 int cookie = 0;
                 m_ConnectionPoint.Advise(wrapper, out cookie);
                 wrapper.m_dwCookie = cookie;
-                wrapper.m_CancelEditDelegate = A_1;
+                wrapper.m_CancelEditDelegate = handler;
                 m_aEventSinkHelpers.Add(wrapper);
             }
             finally
@@ -298,7 +298,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         /// <summary>
         /// Same steps as remove_HideEdit, matching on m_CancelEditDelegate.
         /// </summary>
-        public void remove_CancelEdit(__DataEditor_CancelEditEventHandler A_1)
+        public void remove_CancelEdit(__DataEditor_CancelEditEventHandler handler)
         {
             System.Threading.Monitor.Enter(this);
             try
@@ -309,7 +309,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                     for (int i = 0; i < count; i++)
                     {
                         __DataEditor_SinkHelper wrapper = (__DataEditor_SinkHelper) m_aEventSinkHelpers[i];
-                        if ((wrapper.m_CancelEditDelegate != null) && (wrapper.m_CancelEditDelegate.Equals(A_1)))
+                        if ((wrapper.m_CancelEditDelegate != null) && (wrapper.m_CancelEditDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(wrapper.m_dwCookie);
@@ -333,7 +333,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         /// <summary>
         /// Same steps as add_HideEdit, storing the handler in m_BeginEditDelegate.
         /// </summary>
-        public void add_BeginEdit(__DataEditor_BeginEditEventHandler A_1)
+        public void add_BeginEdit(__DataEditor_BeginEditEventHandler handler)
         {
             System.Threading.Monitor.Enter(this);
             try
@@ -346,7 +346,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                 int cookie = 0;
                 m_ConnectionPoint.Advise(wrapper, out cookie);
                 wrapper.m_dwCookie = cookie;
-                wrapper.m_BeginEditDelegate = A_1;
+                wrapper.m_BeginEditDelegate = handler;
                 m_aEventSinkHelpers.Add(wrapper);
             }
             finally
@@ -358,7 +358,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         /// <summary>
         /// Same steps as remove_HideEdit, matching on m_BeginEditDelegate.
         /// </summary>
-        public void remove_BeginEdit(__DataEditor_BeginEditEventHandler A_1)
+        public void remove_BeginEdit(__DataEditor_BeginEditEventHandler handler)
         {
             System.Threading.Monitor.Enter(this);
             try
@@ -369,7 +369,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
                     for (int i = 0; i < count; i++)
                     {
                         __DataEditor_SinkHelper wrapper = (__DataEditor_SinkHelper) m_aEventSinkHelpers[i];
-                        if ((wrapper.m_BeginEditDelegate != null) && (wrapper.m_BeginEditDelegate.Equals(A_1)))
+                        if ((wrapper.m_BeginEditDelegate != null) && (wrapper.m_BeginEditDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(wrapper.m_dwCookie);
@@ -428,9 +428,9 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         {
             System.Runtime.InteropServices.ComTypes.IConnectionPoint tempConnectionPoint = null;
 
-            System.Guid tmp_guid = new System.Guid(new byte[] { 63, 154, 98, 13, 93, 219, 212, 17, 145, 163, 0, 16, 181, 72, 18, 87 });
-            ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref tmp_guid, out tempConnectionPoint);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint) tempConnectionPoint;
+            System.Guid iid = new System.Guid(new byte[] { 63, 154, 98, 13, 93, 219, 212, 17, 145, 163, 0, 16, 181, 72, 18, 87 });
+            ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tempConnectionPoint);
+            m_ConnectionPoint = tempConnectionPoint;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 

@@ -50,7 +50,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Event KeyDown
         //
 
-        public void add_KeyDown(__ParmFieldEditor_KeyDownEventHandler A_1)
+        public void add_KeyDown(__ParmFieldEditor_KeyDownEventHandler handler)
         {
             // Locking on the instance makes adds and removes for all events of this provider run
             // one at a time, since they share one connection point and one list.
@@ -74,13 +74,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 // The cookie has to be kept on the helper, because the matching remove needs it
                 // for Unadvise.
                 eventSinkHelper.m_dwCookie = dwCookie;
-                eventSinkHelper.m_KeyDownDelegate = A_1;
+                eventSinkHelper.m_KeyDownDelegate = handler;
                 m_aEventSinkHelpers.Add(eventSinkHelper);
             }
         }
 
 
-        public void remove_KeyDown(__ParmFieldEditor_KeyDownEventHandler A_1)
+        public void remove_KeyDown(__ParmFieldEditor_KeyDownEventHandler handler)
         {
             lock (this)
             {
@@ -100,7 +100,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                         // fields stay null. The null check skips helpers made for other events,
                         // and Equals matches on target and method, not on reference.
                         if (eventSinkHelper.m_KeyDownDelegate != null
-                            && eventSinkHelper.m_KeyDownDelegate.Equals(A_1))
+                            && eventSinkHelper.m_KeyDownDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(nIndex);
                             // Unadvise uses the cookie saved when this helper was advised. Each
@@ -131,7 +131,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Event DialogEdit
         //
 
-        public void add_DialogEdit(__ParmFieldEditor_DialogEditEventHandler A_1)
+        public void add_DialogEdit(__ParmFieldEditor_DialogEditEventHandler handler)
         {
             lock (this)
             {
@@ -146,13 +146,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 m_ConnectionPoint.Advise(eventSinkHelper, out dwCookie);
 
                 eventSinkHelper.m_dwCookie = dwCookie;
-                eventSinkHelper.m_DialogEditDelegate = A_1;
+                eventSinkHelper.m_DialogEditDelegate = handler;
                 m_aEventSinkHelpers.Add(eventSinkHelper);
             }
         }
 
 
-        public void remove_DialogEdit(__ParmFieldEditor_DialogEditEventHandler A_1)
+        public void remove_DialogEdit(__ParmFieldEditor_DialogEditEventHandler handler)
         {
             lock (this)
             {
@@ -167,7 +167,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                             (__ParmFieldEditor_SinkHelper)m_aEventSinkHelpers[nIndex];
 
                         if (eventSinkHelper.m_DialogEditDelegate != null
-                            && eventSinkHelper.m_DialogEditDelegate.Equals(A_1))
+                            && eventSinkHelper.m_DialogEditDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(nIndex);
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
@@ -189,7 +189,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Event DialogAcceptEdit
         //
 
-        public void add_DialogAcceptEdit(__ParmFieldEditor_DialogAcceptEditEventHandler A_1)
+        public void add_DialogAcceptEdit(__ParmFieldEditor_DialogAcceptEditEventHandler handler)
         {
             lock (this)
             {
@@ -204,13 +204,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 m_ConnectionPoint.Advise(eventSinkHelper, out dwCookie);
 
                 eventSinkHelper.m_dwCookie = dwCookie;
-                eventSinkHelper.m_DialogAcceptEditDelegate = A_1;
+                eventSinkHelper.m_DialogAcceptEditDelegate = handler;
                 m_aEventSinkHelpers.Add(eventSinkHelper);
             }
         }
 
 
-        public void remove_DialogAcceptEdit(__ParmFieldEditor_DialogAcceptEditEventHandler A_1)
+        public void remove_DialogAcceptEdit(__ParmFieldEditor_DialogAcceptEditEventHandler handler)
         {
             lock (this)
             {
@@ -225,7 +225,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                             (__ParmFieldEditor_SinkHelper)m_aEventSinkHelpers[nIndex];
 
                         if (eventSinkHelper.m_DialogAcceptEditDelegate != null
-                            && eventSinkHelper.m_DialogAcceptEditDelegate.Equals(A_1))
+                            && eventSinkHelper.m_DialogAcceptEditDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(nIndex);
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
@@ -247,7 +247,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Event DialogCancelEdit
         //
 
-        public void add_DialogCancelEdit(__ParmFieldEditor_DialogCancelEditEventHandler A_1)
+        public void add_DialogCancelEdit(__ParmFieldEditor_DialogCancelEditEventHandler handler)
         {
             lock (this)
             {
@@ -262,13 +262,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 m_ConnectionPoint.Advise(eventSinkHelper, out dwCookie);
 
                 eventSinkHelper.m_dwCookie = dwCookie;
-                eventSinkHelper.m_DialogCancelEditDelegate = A_1;
+                eventSinkHelper.m_DialogCancelEditDelegate = handler;
                 m_aEventSinkHelpers.Add(eventSinkHelper);
             }
         }
 
 
-        public void remove_DialogCancelEdit(__ParmFieldEditor_DialogCancelEditEventHandler A_1)
+        public void remove_DialogCancelEdit(__ParmFieldEditor_DialogCancelEditEventHandler handler)
         {
             lock (this)
             {
@@ -283,7 +283,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                             (__ParmFieldEditor_SinkHelper)m_aEventSinkHelpers[nIndex];
 
                         if (eventSinkHelper.m_DialogCancelEditDelegate != null
-                            && eventSinkHelper.m_DialogCancelEditDelegate.Equals(A_1))
+                            && eventSinkHelper.m_DialogCancelEditDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(nIndex);
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
@@ -305,7 +305,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Event FormatChanged
         //
 
-        public void add_FormatChanged(__ParmFieldEditor_FormatChangedEventHandler A_1)
+        public void add_FormatChanged(__ParmFieldEditor_FormatChangedEventHandler handler)
         {
             lock (this)
             {
@@ -320,13 +320,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 m_ConnectionPoint.Advise(eventSinkHelper, out dwCookie);
 
                 eventSinkHelper.m_dwCookie = dwCookie;
-                eventSinkHelper.m_FormatChangedDelegate = A_1;
+                eventSinkHelper.m_FormatChangedDelegate = handler;
                 m_aEventSinkHelpers.Add(eventSinkHelper);
             }
         }
 
 
-        public void remove_FormatChanged(__ParmFieldEditor_FormatChangedEventHandler A_1)
+        public void remove_FormatChanged(__ParmFieldEditor_FormatChangedEventHandler handler)
         {
             lock (this)
             {
@@ -341,7 +341,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                             (__ParmFieldEditor_SinkHelper)m_aEventSinkHelpers[nIndex];
 
                         if (eventSinkHelper.m_FormatChangedDelegate != null
-                            && eventSinkHelper.m_FormatChangedDelegate.Equals(A_1))
+                            && eventSinkHelper.m_FormatChangedDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(nIndex);
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
@@ -363,7 +363,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Event Change
         //
 
-        public void add_Change(__ParmFieldEditor_ChangeEventHandler A_1)
+        public void add_Change(__ParmFieldEditor_ChangeEventHandler handler)
         {
             lock (this)
             {
@@ -378,13 +378,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 m_ConnectionPoint.Advise(eventSinkHelper, out dwCookie);
 
                 eventSinkHelper.m_dwCookie = dwCookie;
-                eventSinkHelper.m_ChangeDelegate = A_1;
+                eventSinkHelper.m_ChangeDelegate = handler;
                 m_aEventSinkHelpers.Add(eventSinkHelper);
             }
         }
 
 
-        public void remove_Change(__ParmFieldEditor_ChangeEventHandler A_1)
+        public void remove_Change(__ParmFieldEditor_ChangeEventHandler handler)
         {
             lock (this)
             {
@@ -399,7 +399,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                             (__ParmFieldEditor_SinkHelper)m_aEventSinkHelpers[nIndex];
 
                         if (eventSinkHelper.m_ChangeDelegate != null
-                            && eventSinkHelper.m_ChangeDelegate.Equals(A_1))
+                            && eventSinkHelper.m_ChangeDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(nIndex);
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
@@ -421,7 +421,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Event ErrorStatusChange
         //
 
-        public void add_ErrorStatusChange(__ParmFieldEditor_ErrorStatusChangeEventHandler A_1)
+        public void add_ErrorStatusChange(__ParmFieldEditor_ErrorStatusChangeEventHandler handler)
         {
             lock (this)
             {
@@ -436,13 +436,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 m_ConnectionPoint.Advise(eventSinkHelper, out dwCookie);
 
                 eventSinkHelper.m_dwCookie = dwCookie;
-                eventSinkHelper.m_ErrorStatusChangeDelegate = A_1;
+                eventSinkHelper.m_ErrorStatusChangeDelegate = handler;
                 m_aEventSinkHelpers.Add(eventSinkHelper);
             }
         }
 
 
-        public void remove_ErrorStatusChange(__ParmFieldEditor_ErrorStatusChangeEventHandler A_1)
+        public void remove_ErrorStatusChange(__ParmFieldEditor_ErrorStatusChangeEventHandler handler)
         {
             lock (this)
             {
@@ -457,7 +457,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                             (__ParmFieldEditor_SinkHelper)m_aEventSinkHelpers[nIndex];
 
                         if (eventSinkHelper.m_ErrorStatusChangeDelegate != null
-                            && eventSinkHelper.m_ErrorStatusChangeDelegate.Equals(A_1))
+                            && eventSinkHelper.m_ErrorStatusChangeDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(nIndex);
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
@@ -479,7 +479,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Event DisplayError
         //
 
-        public void add_DisplayError(__ParmFieldEditor_DisplayErrorEventHandler A_1)
+        public void add_DisplayError(__ParmFieldEditor_DisplayErrorEventHandler handler)
         {
             lock (this)
             {
@@ -494,13 +494,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 m_ConnectionPoint.Advise(eventSinkHelper, out dwCookie);
 
                 eventSinkHelper.m_dwCookie = dwCookie;
-                eventSinkHelper.m_DisplayErrorDelegate = A_1;
+                eventSinkHelper.m_DisplayErrorDelegate = handler;
                 m_aEventSinkHelpers.Add(eventSinkHelper);
             }
         }
 
 
-        public void remove_DisplayError(__ParmFieldEditor_DisplayErrorEventHandler A_1)
+        public void remove_DisplayError(__ParmFieldEditor_DisplayErrorEventHandler handler)
         {
             lock (this)
             {
@@ -515,7 +515,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                             (__ParmFieldEditor_SinkHelper)m_aEventSinkHelpers[nIndex];
 
                         if (eventSinkHelper.m_DisplayErrorDelegate != null
-                            && eventSinkHelper.m_DisplayErrorDelegate.Equals(A_1))
+                            && eventSinkHelper.m_DisplayErrorDelegate.Equals(handler))
                         {
                             m_aEventSinkHelpers.RemoveAt(nIndex);
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
@@ -537,13 +537,13 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Constructor and Destructor
         //
 
-        public __ParmFieldEditor_EventProvider(Object A_1)
+        public __ParmFieldEditor_EventProvider(Object connectionPointContainer)
         {
             // Only a weak reference to the container is held, so this provider does not keep the
-            // COM control alive. A_1 must implement IConnectionPointContainer or the cast throws
+            // COM control alive. connectionPointContainer must implement IConnectionPointContainer or the cast throws
             // here.
             m_wkConnectionPointContainer = new WeakReference(
-                                           (IConnectionPointContainer)A_1, false);
+                                           (IConnectionPointContainer)connectionPointContainer, false);
         }
 
         public void Dispose()
@@ -607,10 +607,10 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Constructor and Destructor
         //
 
-        public __WaveformEditor_EventProvider(Object A_1)
+        public __WaveformEditor_EventProvider(Object connectionPointContainer)
         {
             m_wkConnectionPointContainer = new WeakReference(
-                                           (IConnectionPointContainer)A_1, false);
+                                           (IConnectionPointContainer)connectionPointContainer, false);
         }
 
         public void Dispose()
@@ -643,7 +643,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         // Event KeyDown
         //
 
-        public void KeyDown(ref Int16 A_1, ref Int16 A_2)
+        public void KeyDown(ref Int16 keyCode, ref Int16 shift)
         {
             // The connection point calls every advised helper for every event, so a helper whose
             // delegate is null has to ignore the call.
@@ -651,44 +651,44 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
             {
                 // The key values are passed by reference, so a handler may change them and the
                 // change goes back to the COM caller.
-                this.m_KeyDownDelegate(ref A_1, ref A_2);
+                this.m_KeyDownDelegate(ref keyCode, ref shift);
             }
         }
         //
         // Event KeyPress
         //
 
-        public void KeyPress(ref Int16 A_1)
+        public void KeyPress(ref Int16 keyAscii)
         {
             if (m_KeyPressDelegate != null)
             {
                 // A handler may rewrite the key value here as well, because it is passed by
                 // reference.
-                this.m_KeyPressDelegate(ref A_1);
+                this.m_KeyPressDelegate(ref keyAscii);
             }
         }
         //
         // Event KeyUp
         //
 
-        public void KeyUp(ref Int16 A_1, ref Int16 A_2)
+        public void KeyUp(ref Int16 keyCode, ref Int16 shift)
         {
             if (m_KeyUpDelegate != null)
             {
-                this.m_KeyUpDelegate(ref A_1, ref A_2);
+                this.m_KeyUpDelegate(ref keyCode, ref shift);
             }
         }
         //
         // Event Change
         //
 
-        public void Change(String A_1, String A_2, String A_3)
+        public void Change(String tableName, String symbolName, String errorMessage)
         {
             if (m_ChangeDelegate != null)
             {
                 // The three strings are handed on unchanged and in the same order the control sent
                 // them.
-                this.m_ChangeDelegate(A_1, A_2, A_3);
+                this.m_ChangeDelegate(tableName, symbolName, errorMessage);
             }
         }
         //

@@ -68,11 +68,11 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 		/// <summary>
 		/// Arguments are passed by ref so a handler's changes to them reach the caller.
 		/// </summary>
-		public void EditingModeChanged(ref bool A_1, ref bool A_2, ref bool A_3, ref bool A_4)
+		public void EditingModeChanged(ref bool editingName, ref bool editingValue, ref bool editingType, ref bool editingDescription)
 		{
 			if (m_EditingModeChangedDelegate != null)
 			{
-				m_EditingModeChangedDelegate(ref A_1, ref A_2, ref A_3, ref A_4);
+				m_EditingModeChangedDelegate(ref editingName, ref editingValue, ref editingType, ref editingDescription);
 				return;
 			}
 		}
@@ -106,55 +106,55 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 			System.Guid guid = new System.Guid(new byte[] { 113, 9, 132, 85, 21, 244, 177, 69, 191, 203, 11, 185, 226, 82, 167, 69 });
 			IConnectionPointContainer connectionPointContainer = (IConnectionPointContainer)(m_wkConnectionPointContainer.Target);
 			connectionPointContainer.FindConnectionPoint(ref guid, out connectionPoint);
-			m_ConnectionPoint = (IConnectionPoint)(connectionPoint);
+			m_ConnectionPoint = connectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 		/// <summary>
 		/// Every add runs under lock(this), so Init and list changes cannot interleave with a
 		/// remove. Adding the same handler twice advises two sinks, and each needs its own remove.
 		/// </summary>
-		public void add_ParameterSelected(__ParmBlockEditor_ParameterSelectedEventHandler A_1)
+		public void add_ParameterSelected(__ParmBlockEditor_ParameterSelectedEventHandler handler)
 		{
-			__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper;
-			int num;
+			__ParmBlockEditor_SinkHelper helper;
+			int cookie;
 			lock (this)
 			{
 				if (m_ConnectionPoint == null)
 				{
 					Init();
 				}
-				_ParmBlockEditor_SinkHelper = new __ParmBlockEditor_SinkHelper();
-				num = 0;
+				helper = new __ParmBlockEditor_SinkHelper();
+				cookie = 0;
 				// Advise must succeed before the helper is stored; if it throws, nothing is added
 				// to the list.
-				m_ConnectionPoint.Advise((object)(_ParmBlockEditor_SinkHelper), out num);
-				_ParmBlockEditor_SinkHelper.m_dwCookie = num;
-				_ParmBlockEditor_SinkHelper.m_ParameterSelectedDelegate = A_1;
-				m_aEventSinkHelpers.Add((object)(_ParmBlockEditor_SinkHelper));
+				m_ConnectionPoint.Advise(helper, out cookie);
+				helper.m_dwCookie = cookie;
+				helper.m_ParameterSelectedDelegate = handler;
+				m_aEventSinkHelpers.Add(helper);
 			}
 		}
 		/// <summary>
-		/// Removes only the first helper whose delegate equals A_1 and Unadvises its cookie. A
+		/// Removes only the first helper whose delegate equals handler and Unadvises its cookie. A
 		/// handler that was never added is ignored, as is any remove before the first add, when the
 		/// list is null.
 		/// </summary>
-		public void remove_ParameterSelected(__ParmBlockEditor_ParameterSelectedEventHandler A_1)
+		public void remove_ParameterSelected(__ParmBlockEditor_ParameterSelectedEventHandler handler)
 		{
 			lock (this)
 			{
 				if (m_aEventSinkHelpers != null)
 				{
 					int count = m_aEventSinkHelpers.Count;
-					int num = 0;
-					if (num < count)
+					int index = 0;
+					if (index < count)
 					{
 						while (true)
 						{
-							__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[num]);
-							if ((_ParmBlockEditor_SinkHelper.m_ParameterSelectedDelegate != null) && ((_ParmBlockEditor_SinkHelper.m_ParameterSelectedDelegate).Equals(A_1)))
+							__ParmBlockEditor_SinkHelper helper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[index]);
+							if ((helper.m_ParameterSelectedDelegate != null) && ((helper.m_ParameterSelectedDelegate).Equals(handler)))
 							{
-								m_aEventSinkHelpers.RemoveAt(num);
-								m_ConnectionPoint.Unadvise(_ParmBlockEditor_SinkHelper.m_dwCookie);
+								m_aEventSinkHelpers.RemoveAt(index);
+								m_ConnectionPoint.Unadvise(helper.m_dwCookie);
 								// count is the size before RemoveAt, so count <= 1 means the last
 								// sink just left. The connection point is then released and both
 								// fields are nulled so the next add calls Init again.
@@ -166,10 +166,10 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 								}
 								break;
 							}
-							num++;
+							index++;
 							// Loop ends without a match once every helper has been checked;
 							// nothing changes then.
-							if (num < count)
+							if (index < count)
 							{
 								continue;
 							}
@@ -182,45 +182,45 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 		/// <summary>
 		/// Same as add_ParameterSelected but sets only the ParameterChanged delegate.
 		/// </summary>
-		public void add_ParameterChanged(__ParmBlockEditor_ParameterChangedEventHandler A_1)
+		public void add_ParameterChanged(__ParmBlockEditor_ParameterChangedEventHandler handler)
 		{
-			__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper;
-			int num;
+			__ParmBlockEditor_SinkHelper helper;
+			int cookie;
 			lock (this)
 			{
 				if (m_ConnectionPoint == null)
 				{
 					Init();
 				}
-				_ParmBlockEditor_SinkHelper = new __ParmBlockEditor_SinkHelper();
-				num = 0;
-				m_ConnectionPoint.Advise((object)(_ParmBlockEditor_SinkHelper), out num);
-				_ParmBlockEditor_SinkHelper.m_dwCookie = num;
-				_ParmBlockEditor_SinkHelper.m_ParameterChangedDelegate = A_1;
-				m_aEventSinkHelpers.Add((object)(_ParmBlockEditor_SinkHelper));
+				helper = new __ParmBlockEditor_SinkHelper();
+				cookie = 0;
+				m_ConnectionPoint.Advise(helper, out cookie);
+				helper.m_dwCookie = cookie;
+				helper.m_ParameterChangedDelegate = handler;
+				m_aEventSinkHelpers.Add(helper);
 			}
 		}
 		/// <summary>
 		/// Same matching and teardown as remove_ParameterSelected, comparing the ParameterChanged
 		/// delegate.
 		/// </summary>
-		public void remove_ParameterChanged(__ParmBlockEditor_ParameterChangedEventHandler A_1)
+		public void remove_ParameterChanged(__ParmBlockEditor_ParameterChangedEventHandler handler)
 		{
 			lock (this)
 			{
 				if (m_aEventSinkHelpers != null)
 				{
 					int count = m_aEventSinkHelpers.Count;
-					int num = 0;
-					if (num < count)
+					int index = 0;
+					if (index < count)
 					{
 						while (true)
 						{
-							__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[num]);
-							if ((_ParmBlockEditor_SinkHelper.m_ParameterChangedDelegate != null) && ((_ParmBlockEditor_SinkHelper.m_ParameterChangedDelegate).Equals(A_1)))
+							__ParmBlockEditor_SinkHelper helper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[index]);
+							if ((helper.m_ParameterChangedDelegate != null) && ((helper.m_ParameterChangedDelegate).Equals(handler)))
 							{
-								m_aEventSinkHelpers.RemoveAt(num);
-								m_ConnectionPoint.Unadvise(_ParmBlockEditor_SinkHelper.m_dwCookie);
+								m_aEventSinkHelpers.RemoveAt(index);
+								m_ConnectionPoint.Unadvise(helper.m_dwCookie);
 								if (count <= 1)
 								{
 									Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -229,8 +229,8 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 								}
 								break;
 							}
-							num++;
-							if (num < count)
+							index++;
+							if (index < count)
 							{
 								continue;
 							}
@@ -243,45 +243,45 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 		/// <summary>
 		/// Same as add_ParameterSelected but sets only the ParameterRemoved delegate.
 		/// </summary>
-		public void add_ParameterRemoved(__ParmBlockEditor_ParameterRemovedEventHandler A_1)
+		public void add_ParameterRemoved(__ParmBlockEditor_ParameterRemovedEventHandler handler)
 		{
-			__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper;
-			int num;
+			__ParmBlockEditor_SinkHelper helper;
+			int cookie;
 			lock (this)
 			{
 				if (m_ConnectionPoint == null)
 				{
 					Init();
 				}
-				_ParmBlockEditor_SinkHelper = new __ParmBlockEditor_SinkHelper();
-				num = 0;
-				m_ConnectionPoint.Advise((object)(_ParmBlockEditor_SinkHelper), out num);
-				_ParmBlockEditor_SinkHelper.m_dwCookie = num;
-				_ParmBlockEditor_SinkHelper.m_ParameterRemovedDelegate = A_1;
-				m_aEventSinkHelpers.Add((object)(_ParmBlockEditor_SinkHelper));
+				helper = new __ParmBlockEditor_SinkHelper();
+				cookie = 0;
+				m_ConnectionPoint.Advise(helper, out cookie);
+				helper.m_dwCookie = cookie;
+				helper.m_ParameterRemovedDelegate = handler;
+				m_aEventSinkHelpers.Add(helper);
 			}
 		}
 		/// <summary>
 		/// Same matching and teardown as remove_ParameterSelected, comparing the ParameterRemoved
 		/// delegate.
 		/// </summary>
-		public void remove_ParameterRemoved(__ParmBlockEditor_ParameterRemovedEventHandler A_1)
+		public void remove_ParameterRemoved(__ParmBlockEditor_ParameterRemovedEventHandler handler)
 		{
 			lock (this)
 			{
 				if (m_aEventSinkHelpers != null)
 				{
 					int count = m_aEventSinkHelpers.Count;
-					int num = 0;
-					if (num < count)
+					int index = 0;
+					if (index < count)
 					{
 						while (true)
 						{
-							__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[num]);
-							if ((_ParmBlockEditor_SinkHelper.m_ParameterRemovedDelegate != null) && ((_ParmBlockEditor_SinkHelper.m_ParameterRemovedDelegate).Equals(A_1)))
+							__ParmBlockEditor_SinkHelper helper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[index]);
+							if ((helper.m_ParameterRemovedDelegate != null) && ((helper.m_ParameterRemovedDelegate).Equals(handler)))
 							{
-								m_aEventSinkHelpers.RemoveAt(num);
-								m_ConnectionPoint.Unadvise(_ParmBlockEditor_SinkHelper.m_dwCookie);
+								m_aEventSinkHelpers.RemoveAt(index);
+								m_ConnectionPoint.Unadvise(helper.m_dwCookie);
 								if (count <= 1)
 								{
 									Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -290,8 +290,8 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 								}
 								break;
 							}
-							num++;
-							if (num < count)
+							index++;
+							if (index < count)
 							{
                                 continue;
                             }
@@ -304,45 +304,45 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 		/// <summary>
 		/// Same as add_ParameterSelected but sets only the ParameterCreated delegate.
 		/// </summary>
-		public void add_ParameterCreated(__ParmBlockEditor_ParameterCreatedEventHandler A_1)
+		public void add_ParameterCreated(__ParmBlockEditor_ParameterCreatedEventHandler handler)
 		{
-			__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper;
-			int num;
+			__ParmBlockEditor_SinkHelper helper;
+			int cookie;
 			lock (this)
 			{
 				if (m_ConnectionPoint == null)
 				{
 					Init();
 				}
-				_ParmBlockEditor_SinkHelper = new __ParmBlockEditor_SinkHelper();
-				num = 0;
-				m_ConnectionPoint.Advise((object)(_ParmBlockEditor_SinkHelper), out num);
-				_ParmBlockEditor_SinkHelper.m_dwCookie = num;
-				_ParmBlockEditor_SinkHelper.m_ParameterCreatedDelegate = A_1;
-				m_aEventSinkHelpers.Add((object)(_ParmBlockEditor_SinkHelper));
+				helper = new __ParmBlockEditor_SinkHelper();
+				cookie = 0;
+				m_ConnectionPoint.Advise(helper, out cookie);
+				helper.m_dwCookie = cookie;
+				helper.m_ParameterCreatedDelegate = handler;
+				m_aEventSinkHelpers.Add(helper);
 			}
 		}
 		/// <summary>
 		/// Same matching and teardown as remove_ParameterSelected, comparing the ParameterCreated
 		/// delegate.
 		/// </summary>
-		public void remove_ParameterCreated(__ParmBlockEditor_ParameterCreatedEventHandler A_1)
+		public void remove_ParameterCreated(__ParmBlockEditor_ParameterCreatedEventHandler handler)
 		{
 			lock (this)
 			{
 				if (m_aEventSinkHelpers != null)
 				{
 					int count = m_aEventSinkHelpers.Count;
-					int num = 0;
-					if (num < count)
+					int index = 0;
+					if (index < count)
 					{
 						while (true)
 						{
-							__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[num]);
-							if ((_ParmBlockEditor_SinkHelper.m_ParameterCreatedDelegate != null) && ((_ParmBlockEditor_SinkHelper.m_ParameterCreatedDelegate).Equals(A_1)))
+							__ParmBlockEditor_SinkHelper helper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[index]);
+							if ((helper.m_ParameterCreatedDelegate != null) && ((helper.m_ParameterCreatedDelegate).Equals(handler)))
 							{
-								m_aEventSinkHelpers.RemoveAt(num);
-								m_ConnectionPoint.Unadvise(_ParmBlockEditor_SinkHelper.m_dwCookie);
+								m_aEventSinkHelpers.RemoveAt(index);
+								m_ConnectionPoint.Unadvise(helper.m_dwCookie);
 								if (count <= 1)
 								{
 									Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -351,8 +351,8 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 								}
 								break;
 							}
-							num++;
-							if (num < count)
+							index++;
+							if (index < count)
 							{
 								continue;
 							}
@@ -365,45 +365,45 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 		/// <summary>
 		/// Same as add_ParameterSelected but sets only the ParameterRenamed delegate.
 		/// </summary>
-		public void add_ParameterRenamed(__ParmBlockEditor_ParameterRenamedEventHandler A_1)
+		public void add_ParameterRenamed(__ParmBlockEditor_ParameterRenamedEventHandler handler)
 		{
-			__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper;
-			int num;
+			__ParmBlockEditor_SinkHelper helper;
+			int cookie;
 			lock (this)
 			{
 				if (m_ConnectionPoint == null)
 				{
 					Init();
 				}
-				_ParmBlockEditor_SinkHelper = new __ParmBlockEditor_SinkHelper();
-				num = 0;
-				m_ConnectionPoint.Advise((object)(_ParmBlockEditor_SinkHelper), out num);
-				_ParmBlockEditor_SinkHelper.m_dwCookie = num;
-				_ParmBlockEditor_SinkHelper.m_ParameterRenamedDelegate = A_1;
-				m_aEventSinkHelpers.Add((object)(_ParmBlockEditor_SinkHelper));
+				helper = new __ParmBlockEditor_SinkHelper();
+				cookie = 0;
+				m_ConnectionPoint.Advise(helper, out cookie);
+				helper.m_dwCookie = cookie;
+				helper.m_ParameterRenamedDelegate = handler;
+				m_aEventSinkHelpers.Add(helper);
 			}
 		}
 		/// <summary>
 		/// Same matching and teardown as remove_ParameterSelected, comparing the ParameterRenamed
 		/// delegate.
 		/// </summary>
-		public void remove_ParameterRenamed(__ParmBlockEditor_ParameterRenamedEventHandler A_1)
+		public void remove_ParameterRenamed(__ParmBlockEditor_ParameterRenamedEventHandler handler)
 		{
 			lock (this)
 			{
 				if (m_aEventSinkHelpers != null)
 				{
 					int count = m_aEventSinkHelpers.Count;
-					int num = 0;
-					if (num < count)
+					int index = 0;
+					if (index < count)
 					{
 						while (true)
 						{
-							__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[num]);
-							if ((_ParmBlockEditor_SinkHelper.m_ParameterRenamedDelegate != null) && ((_ParmBlockEditor_SinkHelper.m_ParameterRenamedDelegate).Equals(A_1)))
+							__ParmBlockEditor_SinkHelper helper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[index]);
+							if ((helper.m_ParameterRenamedDelegate != null) && ((helper.m_ParameterRenamedDelegate).Equals(handler)))
 							{
-								m_aEventSinkHelpers.RemoveAt(num);
-								m_ConnectionPoint.Unadvise(_ParmBlockEditor_SinkHelper.m_dwCookie);
+								m_aEventSinkHelpers.RemoveAt(index);
+								m_ConnectionPoint.Unadvise(helper.m_dwCookie);
 								if (count <= 1)
 								{
 									Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -412,8 +412,8 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 								}
 								break;
 							}
-							num++;
-							if (num < count)
+							index++;
+							if (index < count)
 							{
 								continue;
 							}
@@ -426,47 +426,47 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 		/// <summary>
 		/// Same as add_ParameterSelected but sets only the EditingModeChanged delegate.
 		/// </summary>
-		public void add_EditingModeChanged(__ParmBlockEditor_EditingModeChangedEventHandler A_1)
+		public void add_EditingModeChanged(__ParmBlockEditor_EditingModeChangedEventHandler handler)
 		{
-			__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper;
-			int num;
+			__ParmBlockEditor_SinkHelper helper;
+			int cookie;
 			lock (this)
 			{
 				if (m_ConnectionPoint == null)
 				{
 					Init();
 				}
-				_ParmBlockEditor_SinkHelper = new __ParmBlockEditor_SinkHelper();
-				num = 0;
-				m_ConnectionPoint.Advise((object)(_ParmBlockEditor_SinkHelper), out num);
-				_ParmBlockEditor_SinkHelper.m_dwCookie = num;
-				_ParmBlockEditor_SinkHelper.m_EditingModeChangedDelegate = A_1;
-				m_aEventSinkHelpers.Add((object)(_ParmBlockEditor_SinkHelper));
+				helper = new __ParmBlockEditor_SinkHelper();
+				cookie = 0;
+				m_ConnectionPoint.Advise(helper, out cookie);
+				helper.m_dwCookie = cookie;
+				helper.m_EditingModeChangedDelegate = handler;
+				m_aEventSinkHelpers.Add(helper);
 			}
 		}
 		/// <summary>
 		/// Same matching and teardown as remove_ParameterSelected, comparing the EditingModeChanged
 		/// delegate.
 		/// </summary>
-		public void remove_EditingModeChanged(__ParmBlockEditor_EditingModeChangedEventHandler A_1)
+		public void remove_EditingModeChanged(__ParmBlockEditor_EditingModeChangedEventHandler handler)
 		{
 			lock (this)
 			{
 				if (m_aEventSinkHelpers != null)
 				{
 					int count = m_aEventSinkHelpers.Count;
-					int num = 0;
-					if (num < count)
+					int index = 0;
+					if (index < count)
 					{
 						while (true)
 						{
-							__ParmBlockEditor_SinkHelper _ParmBlockEditor_SinkHelper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[num]);
+							__ParmBlockEditor_SinkHelper helper = (__ParmBlockEditor_SinkHelper)(m_aEventSinkHelpers[index]);
 							// Helpers added for other events have this delegate null, so the null
 							// check skips them before Equals is called.
-							if ((_ParmBlockEditor_SinkHelper.m_EditingModeChangedDelegate != null) && ((_ParmBlockEditor_SinkHelper.m_EditingModeChangedDelegate).Equals(A_1)))
+							if ((helper.m_EditingModeChangedDelegate != null) && ((helper.m_EditingModeChangedDelegate).Equals(handler)))
 							{
-								m_aEventSinkHelpers.RemoveAt(num);
-								m_ConnectionPoint.Unadvise(_ParmBlockEditor_SinkHelper.m_dwCookie);
+								m_aEventSinkHelpers.RemoveAt(index);
+								m_ConnectionPoint.Unadvise(helper.m_dwCookie);
 								if (count <= 1)
 								{
 									Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -475,8 +475,8 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 								}
 								break;
 							}
-							num++;
-							if (num < count)
+							index++;
+							if (index < count)
 							{
 								continue;
 							}
@@ -487,12 +487,12 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 			}
 		}
 		/// <summary>
-		/// A_1 must implement IConnectionPointContainer or the cast throws InvalidCastException
+		/// connectionPointContainer must implement IConnectionPointContainer or the cast throws InvalidCastException
 		/// here.
 		/// </summary>
-		public __ParmBlockEditor_EventProvider(object A_1)
+		public __ParmBlockEditor_EventProvider(object connectionPointContainer)
 		{
-			m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer)(A_1), false);
+			m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer)(connectionPointContainer), false);
 		}
 		public void Dispose()
 		{

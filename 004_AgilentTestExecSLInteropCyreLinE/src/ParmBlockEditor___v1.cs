@@ -203,7 +203,7 @@ public interface ParmBlockEditor___v1
 	[SpecialName]
 	[DispId(1745027074)]
 	[MethodImpl(MethodImplOptions.InternalCall)]
-	void set_ColumnWidth([In] short Column, [In] short A_2);
+	void set_ColumnWidth([In] short Column, [In] short width);
 
 	[DispId(1745027073)]
 	string TableName

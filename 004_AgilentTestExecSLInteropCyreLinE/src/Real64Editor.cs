@@ -33,12 +33,12 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 			System.Guid guid = new System.Guid(new byte[] { 57, 154, 98, 13, 93, 219, 212, 17, 145, 163, 0, 16, 181, 72, 18, 87 });
 			IConnectionPointContainer connectionPointContainer = (IConnectionPointContainer)(m_wkConnectionPointContainer.Target);
 			connectionPointContainer.FindConnectionPoint(ref guid, out connectionPoint);
-			m_ConnectionPoint = (IConnectionPoint)(connectionPoint);
+			m_ConnectionPoint = connectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
-		public __Real64Editor_EventProvider(object A_1)
+		public __Real64Editor_EventProvider(object connectionPointContainer)
 		{
-			m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer)(A_1), false);
+			m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer)(connectionPointContainer), false);
 		}
 		public void Dispose()
 		{

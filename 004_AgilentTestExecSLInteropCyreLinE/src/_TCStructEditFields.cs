@@ -38,7 +38,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(1745027119)]
         [System.Runtime.CompilerServices.SpecialNameAttribute()]
-        void set_Age([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref int A_1);
+        void set_Age([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref int value);
         
         /// <summary>
         /// Getter of the Tag property. The value is marshalled as a VARIANT and may hold any type.
@@ -55,7 +55,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(1745027103)]
         [System.Runtime.CompilerServices.SpecialNameAttribute()]
-        void let_Tag([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object A_1);
+        void let_Tag([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object value);
         
         /// <summary>
         /// Property-set form of Tag, sharing the same DispId, used for assigning object references.
@@ -63,7 +63,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(1745027103)]
         [System.Runtime.CompilerServices.SpecialNameAttribute()]
-        void set_Tag([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object A_1);
+        void set_Tag([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object value);
         
         /// <summary>
         /// The string address is passed as a 32-bit int and the text is returned as a BSTR.

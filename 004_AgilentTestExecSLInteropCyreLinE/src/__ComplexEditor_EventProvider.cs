@@ -17,9 +17,9 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// <summary>
         /// Fails at once if the object is not a connection point container.
         /// </summary>
-        public __ComplexEditor_EventProvider(object A_1)
+        public __ComplexEditor_EventProvider(object connectionPointContainer)
         {
-            this.m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer) A_1, false);
+            this.m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer) connectionPointContainer, false);
         }
 
         public void Dispose()

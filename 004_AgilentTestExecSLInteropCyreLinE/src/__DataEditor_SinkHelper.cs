@@ -20,27 +20,27 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 		/// advised.
 		/// </summary>
 		public int m_dwCookie;
-		public void HideEdit(int A_1)
+		public void HideEdit(int dataHandle)
 		{
 			if (m_HideEditDelegate != null)
 			{
-				m_HideEditDelegate(A_1);
+				m_HideEditDelegate(dataHandle);
 				return;
 			}
 		}
-		public void ShowEdit(int A_1)
+		public void ShowEdit(int dataHandle)
 		{
 			if (m_ShowEditDelegate != null)
 			{
-				m_ShowEditDelegate(A_1);
+				m_ShowEditDelegate(dataHandle);
 				return;
 			}
 		}
-		public void AcceptEdit(int A_1)
+		public void AcceptEdit(int dataHandle)
 		{
 			if (m_AcceptEditDelegate != null)
 			{
-				m_AcceptEditDelegate(A_1);
+				m_AcceptEditDelegate(dataHandle);
 				return;
 			}
 		}
@@ -55,11 +55,11 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
 				return;
 			}
 		}
-		public void BeginEdit(int A_1)
+		public void BeginEdit(int dataHandle)
 		{
 			if (m_BeginEditDelegate != null)
 			{
-				m_BeginEditDelegate(A_1);
+				m_BeginEditDelegate(dataHandle);
 				return;
 			}
 		}

@@ -18,11 +18,11 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// Each callback forwards to its own delegate only when one is set, so the same sink type
         /// can carry any one event and ignore the rest.
         /// </summary>
-        public void Change(ref string A_1)
+        public void Change(ref string newClass)
         {
             if (this.m_ChangeDelegate != null)
             {
-                this.m_ChangeDelegate(ref A_1);
+                this.m_ChangeDelegate(ref newClass);
             }
         }
 
@@ -38,19 +38,19 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
             this.m_ChangeDelegate = null;
         }
 
-        public void KeyDown(ref short A_1, ref short A_2)
+        public void KeyDown(ref short keyCode, ref short shift)
         {
             if (this.m_KeyDownDelegate != null)
             {
-                this.m_KeyDownDelegate(ref A_1, ref A_2);
+                this.m_KeyDownDelegate(ref keyCode, ref shift);
             }
         }
 
-        public void KeyPress(ref short A_1)
+        public void KeyPress(ref short keyAscii)
         {
             if (this.m_KeyPressDelegate != null)
             {
-                this.m_KeyPressDelegate(ref A_1);
+                this.m_KeyPressDelegate(ref keyAscii);
             }
         }
     }

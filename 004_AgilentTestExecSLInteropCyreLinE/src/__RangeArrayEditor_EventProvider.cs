@@ -14,9 +14,9 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         private ArrayList m_aEventSinkHelpers;
         private IConnectionPoint m_ConnectionPoint;
 
-        public __RangeArrayEditor_EventProvider(object A_1)
+        public __RangeArrayEditor_EventProvider(object connectionPointContainer)
         {
-            this.m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer) A_1, false);
+            this.m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer) connectionPointContainer, false);
         }
 
         public void Dispose()

@@ -24,18 +24,18 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// </summary>
         private IConnectionPoint m_ConnectionPoint;
 
-        public __SymbolSelector_EventProvider(object A_1)
+        public __SymbolSelector_EventProvider(object connectionPointContainer)
         {
             // The cast fails at once if the object is not a connection point container, so a wrong
             // object is rejected here rather than on the first subscription.
-            this.m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer) A_1, false);
+            this.m_wkConnectionPointContainer = new WeakReference((IConnectionPointContainer) connectionPointContainer, false);
         }
 
         /// <summary>
         /// Each subscription gets its own sink and cookie, even when the same handler is added
         /// twice; adding a handler twice means removing it twice.
         /// </summary>
-        public void add_Change(__SymbolSelector_ChangeEventHandler A_1)
+        public void add_Change(__SymbolSelector_ChangeEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -49,18 +49,18 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 {
                     this.Init();
                 }
-                __SymbolSelector_SinkHelper handler = new __SymbolSelector_SinkHelper();
+                __SymbolSelector_SinkHelper helper = new __SymbolSelector_SinkHelper();
                 int cookie = 0;
                 // Advise must succeed before the sink is stored; if it throws, nothing is added
                 // and the list stays consistent with what the control holds.
-                this.m_ConnectionPoint.Advise(handler, out cookie);
+                this.m_ConnectionPoint.Advise(helper, out cookie);
                 // The cookie is the only key Unadvise accepts, so the sink must keep it for later
                 // removal.
-                handler.m_dwCookie = cookie;
-                handler.m_ChangeDelegate = A_1;
+                helper.m_dwCookie = cookie;
+                helper.m_ChangeDelegate = handler;
                 // The sink is listed only after a successful Advise, so every listed sink has a
                 // live advise on the control.
-                this.m_aEventSinkHelpers.Add(handler);
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -74,7 +74,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// <summary>
         /// Same pattern as add_Change, but the sink forwards double-clicks.
         /// </summary>
-        public void add_DblClick(__SymbolSelector_DblClickEventHandler A_1)
+        public void add_DblClick(__SymbolSelector_DblClickEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -84,12 +84,12 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 {
                     this.Init();
                 }
-                __SymbolSelector_SinkHelper handler = new __SymbolSelector_SinkHelper();
+                __SymbolSelector_SinkHelper helper = new __SymbolSelector_SinkHelper();
                 int cookie = 0;
-                this.m_ConnectionPoint.Advise(handler, out cookie);
-                handler.m_dwCookie = cookie;
-                handler.m_DblClickDelegate = A_1;
-                this.m_aEventSinkHelpers.Add(handler);
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_DblClickDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -103,7 +103,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// <summary>
         /// Same pattern as add_Change, but the sink forwards key-down events.
         /// </summary>
-        public void add_KeyDown(__SymbolSelector_KeyDownEventHandler A_1)
+        public void add_KeyDown(__SymbolSelector_KeyDownEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -113,12 +113,12 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 {
                     this.Init();
                 }
-                __SymbolSelector_SinkHelper handler = new __SymbolSelector_SinkHelper();
+                __SymbolSelector_SinkHelper helper = new __SymbolSelector_SinkHelper();
                 int cookie = 0;
-                this.m_ConnectionPoint.Advise(handler, out cookie);
-                handler.m_dwCookie = cookie;
-                handler.m_KeyDownDelegate = A_1;
-                this.m_aEventSinkHelpers.Add(handler);
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_KeyDownDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -132,7 +132,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// <summary>
         /// Same pattern as add_Change, but the sink forwards key-press events.
         /// </summary>
-        public void add_KeyPress(__SymbolSelector_KeyPressEventHandler A_1)
+        public void add_KeyPress(__SymbolSelector_KeyPressEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -142,12 +142,12 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 {
                     this.Init();
                 }
-                __SymbolSelector_SinkHelper handler = new __SymbolSelector_SinkHelper();
+                __SymbolSelector_SinkHelper helper = new __SymbolSelector_SinkHelper();
                 int cookie = 0;
-                this.m_ConnectionPoint.Advise(handler, out cookie);
-                handler.m_dwCookie = cookie;
-                handler.m_KeyPressDelegate = A_1;
-                this.m_aEventSinkHelpers.Add(handler);
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_KeyPressDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -161,7 +161,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// <summary>
         /// Same pattern as add_Change, but the sink forwards key-up events.
         /// </summary>
-        public void add_KeyUp(__SymbolSelector_KeyUpEventHandler A_1)
+        public void add_KeyUp(__SymbolSelector_KeyUpEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -171,12 +171,12 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                 {
                     this.Init();
                 }
-                __SymbolSelector_SinkHelper handler = new __SymbolSelector_SinkHelper();
+                __SymbolSelector_SinkHelper helper = new __SymbolSelector_SinkHelper();
                 int cookie = 0;
-                this.m_ConnectionPoint.Advise(handler, out cookie);
-                handler.m_dwCookie = cookie;
-                handler.m_KeyUpDelegate = A_1;
-                this.m_aEventSinkHelpers.Add(handler);
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_KeyUpDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -207,7 +207,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// Removes only the first sink whose delegate equals the handler. Delegate equality
         /// compares target and method, so a fresh delegate for the same method matches.
         /// </summary>
-        public void remove_Change(__SymbolSelector_ChangeEventHandler A_1)
+        public void remove_Change(__SymbolSelector_ChangeEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -225,7 +225,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                     {
                         helper = (__SymbolSelector_SinkHelper) this.m_aEventSinkHelpers[i];
                         // Sinks serving other events have a null delegate here and are skipped.
-                        if ((helper.m_ChangeDelegate != null) && helper.m_ChangeDelegate.Equals(A_1))
+                        if ((helper.m_ChangeDelegate != null) && helper.m_ChangeDelegate.Equals(handler))
                         {
                             // The sink is taken from the list before Unadvise. If Unadvise throws,
                             // the sink is already gone from the list while the control may still
@@ -259,7 +259,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// <summary>
         /// Same as remove_Change, matching on the double-click delegate.
         /// </summary>
-        public void remove_DblClick(__SymbolSelector_DblClickEventHandler A_1)
+        public void remove_DblClick(__SymbolSelector_DblClickEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -272,7 +272,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                     for (int i = 0; i < count; i++)
                     {
                         helper = (__SymbolSelector_SinkHelper) this.m_aEventSinkHelpers[i];
-                        if ((helper.m_DblClickDelegate != null) && helper.m_DblClickDelegate.Equals(A_1))
+                        if ((helper.m_DblClickDelegate != null) && helper.m_DblClickDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -299,7 +299,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// <summary>
         /// Same as remove_Change, matching on the key-down delegate.
         /// </summary>
-        public void remove_KeyDown(__SymbolSelector_KeyDownEventHandler A_1)
+        public void remove_KeyDown(__SymbolSelector_KeyDownEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -312,7 +312,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                     for (int i = 0; i < count; i++)
                     {
                         helper = (__SymbolSelector_SinkHelper) this.m_aEventSinkHelpers[i];
-                        if ((helper.m_KeyDownDelegate != null) && helper.m_KeyDownDelegate.Equals(A_1))
+                        if ((helper.m_KeyDownDelegate != null) && helper.m_KeyDownDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -339,7 +339,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// <summary>
         /// Same as remove_Change, matching on the key-press delegate.
         /// </summary>
-        public void remove_KeyPress(__SymbolSelector_KeyPressEventHandler A_1)
+        public void remove_KeyPress(__SymbolSelector_KeyPressEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -352,7 +352,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                     for (int i = 0; i < count; i++)
                     {
                         helper = (__SymbolSelector_SinkHelper) this.m_aEventSinkHelpers[i];
-                        if ((helper.m_KeyPressDelegate != null) && helper.m_KeyPressDelegate.Equals(A_1))
+                        if ((helper.m_KeyPressDelegate != null) && helper.m_KeyPressDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -379,7 +379,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
         /// <summary>
         /// Same as remove_Change, matching on the key-up delegate.
         /// </summary>
-        public void remove_KeyUp(__SymbolSelector_KeyUpEventHandler A_1)
+        public void remove_KeyUp(__SymbolSelector_KeyUpEventHandler handler)
         {
             bool lockTaken = false;
             try
@@ -392,7 +392,7 @@ namespace Agilent.TestExecSL.Interop.CyreLinEditors
                     for (int i = 0; i < count; i++)
                     {
                         helper = (__SymbolSelector_SinkHelper) this.m_aEventSinkHelpers[i];
-                        if ((helper.m_KeyUpDelegate != null) && helper.m_KeyUpDelegate.Equals(A_1))
+                        if ((helper.m_KeyUpDelegate != null) && helper.m_KeyUpDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);

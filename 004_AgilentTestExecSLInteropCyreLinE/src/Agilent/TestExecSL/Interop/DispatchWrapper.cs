@@ -33,7 +33,7 @@ namespace Agilent.TestExecSL.Interop
             /// </summary>
             private void Init()
             {
-                IConnectionPoint tmp;
+                IConnectionPoint connectionPoint;
                 Guid iid;
 
                 // Identifies the source interface whose events this provider forwards. It must
@@ -41,8 +41,8 @@ namespace Agilent.TestExecSL.Interop
                 // not return the right point.
                 iid = new Guid(new byte[] { 0x60, 0x9a, 0x62, 0x0d, 0x5d, 0xdb, 0xd4, 0x11, 0x91, 0xa3, 0x0, 0x10, 0xb5, 0x48, 0x12, 0x57 });
 
-                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tmp);
-                m_ConnectionPoint = (IConnectionPoint)tmp;
+                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out connectionPoint);
+                m_ConnectionPoint = connectionPoint;
                 m_aEventSinkHelpers = new System.Collections.ArrayList();
             }
 
@@ -348,13 +348,13 @@ namespace Agilent.TestExecSL.Interop
 
             private void Init()
             {
-                IConnectionPoint tmp;
+                IConnectionPoint connectionPoint;
                 Guid iid;
 
                 iid = new Guid(new byte[] { 0x62, 0x9a, 0x62, 0x0d, 0x5d, 0xdb, 0xd4, 0x11, 0x91, 0xa3, 0x0, 0x10, 0xb5, 0x48, 0x12, 0x57 });
 
-                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tmp);
-                m_ConnectionPoint = (IConnectionPoint)tmp;
+                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out connectionPoint);
+                m_ConnectionPoint = connectionPoint;
                 m_aEventSinkHelpers = new System.Collections.ArrayList();
             }
 
@@ -588,13 +588,13 @@ namespace Agilent.TestExecSL.Interop
             private IConnectionPoint m_ConnectionPoint;
             private void Init()
             {
-                IConnectionPoint tmp;
+                IConnectionPoint connectionPoint;
                 Guid iid;
 
                 iid = new Guid(new byte[] { 100, 154, 98, 13, 93, 219, 212, 17, 145, 163, 0, 16, 181, 72, 18, 87 });
 
-                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tmp);
-                m_ConnectionPoint = (IConnectionPoint)tmp;
+                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out connectionPoint);
+                m_ConnectionPoint = connectionPoint;
                 m_aEventSinkHelpers = new System.Collections.ArrayList();
             }
 
@@ -637,13 +637,13 @@ namespace Agilent.TestExecSL.Interop
 
             private void Init()
             {
-                IConnectionPoint tmp;
+                IConnectionPoint connectionPoint;
                 Guid iid;
 
                 iid = new Guid(new byte[] { 102, 154, 98, 13, 93, 219, 212, 17, 145, 163, 0, 16, 181, 72, 18, 87 });
 
-                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tmp);
-                m_ConnectionPoint = (IConnectionPoint)tmp;
+                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out connectionPoint);
+                m_ConnectionPoint = connectionPoint;
                 m_aEventSinkHelpers = new System.Collections.ArrayList();
             }
             public __ParameterDialogs_EventProvider(object connectionPointContainer)
@@ -696,13 +696,13 @@ namespace Agilent.TestExecSL.Interop
 
             private void Init()
             {
-                IConnectionPoint tmp;
+                IConnectionPoint connectionPoint;
                 Guid iid;
 
                 iid = new Guid(new byte[] { 2, 75, 61, 144, 72, 148, 214, 17, 156, 24, 0, 16, 131, 52, 71, 138 });
 
-                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tmp);
-                m_ConnectionPoint = (IConnectionPoint)tmp;
+                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out connectionPoint);
+                m_ConnectionPoint = connectionPoint;
                 m_aEventSinkHelpers = new System.Collections.ArrayList();
             }
 
@@ -809,12 +809,12 @@ namespace Agilent.TestExecSL.Interop
 
             private void Init()
             {
-                IConnectionPoint tmp;
+                IConnectionPoint connectionPoint;
                 Guid iid;
 
                 iid = new Guid(new byte[] { 0x74, 0x79, 0x9, 0x64, 0x9f, 0x5a, 0x60, 0x49, 0xbe, 0x26, 0x1a, 0x99, 0x5a, 0x1f, 0xa, 0x31 });
-                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tmp);
-                m_ConnectionPoint = (IConnectionPoint)tmp;
+                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out connectionPoint);
+                m_ConnectionPoint = connectionPoint;
                 m_aEventSinkHelpers = new System.Collections.ArrayList();
             }
 
@@ -856,13 +856,13 @@ namespace Agilent.TestExecSL.Interop
 
             private void Init()
             {
-                IConnectionPoint tmp;
+                IConnectionPoint connectionPoint;
                 Guid iid;
 
                 iid = new Guid(new byte[] { 76, 91, 46, 164, 127, 99, 121, 68, 189, 227, 32, 52, 59, 56, 174, 3 });
 
-                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out tmp);
-                m_ConnectionPoint = ((IConnectionPoint)(tmp));
+                ((IConnectionPointContainer)m_wkConnectionPointContainer.Target).FindConnectionPoint(ref iid, out connectionPoint);
+                m_ConnectionPoint = connectionPoint;
                 m_aEventSinkHelpers = new System.Collections.ArrayList();
             }
 
