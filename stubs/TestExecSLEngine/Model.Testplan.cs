@@ -20,7 +20,7 @@ namespace TestExecSLEngine
 		internal readonly List<EngSymbolTable> Externals = new List<EngSymbolTable>();
 		internal readonly List<KeyValuePair<string, string>> VariantList = new List<KeyValuePair<string, string>>();
 		public string SelectedVariant = "Normal";
-		public int State = 1;
+		public int State = Runner.NotRun;
 		internal readonly Dictionary<string, EngPlan> Libraries = new Dictionary<string, EngPlan>(StringComparer.OrdinalIgnoreCase);
 
 		public EngPlan()

@@ -213,12 +213,12 @@ namespace TestExecSLEngine
 						if (!passed)
 						{
 							if (!st.PassFail) failed = true;
-							string to2 = st.OnFailBranchTo;
-							if (to2 == "<Stop Testplan>") { stopped = true; break; }
-							if (to2.Length > 0 && to2 != "<Continue>")
+							string branchTo = st.OnFailBranchTo;
+							if (branchTo == "<Stop Testplan>") { stopped = true; break; }
+							if (branchTo.Length > 0 && branchTo != "<Continue>")
 							{
-								int target = list.FindIndex(s => s.Name == to2 || s.Text == to2);
-								if (target < 0) throw new InvalidOperationException("Branch target " + to2 + " not found");
+								int target = list.FindIndex(s => s.Name == branchTo || s.Text == branchTo);
+								if (target < 0) throw new InvalidOperationException("Branch target " + branchTo + " not found");
 								i = target;
 								continue;
 							}
@@ -476,8 +476,8 @@ namespace TestExecSLEngine
 				int how = Convert.ToInt32(action.Symbols.Item(phase).Value);
 				foreach (var path in paths)
 				{
-					if (how == 1) Connected.Add(path); else if (how == 2) Connected.Remove(path); else continue;
-					events.ReportMessage((how == 1 ? "Connect " : "Disconnect ") + path);
+					if (how == (int)DorveTor.Switching.Connect) Connected.Add(path); else if (how == (int)DorveTor.Switching.Disconnect) Connected.Remove(path); else continue;
+					events.ReportMessage((how == (int)DorveTor.Switching.Connect ? "Connect " : "Disconnect ") + path);
 				}
 			}
 		}
