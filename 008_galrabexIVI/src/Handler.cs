@@ -283,12 +283,13 @@ namespace galrabexIVI
                 string methodName = pMethod.Name;
                 string methodTypeName = pMethod.DeclaringType.FullName;
                 bool isInterface = pMethod.DeclaringType.IsInterface;
+                bool isChildMethod = FindIsChildClassOrInterface(pMethod);
 
                 string driverTypeName = driver.GetType().FullName;                
                 // A COM-backed driver only exposes its interface members to reflection invoke. A
                 // method declared on a class is therefore mapped to the matching interface method
                 // before it is called.
-                if (driverTypeName == "System.__ComObject" && !isInterface && !FindIsChildClassOrInterface(pMethod))
+                if (driverTypeName == "System.__ComObject" && !isInterface && !isChildMethod)
                 {
                     MethodInfo interfaceMethod = GetTheInterfaceMethodInfo(pMethod);
                     if (interfaceMethod != null)
@@ -301,7 +302,7 @@ namespace galrabexIVI
                         throw new Exception(message);
                     }
                 }
-                else if (FindIsChildClassOrInterface(pMethod))
+                else if (isChildMethod)
                 {
                     dynamic iviConnector = GetConnectorPointer(iThread);
                     if (iviConnector != null)
