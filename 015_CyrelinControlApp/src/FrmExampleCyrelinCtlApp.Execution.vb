@@ -35,17 +35,17 @@ Partial Public Class FrmExampleCyrelinCtlApp
             errorCount = errorCount + 1
         End If
         ' Comparing Name confirms that the keyed lookup returned the item that was asked for.
-        If (tmpTest.Name <> "StatementObj Same Parameters") Then
+        If tmpTest IsNot Nothing AndAlso (tmpTest.Name <> "StatementObj Same Parameters") Then
             StatusListBox.Items.Add("Error. This example expected to find a test named 'StatementObj Same Parameters'")
             errorCount = errorCount + 1
         End If
-        If Not (tmpTest.Threaded) Then
+        If tmpTest IsNot Nothing AndAlso Not (tmpTest.Threaded) Then
             StatusListBox.Items.Add("Error. This example expected to find a threaded test 'StatementObj Same Parameters'")
             errorCount = errorCount + 1
         End If
         ' No locking is expected at the test level. The threaded statement checked further down is
         ' expected to lock all resources, so each level is checked on its own.
-        If tmpTest.ThreadLockingMode <> LockingMode.ltmNone Then
+        If tmpTest IsNot Nothing AndAlso tmpTest.ThreadLockingMode <> LockingMode.ltmNone Then
             StatusListBox.Items.Add("Error. This example expected to find no resource locked.")
             errorCount = errorCount + 1
         End If
@@ -54,15 +54,15 @@ Partial Public Class FrmExampleCyrelinCtlApp
             StatusListBox.Items.Add("Error. This example expected to find a test named 'Execute Once'")
             errorCount = errorCount + 1
         End If
-        If (tmpTest.Name <> "Execute Once") Then
+        If tmpTest IsNot Nothing AndAlso (tmpTest.Name <> "Execute Once") Then
             StatusListBox.Items.Add("Error. This example expected to find a test named 'Execute Once'")
             errorCount = errorCount + 1
         End If
-        If Not (tmpTest.LowLimit = 2) Then
+        If tmpTest IsNot Nothing AndAlso Not (tmpTest.LowLimit = 2) Then
             StatusListBox.Items.Add("Error. This example expected to find a low limit of 2.")
             errorCount = errorCount + 1
         End If
-        If Not (tmpTest.HighLimit = 4) Then
+        If tmpTest IsNot Nothing AndAlso Not (tmpTest.HighLimit = 4) Then
             StatusListBox.Items.Add("Error. This example expected to find a high limit of 4.")
             errorCount = errorCount + 1
         End If
@@ -110,7 +110,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'TestObj Same Parameters'")
             errorCount = errorCount + 1
         End If
-        If (tmpStatement.Name <> "TestObj Same Parameters") Then
+        If tmpStatement IsNot Nothing AndAlso (tmpStatement.Name <> "TestObj Same Parameters") Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'TestObj Same Parameters'")
             errorCount = errorCount + 1
         End If
@@ -118,15 +118,15 @@ Partial Public Class FrmExampleCyrelinCtlApp
         ' Name holds only the object name. The checks expect the key "test TestObj Same
         ' Parameters" to give the Name "TestObj Same Parameters".
         tmpStatement = cyrelin1.Testplan.Statements.Item("test TestObj Same Parameters")
-        If (tmpStatement.Name <> "TestObj Same Parameters") Then
+        If tmpStatement Is Nothing OrElse (tmpStatement.Name <> "TestObj Same Parameters") Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'test TestObj Same Parameters'")
             errorCount = errorCount + 1
         End If
-        If Not (tmpStatement.Threaded) Then
+        If tmpStatement IsNot Nothing AndAlso Not (tmpStatement.Threaded) Then
             StatusListBox.Items.Add("Error. This example expected to find a threaded statement 'test TestObj Same Parameters'")
             errorCount = errorCount + 1
         End If
-        If Not (tmpStatement.ThreadLockingMode = LockingMode.ltmAllResources) Then
+        If tmpStatement IsNot Nothing AndAlso Not (tmpStatement.ThreadLockingMode = LockingMode.ltmAllResources) Then
             StatusListBox.Items.Add("Error. This example expected to find a statement with all resources locked.")
             errorCount = errorCount + 1
         End If
@@ -137,14 +137,14 @@ Partial Public Class FrmExampleCyrelinCtlApp
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'waitthread TestObj'")
             errorCount = errorCount + 1
         End If
-        If (tmpStatement.Name <> "TestObj") Then
+        If tmpStatement IsNot Nothing AndAlso (tmpStatement.Name <> "TestObj") Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'waitthread TestObj'")
             errorCount = errorCount + 1
         End If
         ' The two literals join into exactly the text compared on the next line. For a for-loop
         ' statement, the Name is expected to be the whole statement text.
         tmpStatement = cyrelin1.Testplan.Statements.Item("for SequenceLocals.UutPosId = SequenceLocals.UutMinPosId to" & " SequenceLocals.UutMaxPosId step 1")
-        If (tmpStatement.Name <> "for SequenceLocals.UutPosId = SequenceLocals.UutMinPosId to SequenceLocals.UutMaxPosId step 1") Then
+        If tmpStatement Is Nothing OrElse (tmpStatement.Name <> "for SequenceLocals.UutPosId = SequenceLocals.UutMinPosId to SequenceLocals.UutMaxPosId step 1") Then
             StatusListBox.Items.Add("Error. This example expected to find the statement text for a 'for loop'")
             errorCount = errorCount + 1
         End If
@@ -153,15 +153,15 @@ Partial Public Class FrmExampleCyrelinCtlApp
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'Execute Once'")
             errorCount = errorCount + 1
         End If
-        If (tmpStatement.Name <> "Execute Once") Then
+        If tmpStatement IsNot Nothing AndAlso (tmpStatement.Name <> "Execute Once") Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'Execute Once'")
             errorCount = errorCount + 1
         End If
-        If Not (tmpStatement.LowLimit = 2) Then
+        If tmpStatement IsNot Nothing AndAlso Not (tmpStatement.LowLimit = 2) Then
             StatusListBox.Items.Add("Error. This example expected to find a low limit of 2.")
             errorCount = errorCount + 1
         End If
-        If Not (tmpStatement.HighLimit = 4) Then
+        If tmpStatement IsNot Nothing AndAlso Not (tmpStatement.HighLimit = 4) Then
             StatusListBox.Items.Add("Error. This example expected to find a high limit of 4.")
             errorCount = errorCount + 1
         End If

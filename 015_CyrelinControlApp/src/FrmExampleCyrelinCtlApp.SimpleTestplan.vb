@@ -132,7 +132,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
             StatusListBox.Items.Add("Error. This example expected to find a test named 'one'")
             errorCount = errorCount + 1
         End If
-        If tstTest.Name <> "one" Then
+        If tstTest IsNot Nothing AndAlso tstTest.Name <> "one" Then
             StatusListBox.Items.Add("Error. This example expected to find a test named 'one'")
             errorCount = errorCount + 1
         End If
@@ -141,17 +141,17 @@ Partial Public Class FrmExampleCyrelinCtlApp
             StatusListBox.Items.Add("Error. This example expected to find a test named 'Execute Once'")
             errorCount = errorCount + 1
         End If
-        If tstTest.Name <> "Execute Once" Then
+        If tstTest IsNot Nothing AndAlso tstTest.Name <> "Execute Once" Then
             StatusListBox.Items.Add("Error. This example expected to find a test named 'Execute Once'")
             errorCount = errorCount + 1
         End If
         ' Both the test and the statement named "Execute Once" are expected to carry low limit 2
         ' and high limit 4.
-        If Not tstTest.LowLimit = 2 Then
+        If tstTest IsNot Nothing AndAlso Not tstTest.LowLimit = 2 Then
             StatusListBox.Items.Add("Error. This example expected to find a low limit of 2.")
             errorCount = errorCount + 1
         End If
-        If Not tstTest.HighLimit = 4 Then
+        If tstTest IsNot Nothing AndAlso Not tstTest.HighLimit = 4 Then
             StatusListBox.Items.Add("Error. This example expected to find a high limit of 4.")
             errorCount = errorCount + 1
         End If
@@ -206,7 +206,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'one'")
             errorCount = errorCount + 1
         End If
-        If tstStatement.Name <> "one" Then
+        If tstStatement IsNot Nothing AndAlso tstStatement.Name <> "one" Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'one'")
             errorCount = errorCount + 1
         End If
@@ -214,14 +214,14 @@ Partial Public Class FrmExampleCyrelinCtlApp
         tstStatement = cyrelin1.Testplan.Statements.Item("test one")
         ' Looking up "test one" is expected to return the statement whose Name is "one", so the
         ' Name can be shorter than the text used to find it.
-        If tstStatement.Name <> "one" Then
+        If tstStatement Is Nothing OrElse tstStatement.Name <> "one" Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'test one'")
             errorCount = errorCount + 1
         End If
 
         tstStatement = cyrelin1.Testplan.Statements.Item("for RealCounter in 1.22, 3.44, 5.66")
         ' A for statement keeps its whole header, value list included, as its Name.
-        If tstStatement.Name <> "for RealCounter in 1.22, 3.44, 5.66" Then
+        If tstStatement Is Nothing OrElse tstStatement.Name <> "for RealCounter in 1.22, 3.44, 5.66" Then
             StatusListBox.Items.Add("Error. This example expected to find the statement text for a 'for loop'")
             errorCount = errorCount + 1
         End If
@@ -230,15 +230,15 @@ Partial Public Class FrmExampleCyrelinCtlApp
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'Execute Once'")
             errorCount = errorCount + 1
         End If
-        If tstStatement.Name <> "Execute Once" Then
+        If tstStatement IsNot Nothing AndAlso tstStatement.Name <> "Execute Once" Then
             StatusListBox.Items.Add("Error. This example expected to find a statement named 'Execute Once'")
             errorCount = errorCount + 1
         End If
-        If Not tstStatement.LowLimit = 2 Then
+        If tstStatement IsNot Nothing AndAlso Not tstStatement.LowLimit = 2 Then
             StatusListBox.Items.Add("Error. This example expected to find a low limit of 2.")
             errorCount = errorCount + 1
         End If
-        If Not tstStatement.HighLimit = 4 Then
+        If tstStatement IsNot Nothing AndAlso Not tstStatement.HighLimit = 4 Then
             StatusListBox.Items.Add("Error. This example expected to find a high limit of 4.")
             errorCount = errorCount + 1
         End If
