@@ -52,6 +52,7 @@ Partial Public Class FrmExampleCyrelinCtlApp
             sw = New StreamWriter(Me.ListingFileName.Text)
         Catch
             MsgBox("Error while creating file " & Me.ListingFileName.Text & ".")
+            cyrelin1.UnloadTestplan()
             errorCount = errorCount + 1 '+1 for error creating file
             Me.TestplanListingCheckbox.BackColor = Color.Red
             Exit Sub

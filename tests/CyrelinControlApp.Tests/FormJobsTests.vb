@@ -76,6 +76,26 @@ Public Class FormJobsTests
     End Sub
 
     <Fact>
+    Public Sub AListingThatCanNotBeWrittenUnloadsThePlan()
+        Run("CreateTestplanCheckBox")
+        Ctl(Of CheckBox)("CreateTestplanCheckBox").Checked = False
+        Ctl(Of TextBox)("ListingFileName").Text = Path.Combine(Environment.CurrentDirectory, "missing", "listing.txt")
+        ' The error box runs modally; a timer closes it.
+        Dim dismiss As New Timer With {.Interval = 200}
+        AddHandler dismiss.Tick,
+            Sub()
+                Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f IsNot form)
+                If box Is Nothing Then Return
+                dismiss.Stop()
+                box.Close()
+            End Sub
+        dismiss.Start()
+        Dim status = Run("TestplanListingCheckbox")
+        Assert.True(Ctl(Of CheckBox)("TestplanListingCheckbox").BackColor = Color.Red, status)
+        Assert.EndsWith("AfterTestplanUnload.", status)
+    End Sub
+
+    <Fact>
     Public Sub ValidateListingComparesWithTheGoldListing()
         Dim status = Run("CreateThreadedTestplanCheckBox", "TestplanListingCheckbox", "ValidateListingCheckBox")
         AssertGreen("ValidateListingCheckBox", status)
