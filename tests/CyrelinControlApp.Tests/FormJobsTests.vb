@@ -80,16 +80,8 @@ Public Class FormJobsTests
         Run("CreateTestplanCheckBox")
         Ctl(Of CheckBox)("CreateTestplanCheckBox").Checked = False
         Ctl(Of TextBox)("ListingFileName").Text = Path.Combine(Environment.CurrentDirectory, "missing", "listing.txt")
-        ' The error box runs modally; a timer closes it.
-        Dim dismiss As New Timer With {.Interval = 200}
-        AddHandler dismiss.Tick,
-            Sub()
-                Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f IsNot form)
-                If box Is Nothing Then Return
-                dismiss.Stop()
-                box.Close()
-            End Sub
-        dismiss.Start()
+        ' The error box runs modally and is closed once it shows.
+        WhenADialogOpens(Sub(box) box.Close())
         Dim status = Run("TestplanListingCheckbox")
         Assert.True(Ctl(Of CheckBox)("TestplanListingCheckbox").BackColor = Color.Red, status)
         Assert.EndsWith("AfterTestplanUnload.", status)
@@ -131,19 +123,27 @@ Public Class FormJobsTests
 
     <Fact>
     Public Sub BrowseFillsTheTextBoxWithTheFileChosen()
-        ' The file dialog runs modally; a timer types a name into it and presses its Open button.
-        Dim pick As New Timer With {.Interval = 200}
-        AddHandler pick.Tick,
+        ' The file dialog runs modally; once it shows, a name is typed into it and its Open button pressed.
+        WhenADialogOpens(
+            Sub(dialog)
+                Descendants(dialog).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = "systemdemo.ust"
+                CType(dialog.AcceptButton, Button).PerformClick()
+            End Sub)
+        Ctl(Of Button)("btnFixTopoFile").PerformClick()
+        Assert.EndsWith("SupportFiles\systemdemo.ust", Ctl(Of TextBox)("txtFixTopoFile").Text)
+    End Sub
+
+    ''' <summary>Runs act, on a timer, on the first form besides the program's own that opens: a modal dialog.</summary>
+    Private Sub WhenADialogOpens(act As Action(Of Form))
+        Dim wait As New Timer With {.Interval = 200}
+        AddHandler wait.Tick,
             Sub()
                 Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f IsNot form)
                 If dialog Is Nothing Then Return
-                pick.Stop()
-                Descendants(dialog).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = "systemdemo.ust"
-                CType(dialog.AcceptButton, Button).PerformClick()
+                wait.Stop()
+                act(dialog)
             End Sub
-        pick.Start()
-        Ctl(Of Button)("btnFixTopoFile").PerformClick()
-        Assert.EndsWith("SupportFiles\systemdemo.ust", Ctl(Of TextBox)("txtFixTopoFile").Text)
+        wait.Start()
     End Sub
 
     Private Shared Iterator Function Descendants(parent As Control) As IEnumerable(Of Control)
