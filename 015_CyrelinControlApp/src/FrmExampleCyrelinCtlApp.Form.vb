@@ -401,7 +401,8 @@ Partial Public Class FrmExampleCyrelinCtlApp
         ' Use sand clock cursor
         Cursor.Current = Cursors.WaitCursor
 
-        ' Add tick event handler
+        ' Add tick event handler, once: an earlier click's handler is removed first
+        RemoveHandler myTimer.Tick, New EventHandler(AddressOf TimerEventProcessor)
         AddHandler myTimer.Tick, New EventHandler(AddressOf TimerEventProcessor)
 
         ' need to set the color back to gray in case the user

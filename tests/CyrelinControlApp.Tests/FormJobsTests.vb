@@ -116,9 +116,12 @@ Public Class FormJobsTests
 
     <Fact>
     Public Sub StressTestRunsFiveTimesOnTheTimer()
-        Dim status = Run("CreateTestplanCheckBox", "StressTestCheckBox")
+        ' A click before, without the stress test, must not make each tick run the loop twice.
+        Run("CreateTestplanCheckBox")
+        Dim status = Run("StressTestCheckBox")
         AssertGreen("StressTestCheckBox", status)
         Assert.Equal(5, status.Split({"Testplan passed!"}, StringSplitOptions.None).Length - 1)
+        Assert.Equal(1, status.Split({"ExecuteStressTest executed properly."}, StringSplitOptions.None).Length - 1)
     End Sub
 
     <Fact>
